@@ -1,0 +1,392 @@
+Public Class frmEmail
+
+	Inherits System.Windows.Forms.Form
+    Private mblnLoad As Boolean
+    Private mblnFisrt As Boolean
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        MyBase.New()
+
+        InitializeComponent()
+    End Sub
+
+#End Region
+
+    Private Sub frmEmail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SetStyle(NicePanel1)
+        DoInitGrid()
+
+        ' Keeps txtBody_TextChanged quiet while the first template is loaded into the view.
+        mblnFisrt = True
+        DoGetTemplates()
+        mblnFisrt = False
+
+        DoLoadControls()
+    End Sub
+    Private Sub DoInitGrid()
+        With vsfGrid
+            ' 46 rows: indexes 0 to 44 are filled below and row 45 stays blank. Rows 15, 27 and 40
+            ' are empty separators between groups.
+            .Rows.Count = 46
+            .Item(0, .Cols.Item("Macro").Index) = "----------User Macros----------"
+            .Item(1, .Cols.Item("Macro").Index) = "<RNAME> = Recipient's name"
+            .Item(2, .Cols.Item("Macro").Index) = "<REMAIL> = Recipient's Email"
+            .Item(3, .Cols.Item("Macro").Index) = "<RCUSTOMERID> = Recipient's customerID"
+            .Item(4, .Cols.Item("Macro").Index) = "<RCOMPANY> = Recipient's company"
+            .Item(5, .Cols.Item("Macro").Index) = "<RADDRESS> = Recipient's address"
+            .Item(6, .Cols.Item("Macro").Index) = "<RCITY> = Recipient's city"
+            .Item(7, .Cols.Item("Macro").Index) = "<RZIP> = Recipient's zip code"
+            .Item(8, .Cols.Item("Macro").Index) = "<RSTATE> = Recipient's state"
+            .Item(9, .Cols.Item("Macro").Index) = "<RCOUNTRY> = Recipient's country"
+            .Item(10, .Cols.Item("Macro").Index) = "<RORDERID> = Recipient's order ID"
+            .Item(11, .Cols.Item("Macro").Index) = "<RLICENSES> = Number of license copies"
+            .Item(12, .Cols.Item("Macro").Index) = "<RHARDWAREID> = Recipient's Hardware ID"
+            .Item(13, .Cols.Item("Macro").Index) = "<RREGISTRATIONKEY> = Recipient's Registration Key"
+            .Item(14, .Cols.Item("Macro").Index) = "<RPRICE> = Recipient's registration fee"
+            .Item(15, .Cols.Item("Macro").Index) = ""
+            .Item(16, .Cols.Item("Macro").Index) = "----------Software Macros----------"
+            .Item(17, .Cols.Item("Macro").Index) = "<SName> = Software's name"
+            .Item(18, .Cols.Item("Macro").Index) = "<SHORTDESCRIPTION> = Short description of software"
+            .Item(19, .Cols.Item("Macro").Index) = "<DETAILDESCRIPTION> = Detail description of software"
+            .Item(20, .Cols.Item("Macro").Index) = "<VERSION> = Latest version of software"
+            .Item(21, .Cols.Item("Macro").Index) = "<PLATFORMS> = Supported OS"
+            .Item(22, .Cols.Item("Macro").Index) = "<DOWNLOADLINKS> = Download links of software"
+            .Item(23, .Cols.Item("Macro").Index) = "<HOMEPAGE> = Homepage of software"
+            .Item(24, .Cols.Item("Macro").Index) = "<REGISTRATIONDES> = Registration description of software"
+            .Item(25, .Cols.Item("Macro").Index) = "<EVARESTRICTION> = Restrictions in evaluation version"
+            .Item(26, .Cols.Item("Macro").Index) = "<SCREENSHOTLINK> = Screenshot link of software"
+            .Item(27, .Cols.Item("Macro").Index) = ""
+            .Item(28, .Cols.Item("Macro").Index) = "----------Author Macros----------"
+            .Item(29, .Cols.Item("Macro").Index) = "<ANAME> = Author's name"
+            .Item(30, .Cols.Item("Macro").Index) = "<ACOMPANY> = Author's company"
+            .Item(31, .Cols.Item("Macro").Index) = "<COMPANYHOMEPAGE> = Homepage of author's company"
+            .Item(32, .Cols.Item("Macro").Index) = "<AEMAIL> = Author's Email"
+            .Item(33, .Cols.Item("Macro").Index) = "<AADDRESS> = Author's address"
+            .Item(34, .Cols.Item("Macro").Index) = "<ACITY> = Author's city"
+            .Item(35, .Cols.Item("Macro").Index) = "<AZIP> = Author's zip code"
+            .Item(36, .Cols.Item("Macro").Index) = "<ASTATE> = Author's state"
+            .Item(37, .Cols.Item("Macro").Index) = "<ACOUNTRY> = Author's country"
+            .Item(38, .Cols.Item("Macro").Index) = "<APHONE> = Author's phone number"
+            .Item(39, .Cols.Item("Macro").Index) = "<AFAX> = Author's Fax number"
+            .Item(40, .Cols.Item("Macro").Index) = ""
+            .Item(41, .Cols.Item("Macro").Index) = "----------General Macros----------"
+            .Item(42, .Cols.Item("Macro").Index) = "<DATE> = Current date"
+            .Item(43, .Cols.Item("Macro").Index) = "<DATE+15> = Current date plus 15 days"
+            .Item(44, .Cols.Item("Macro").Index) = "<DATE+30> = Current date plus 30 days"
+        End With
+    End Sub
+    ''' <summary>
+    ''' Splits on "|" and drops empty pieces, so "a||b|" gives a 1-based Collection holding "a" and
+    ''' "b". An empty string gives an empty Collection.
+    ''' </summary>
+    Private Function SplitString(ByVal strData As String) As Collection
+
+        Dim i As Integer
+        Dim len As Integer
+        Dim tmpStr As String
+        Dim str As String 'Current string
+        Dim coll As Collection
+
+        str = ""
+        coll = New Collection
+        len = strData.Length
+        For i = 1 To len
+            tmpStr = Mid(strData, i, 1)
+            If tmpStr <> "|" Then
+                str = str & tmpStr
+            Else
+                If str.Length > 0 Then
+                    coll.Add(str)
+                    str = ""
+                End If
+            End If
+        Next
+        If str.Length > 0 Then
+            coll.Add(str)
+        End If
+        SplitString = coll
+    End Function
+    Private Sub DoStatus()
+        Dim iRecordCount As Long
+        Dim str As String
+
+        ' Rows.Fixed is 0, so the row count equals the number of templates.
+        iRecordCount = vsfGridTemplate.Rows.Count
+
+        str = CStr(iRecordCount) & " Email templates"
+        gREf.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = str
+    End Sub
+
+
+    Private Sub DoGetTemplates()
+        Dim rstTemp As System.Data.OleDb.OleDbDataReader
+        Dim OleDbCommand1 As System.Data.OleDb.OleDbCommand
+        Dim row As Integer
+        Dim lngEmailTemplateID As Long
+
+        ' Lets pending paint messages run before the query blocks the UI thread.
+        System.Windows.Forms.Application.DoEvents()
+        OleDbCommand1 = New System.Data.OleDb.OleDbCommand("SELECT EmailTemplateID,EmailTemplateName FROM tblEmailTemplate ORDER BY EmailTemplateName")
+        OleDbCommand1.Connection = gCon
+        rstTemp = OleDbCommand1.ExecuteReader
+        row = 0
+        ' mblnLoad is True only while the rows below are being added.
+        mblnLoad = True
+        Do While rstTemp.Read
+            With vsfGridTemplate
+                ' Rows are appended, so this assumes the grid starts empty. The designer sets
+                ' Rows.Count to 0 and Fixed to 0.
+                .Rows.Add()
+                row = .Rows.Count - 1
+                .Item(row, .Cols.Item("EmailTemplateID").Index) = rstTemp.Item("EmailTemplateID")
+                .Item(row, .Cols.Item("EmailTemplateName").Index) = rstTemp.Item("EmailTemplateName")
+            End With
+        Loop
+        rstTemp.Close()
+        OleDbCommand1 = Nothing
+        rstTemp = Nothing
+        mblnLoad = False
+        If vsfGridTemplate.Rows.Count > 0 Then
+            ' Row 0 is the first template by name, and it is shown once loading ends.
+            lngEmailTemplateID = vsfGridTemplate.Item(0, vsfGridTemplate.Cols("EmailTemplateID").Index)
+            DoGetEmailTemplate(lngEmailTemplateID)
+        End If
+    End Sub
+    Public Sub DoEditEmailTemplate(ByVal lngEmailTemplateID As Long)
+        frmEmailTemplateInst = New frmEmailTemplate
+        frmEmailTemplateInst.Text = "Edit Email Template"
+        ' Marks the shared template dialog as editing, not adding. It is set before the dialog
+        ' loads the record.
+        blnNewEmailTemplate = False
+        frmEmailTemplateInst.mlngEmailTemplateID = lngEmailTemplateID
+        frmEmailTemplateInst.DoGetEmailTemplate(lngEmailTemplateID)
+        ' Modal, so this call returns only after the editor closes.
+        frmEmailTemplateInst.ShowDialog()
+    End Sub
+
+    Public Sub DoDeleteEmailTemplate()
+        Dim Datda As New System.Data.OleDb.OleDbDataAdapter
+        Dim myDataset As New DataSet
+        Dim row As Integer
+        Dim ctrl As Integer
+        Dim lngTemplateID As Long
+
+        With vsfGridTemplate
+            row = .RowSel
+            If row < 0 Then Exit Sub
+
+            ctrl = MessageBox.Show("Are you sure to delete selected Email template?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            ' DialogResult.No and MsgBoxResult.No share the value 7, so this comparison matches
+            ' the No button.
+            If ctrl = MsgBoxResult.No Then Exit Sub
+
+            lngTemplateID = .Item(row, vsfGridTemplate.Cols("EmailTemplateID").Index)
+            Datda.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM tblEmailTemplate WHERE EmailTemplateID=?")
+            Datda.DeleteCommand = New System.Data.OleDb.OleDbCommand("DELETE * FROM tblEmailTemplate WHERE EmailTemplateID=?")
+            ' OleDb binds "?" parameters by position, not by name, so each command needs exactly
+            ' one parameter added here.
+            Datda.SelectCommand.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngTemplateID
+            Datda.DeleteCommand.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngTemplateID
+
+            Datda.SelectCommand.Connection = gCon
+            Datda.DeleteCommand.Connection = gCon
+
+            ' Precondition: the ID must still exist in the table. Rows(0) is taken as the matching
+            ' row, and Update then runs DeleteCommand for it.
+            Datda.Fill(myDataset, "tblEmailTemplate")
+            myDataset.Tables("tblEmailTemplate").Rows(0).Delete()
+            Datda.Update(myDataset, "tblEmailTemplate")
+            ' The grid row is removed only after Update returns. If the database call throws, the
+            ' grid keeps the row.
+            vsfGridTemplate.Rows.Remove(row)
+
+            DoLoadControls()
+            Datda = Nothing
+            myDataset = Nothing
+            DoStatus()
+        End With
+    End Sub
+
+    Public Sub DoAddEmailTemplate(ByVal lngEmailTemplateID As Long)
+        Dim OleDbCommand1 As System.Data.OleDb.OleDbCommand
+        Dim rstTemp As System.Data.OleDb.OleDbDataReader
+        Dim row As Integer
+        Dim str As String
+
+        str = "SELECT EmailTemplateID,EmailTemplateName FROM tblEmailTemplate WHERE EmailTemplateID=?"
+        OleDbCommand1 = New System.Data.OleDb.OleDbCommand(str)
+        OleDbCommand1.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngEmailTemplateID
+        OleDbCommand1.Connection = gCon
+        rstTemp = OleDbCommand1.ExecuteReader
+        ' Precondition: the ID was just saved. The result of Read is not checked before the fields
+        ' are read.
+        rstTemp.Read()
+        With vsfGridTemplate
+            ' The new template is appended at the end, not placed in the name order used by
+            ' DoGetTemplates.
+            .Rows.Add()
+            row = .Rows.Count - 1
+            .Item(row, .Cols.Item("EmailTemplateID").Index) = rstTemp.Item("EmailTemplateID")
+            .Item(row, .Cols.Item("EmailTemplateName").Index) = rstTemp.Item("EmailTemplateName")
+        End With
+
+        rstTemp.Close()
+
+        DoLoadControls()
+        OleDbCommand1 = Nothing
+        rstTemp = Nothing
+        DoStatus()
+    End Sub
+    Private Sub DoLoadControls()
+
+        If vsfGrid.Rows.Count > 1 Then
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
+        Else
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
+        End If
+        Dim row As Integer
+        row = vsfGrid.RowSel
+        If row < 0 Then
+            ' This second check always sets all three items, so the final toolbar state follows
+            ' vsfGrid.RowSel alone.
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
+        Else
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
+            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
+        End If
+    End Sub
+
+    Private Sub vsfGridTemplate_AfterRowColChange(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles vsfGridTemplate.AfterRowColChange
+        Dim lngEmailTemplateID As Long
+        With vsfGridTemplate
+            ' A negative row means no selection, so there is no template to load.
+            If e.NewRange.r1 < 0 Then Exit Sub
+
+            lngEmailTemplateID = .Item(e.NewRange.r1, .Cols("EmailTemplateID").Index)
+            DoGetEmailTemplate(lngEmailTemplateID)
+        End With
+    End Sub
+
+    Private Sub vsfGrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles vsfGrid.DoubleClick
+        Dim strMacro As String
+        Dim row As Integer
+        Dim i As Integer
+
+        row = vsfGrid.MouseRow
+        ' Row 0 is the group header, and MouseRow is -1 outside any row.
+        If row < 1 Then Exit Sub
+        strMacro = vsfGrid.Item(row, vsfGrid.Cols("Macro").Index)
+        ' Headers and blank separator rows do not start with "<", so double-clicking them inserts
+        ' nothing.
+        If Mid(strMacro, 1, 1) <> "<" Then Exit Sub
+
+        ' Keeps the text up to and including the first ">". For example, "<DATE+15> = Current date
+        ' plus 15 days" gives position 9, which yields "<DATE+15>".
+        i = InStr(strMacro, ">")
+        strMacro = Mid(strMacro, 1, i)
+
+        ' Replaces any selected text in the body, or inserts at the caret.
+        txtBody.SelectedText = strMacro
+    End Sub
+
+    Private Sub vsfGridTemplate_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles vsfGridTemplate.DoubleClick
+        Dim row As Integer
+        Dim lngTemplateID As Long
+
+        With vsfGridTemplate
+            row = .MouseRow
+            ' MouseRow is -1 when the double-click is not on a row.
+            If row < 0 Then Exit Sub
+
+            lngTemplateID = vsfGridTemplate.Item(row, vsfGridTemplate.Cols("EmailTemplateID").Index)
+            DoEditEmailTemplate(lngTemplateID)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The warning shows only while mblnFisrt is False. Load sets it True around DoGetTemplates and
+    ''' back to False after, and this handler sets it True once shown, so it appears at most once
+    ''' per form instance.
+    ''' </summary>
+    Private Sub txtBody_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBody.TextChanged
+        If mblnFisrt = False Then
+            MessageBox.Show("Any changes in this window can not be saved, these changes only affect current Email. Edit the Email template if you want to do some changes and save them.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            mblnFisrt = True
+        End If
+    End Sub
+
+    Private Sub txtEmailSender_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtEmailSender.Validating
+        Dim strSender As String
+        ' The trimmed text is written back, so a valid sender never keeps surrounding spaces.
+        txtEmailSender.Text = Trim(txtEmailSender.Text)
+        strSender = txtEmailSender.Text
+        ' Blank is allowed and means the default sender is used.
+        If strSender = "" Then Exit Sub
+        If Not IsValidEmail(txtEmailSender.Text) Then
+            MessageBox.Show("Invalid Email.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ' Cancelling keeps focus in the box until the address passes IsValidEmail or is
+            ' cleared.
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub txtAttachment_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtAttachment.Validating
+        txtAttachment.Text = Trim(txtAttachment.Text)
+    End Sub
+
+    Private Sub btnAttachment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAttachment.Click
+        Dim strAttachment As String
+        With OpenFileDialog1
+            .Title = "Add Attachment"
+            .Filter = "All Files(*.*)|*.*"
+            .ShowDialog()
+            strAttachment = .FileName
+        End With
+        ' An empty FileName leaves the current attachment path unchanged.
+        If strAttachment <> "" Then txtAttachment.Text = strAttachment
+    End Sub
+
+    Private Sub cmbRecipient_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbRecipient.SelectedIndexChanged
+        ' This compares against the display text, so it must match the first item in the designer
+        ' exactly.
+        If cmbRecipient.Text = "Current Selected Customers" Then
+            clbRecipient.Enabled = False
+        Else
+            clbRecipient.Enabled = True
+        End If
+    End Sub
+
+    Private Sub frmEmail_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        ' txtBody is not anchored to the bottom, so its height is set here to leave an 8-pixel
+        ' margin inside grbCurrentEmail. With the designer sizes, 259 - 104 - 8 = 147.
+        txtBody.Height = grbCurrentEmail.Height - txtBody.Top - 8
+    End Sub
+
+    Private Sub frmEmail_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        ' Clears the shared reference so the next request creates a new form instead of using a
+        ' disposed one.
+        frmEmailInst = Nothing
+    End Sub
+
+    Private Sub frmEmail_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        ' The Email toolbar is shared by the main window, so it is shown only while this form is
+        ' active.
+        gREf.DotNetBarManager1.Bars("ToolBar_Email").Visible = True
+        DoStatus()
+    End Sub
+
+    Private Sub frmEmail_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
+        gREf.DotNetBarManager1.Bars("ToolBar_Email").Visible = False
+        ' Clears the template count so another window does not show it.
+        gREf.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = ""
+    End Sub
+End Class
