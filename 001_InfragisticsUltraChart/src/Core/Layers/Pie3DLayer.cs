@@ -6,7 +6,6 @@ using System.Collections;
 using Infragistics.UltraChart.Core.Util;
 using Infragistics.UltraChart.Core.Primitives;
 using Infragistics.UltraChart.Core.ColorModel;
-using Infragistics.UltraChart.Core.Renderer;
 using Infragistics.UltraChart.Resources;
 using Infragistics.UltraChart.Shared.Styles;
 using Infragistics.UltraChart.Resources.Appearance;

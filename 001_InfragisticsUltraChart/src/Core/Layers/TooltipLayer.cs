@@ -4,9 +4,7 @@ using System.Data;
 using System.Collections;
 using System.Text;
 using Infragistics.Win;
-using Infragistics.UltraChart.Shared.Provider;
 using Infragistics.UltraChart.Core.Primitives;
-using Infragistics.UltraChart.Core.TextLayout;
 using Infragistics.UltraChart.Core.Util;
 using Infragistics.UltraChart.Data.Series;
 using Infragistics.UltraChart.Resources.Appearance;
@@ -142,7 +140,7 @@ namespace Infragistics.UltraChart.Core.Layers
 		internal static string GetTooltipFormat(ChartType currentChart, Primitive primitiveUnderObservation, WinTooltipAppearance tooltipApp, ChartCore chartCore)
 		{
 			// A hidden tooltip, a null format and an empty format all yield an empty string.
-			if (tooltipApp.Display == TooltipDisplayStyle.NoPopUp || tooltipApp.FormatString == null)
+			if (tooltipApp.Display == TooltipDisplay.Never || tooltipApp.FormatString == null)
 			{
 				return String.Empty;
 			}

@@ -1,7 +1,6 @@
 #region Using directives
 using System;
 
-using Infragistics.Shared;
 using Infragistics.UltraChart.Shared.Styles;
 using Infragistics.UltraChart.Core.Primitives;
 

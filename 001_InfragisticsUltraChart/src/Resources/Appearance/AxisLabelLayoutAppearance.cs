@@ -4,6 +4,7 @@ using System.Windows.Forms;
 using System.Drawing.Design;
 using System.Resources;
 using System.Security.Permissions;
+using System.Web.UI;
 
 using Infragistics.UltraChart.Shared.Styles;
 

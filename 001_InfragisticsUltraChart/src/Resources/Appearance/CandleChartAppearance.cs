@@ -46,7 +46,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
         /// <summary>
         /// Attaches the appearance to its owning chart component through the base class.
         /// </summary>
-        public CandleChartAppearance( Infragistics.UltraChart.Resources.Appearance.IChartComponent component )
+        public CandleChartAppearance( Infragistics.UltraChart.Resources.IChartComponent component )
             : base( component )
         { }
 		#endregion

@@ -2,9 +2,7 @@ using System;
 using System.ComponentModel;
 
 using Infragistics.UltraChart.Shared.Styles;
-using Infragistics.UltraChart.Shared.Serializations;
 using Infragistics.UltraChart.Core.Primitives;
-using Infragistics.UltraChart.Core.Layout;
 
 namespace Infragistics.UltraChart.Resources.Appearance
 {

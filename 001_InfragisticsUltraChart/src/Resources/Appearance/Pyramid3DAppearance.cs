@@ -1,5 +1,4 @@
 using System;
-using Infragistics.UltraChart.Shared.Serializations;
 using Infragistics.UltraChart.Shared.Styles;
 using System.ComponentModel;
 
