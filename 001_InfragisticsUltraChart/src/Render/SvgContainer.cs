@@ -77,7 +77,7 @@ namespace Infragistics.UltraChart.Render
 
 			// A link is made only when an event function name was passed to CreateFile; otherwise
 			// urlString keeps its earlier value.
-			if(eventFunctionName != "" && chartDataEventArgs != null)
+			if(!String.IsNullOrEmpty(eventFunctionName) && chartDataEventArgs != null)
 			{
 				try
 				{
@@ -103,6 +103,9 @@ namespace Infragistics.UltraChart.Render
 			{					
 				try
 				{
+					// The tooltip layer puts the primitive's values (item label, value, row,
+					// column) into the environment the format is filled from, as on screen.
+					new TooltipLayer(chartControl, chartControl.chartCore).FillSceneGraph(new Infragistics.UltraChart.Core.SceneGraph(), primitive);
 					toolTipString = Infragistics.UltraChart.Core.Util.LabelFormatter.replaceKeywords(chartControl.chartCore.Environment,
                         TooltipLayer.GetTooltipFormat(chartControl.ChartType, primitive, this.chartControl.Tooltips, chartControl.chartCore) );
 				}

@@ -8,7 +8,7 @@ namespace Infragistics.UltraChart.Core.Layers
 	/// Base of the 3D chart axes: maps data values to pixels between MapMinimum and
 	/// MapMaximum, linearly or logarithmically, over a scrolled and scaled window of the data.
 	/// </summary>
-	public abstract class Axis3D : Layer
+	public abstract class Axis3D : Layer, IScrollScaleWindow, IMapWindow, IMapLog
 	{
 		protected double dataMin = 0.0;
 		protected double dataMax = 1.0;
@@ -23,6 +23,7 @@ namespace Infragistics.UltraChart.Core.Layers
 		protected Axis3D(IChartComponent component, ChartCore core, AxisNumber axisNumber) : base(component, core)
 		{
 			this.axisNumber = axisNumber;
+			this.CorrectWindowMinMax();
 		}
 
 		public AxisNumber AxisNumber
@@ -56,6 +57,21 @@ namespace Infragistics.UltraChart.Core.Layers
 		public double Exponent_Range
 		{
 			get { return this.Exponent_max - this.Exponent_min; }
+		}
+
+		public double ExponentWindowMin
+		{
+			get { double min = Convert.ToDouble(this.WindowMinimum); return min > 0 ? Math.Log(min, this.logBase) : 1; }
+		}
+
+		public double ExponentWindowMax
+		{
+			get { double max = Convert.ToDouble(this.WindowMaximum); return max > 0 ? Math.Log(max, this.logBase) : 1; }
+		}
+
+		public double ExponentWindowRange
+		{
+			get { return this.ExponentWindowMax - this.ExponentWindowMin; }
 		}
 
 		/// <summary>Pixel the window minimum maps to.</summary>

@@ -155,9 +155,9 @@ namespace Infragistics.UltraChart.Core.Layers
         {
             this.m_Scale = (double)WindowRange / (double)TotalRange;
             // The scroll is the fraction of free travel used. A data range of 0..100 with a window
-            // of 20..40 gives scale 0.2 and scroll 20/80 = 0.25. A full window makes the divisor
-            // zero.
-            this.m_Scroll = ((this.m_WindowMinimum - this.dataMin) / ((1 - this.m_Scale) * (double)TotalRange));
+            // of 20..40 gives scale 0.2 and scroll 20/80 = 0.25. A full window has no travel and
+            // scroll 0.
+            this.m_Scroll = this.m_Scale >= 1.0 ? 0.0 : ((this.m_WindowMinimum - this.dataMin) / ((1 - this.m_Scale) * (double)TotalRange));
 		}
 
         protected override void CorrectWindowMinMax() 

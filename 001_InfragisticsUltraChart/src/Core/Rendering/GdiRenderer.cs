@@ -87,7 +87,7 @@ namespace Infragistics.UltraChart.Core.Rendering
 			}
 		}
 
-		private static Color FillColor(PaintElement pe)
+		internal static Color FillColor(PaintElement pe)
 		{
 			if (pe.ElementType == PaintElementType.None)
 				return Color.Empty;
@@ -147,6 +147,16 @@ namespace Infragistics.UltraChart.Core.Rendering
 
 		public void DrawPrimitive(Graphics g, Primitive p)
 		{
+			if (this.svgContainer != null)
+			{
+				// Exporting to SVG: the primitive is also written as an element, inside its link,
+				// transform and clip sections, with its tooltip.
+				this.svgContainer.SetPrimitiveValues(p);
+				this.svgContainer.OpenSection(g);
+				GraphicsSvg.DrawPrimitive(this.svgContainer, p);
+				this.svgContainer.CloseSection();
+				this.svgContainer.ClosePrimitiveValues();
+			}
 			if (p is Path)
 			{
 				FillAndStroke(g, p, ((Path)p).GraphicsPath);

@@ -261,6 +261,78 @@ namespace Infragistics.Win.UltraWinChart {
 
 		#endregion Painting
 
+		#region Tooltips
+
+		protected override void OnMouseMove(MouseEventArgs e)
+		{
+			base.OnMouseMove(e);
+			if (this.tooltips.Display == TooltipDisplay.MouseMove)
+				this.ShowTooltip(e.Location, this.chartCore.GetChartPrimitiveFromPoint(e.Location));
+		}
+
+		protected override void OnMouseClick(MouseEventArgs e)
+		{
+			base.OnMouseClick(e);
+			if (this.tooltips.Display == TooltipDisplay.MouseClick)
+				this.ShowTooltip(e.Location, this.chartCore.GetChartPrimitiveFromPoint(e.Location));
+		}
+
+		protected override void OnMouseLeave(EventArgs e)
+		{
+			base.OnMouseLeave(e);
+			this.ShowTooltip(Point.Empty, null);
+		}
+
+		/// <summary>
+		/// Shows the tooltip of the data item the primitive draws below and right of the point,
+		/// kept inside the chart: in a window of its own with UseControl, else on the adornment
+		/// layer. Hides it for no primitive, one without tooltip or an empty text.
+		/// </summary>
+		private void ShowTooltip(Point point, Primitive primitive)
+		{
+			this.adornmentLayer.Scene.Clear();
+			if (this.tooltip != null)
+				this.tooltip.Visible = false;
+
+			TooltipLayer layer = new TooltipLayer(this, this.chartCore);
+			SceneGraph scene = new SceneGraph();
+			if (primitive != null && (primitive.Caps & PCaps.Tooltip) != 0)
+				layer.FillSceneGraph(scene, primitive);
+			if (layer.Text.Length > 0)
+			{
+				Size size = layer.OuterBound.Size;
+				Point location = new Point(Math.Min(point.X + 16, this.Width - size.Width), Math.Min(point.Y + 16, this.Height - size.Height));
+				if (this.tooltips.UseControl)
+				{
+					if (this.tooltip == null)
+					{
+						this.tooltip = new TooltipWindow(this.renderCS);
+						this.Parent.Controls.Add(this.tooltip);
+					}
+					this.tooltip.Scene = scene;
+					this.tooltip.Text = layer.Text;
+					this.tooltip.Bounds = new Rectangle(this.Left + location.X, this.Top + location.Y, size.Width, size.Height);
+					this.tooltip.Visible = true;
+					this.tooltip.BringToFront();
+					this.tooltip.Invalidate();
+				}
+				else
+				{
+					foreach (Primitive p in scene)
+					{
+						if (p is Box)
+							((Box)p).rect.Offset(location);
+						else if (p is Text)
+							((Text)p).bounds.Offset(location);
+						this.adornmentLayer.Scene.Add(p);
+					}
+				}
+			}
+			this.Invalidate();
+		}
+
+		#endregion Tooltips
+
 		#region SaveTo
 
 		/// <summary>
@@ -365,6 +437,7 @@ namespace Infragistics.Win.UltraWinChart {
 		internal SceneGraph Scene
 		{
 			get { return this.scene; }
+			set { this.scene = value; }
 		}
 
 		protected override void OnPaint(PaintEventArgs e)
