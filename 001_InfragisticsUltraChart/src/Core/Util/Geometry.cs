@@ -21,11 +21,11 @@ namespace Infragistics.UltraChart.Core.Util
 		}
 
 		/// <summary>
-		/// Whether the point lies inside the rectangle or on its edge.
+		/// Whether the point lies strictly inside the rectangle; a point on its edge is outside.
 		/// </summary>
 		public static bool PointInsideRectangle(Point point, Rectangle rect)
 		{
-			return point.X >= rect.Left && point.X <= rect.Right && point.Y >= rect.Top && point.Y <= rect.Bottom;
+			return point.X > rect.Left && point.X < rect.Right && point.Y > rect.Top && point.Y < rect.Bottom;
 		}
 	}
 }

@@ -284,16 +284,13 @@ namespace Infragistics.Win.UltraWinChart {
 		}
 
 		/// <summary>
-		/// Shows the tooltip of the data item the primitive draws below and right of the point,
-		/// kept inside the chart: in a window of its own with UseControl, else on the adornment
-		/// layer. Hides it for no primitive, one without tooltip or an empty text.
+		/// Shows the tooltip of the data item the primitive draws next to the point, in a window
+		/// of its own with UseControl, else on the adornment layer. Hides it for no primitive,
+		/// one without tooltip or an empty text.
 		/// </summary>
 		private void ShowTooltip(Point point, Primitive primitive)
 		{
 			this.adornmentLayer.Scene.Clear();
-			if (this.tooltip != null)
-				this.tooltip.Visible = false;
-
 			TooltipLayer layer = new TooltipLayer(this, this.chartCore);
 			SceneGraph scene = new SceneGraph();
 			if (primitive != null && (primitive.Caps & PCaps.Tooltip) != 0)
@@ -301,7 +298,9 @@ namespace Infragistics.Win.UltraWinChart {
 			if (layer.Text.Length > 0)
 			{
 				Size size = layer.OuterBound.Size;
-				Point location = new Point(Math.Min(point.X + 16, this.Width - size.Width), Math.Min(point.Y + 16, this.Height - size.Height));
+				// Above the point where it does not fit below, so it never lies under the pointer.
+				Point location = new Point(Math.Min(point.X + 16, this.Width - size.Width),
+					point.Y + 16 + size.Height <= this.Height ? point.Y + 16 : point.Y - size.Height - 4);
 				if (this.tooltips.UseControl)
 				{
 					if (this.tooltip == null)
@@ -312,7 +311,6 @@ namespace Infragistics.Win.UltraWinChart {
 					this.tooltip.Scene = scene;
 					this.tooltip.Text = layer.Text;
 					this.tooltip.Bounds = new Rectangle(this.Left + location.X, this.Top + location.Y, size.Width, size.Height);
-					this.tooltip.Visible = true;
 					this.tooltip.BringToFront();
 					this.tooltip.Invalidate();
 				}
@@ -328,6 +326,8 @@ namespace Infragistics.Win.UltraWinChart {
 					}
 				}
 			}
+			if (this.tooltip != null)
+				this.tooltip.Visible = layer.Text.Length > 0 && this.tooltips.UseControl;
 			this.Invalidate();
 		}
 
