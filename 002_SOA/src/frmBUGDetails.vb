@@ -31,12 +31,12 @@ Public Class frmBUGDetails
         Dim objNewRow As Object
         Dim dtsBug As DataSet
 
-        dadBug = New OleDbDataAdapter("SELECT * FROM tblBug", g_conSOA)
+        dadBug = New OleDbDataAdapter("SELECT * FROM tblBug", cnSOA)
 
         dtsBug = New DataSet
 
         dadBug.InsertCommand = New OleDbCommand("INSERT INTO tblBug " & _
-            "(SoftwareID,BugExistVersion,BugPriority,BugImportance,BugFixedVersion,BugReporter,BugDescription) VALUES(?,?,?,?,?,?,?)", g_conSOA)
+            "(SoftwareID,BugExistVersion,BugPriority,BugImportance,BugFixedVersion,BugReporter,BugDescription) VALUES(?,?,?,?,?,?,?)", cnSOA)
 
         ' The ? placeholders are bound by position, not by name, so the parameters must stay in
         ' the same order as the column list.
@@ -55,7 +55,7 @@ Public Class frmBUGDetails
         objNewRow = dtsBug.Tables("tblBug").NewRow()
 
         'Enter the data
-        objNewRow("SoftwareID") = g_lngSoftwareID
+        objNewRow("SoftwareID") = g_lngCurrentSoftware
         objNewRow("BugExistVersion") = Trim(cmbBugExistVersion.Text)
         objNewRow("BugPriority") = nudBugPriority.Value
         objNewRow("BugImportance") = mudBugImportance.Value
@@ -83,7 +83,7 @@ Public Class frmBUGDetails
         mlngBugID = objNewRow("NewID")
 
         'Reflush treeView and listview
-        g_frmSoftwareVersions.DoAddBug(mlngBugID)
+        g_frmBUG.DoAddBug(mlngBugID)
 
         objNewRow = Nothing
         dadBug = Nothing
@@ -108,11 +108,11 @@ Public Class frmBUGDetails
         dtsBug = New DataSet
 
         'create the command objects
-        dadBug.SelectCommand = New OleDbCommand("SELECT * FROM tblBug WHERE BugID=" & mlngBugID, g_conSOA)
+        dadBug.SelectCommand = New OleDbCommand("SELECT * FROM tblBug WHERE BugID=" & mlngBugID, cnSOA)
 
         ' Only the ? values come from the row; BugID is a Long written straight into the text.
         dadBug.UpdateCommand = New OleDbCommand("UPDATE tblBug SET BugExistVersion=?,BugPriority=?,BugImportance=?,BugFixedVersion=?,BugReporter=?,BugDescription=? " & _
-                                    "WHERE BugID=" & mlngBugID, g_conSOA)
+                                    "WHERE BugID=" & mlngBugID, cnSOA)
         dadBug.UpdateCommand.Parameters.Add("@BugExistVersion", OleDbType.VarChar, 25, "BugExistVersion")
         dadBug.UpdateCommand.Parameters.Add("@BugPriority", OleDbType.TinyInt, 1, "BugPriority")
         dadBug.UpdateCommand.Parameters.Add("@BugImportance", OleDbType.TinyInt, 1, "BugImportance")
@@ -135,7 +135,7 @@ Public Class frmBUGDetails
         dadBug.Update(dtsBug, "tblBug")
 
         'Reflush listview
-        g_frmSoftwareVersions.DoUpdateBug(mlngBugID)
+        g_frmBUG.DoUpdateBug(mlngBugID)
 
         objRow = Nothing
         dadBug = Nothing
@@ -181,7 +181,7 @@ Public Class frmBUGDetails
         'call to populate the bug comboboxes
         DoPopulateBugCombos()
 
-        cmdBug = New OleDbCommand("SELECT * FROM tblBug WHERE BugID=" & lngBugID, g_conSOA)
+        cmdBug = New OleDbCommand("SELECT * FROM tblBug WHERE BugID=" & lngBugID, cnSOA)
 
         drBug = cmdBug.ExecuteReader()
 
@@ -215,7 +215,7 @@ Public Class frmBUGDetails
         Dim cmdVersion As OleDbCommand
         Dim drVersion As OleDbDataReader
 
-        cmdVersion = New OleDbCommand("SELECT * FROM tblVersion WHERE SoftwareID=" & g_lngSoftwareID & " ORDER BY Version", g_conSOA)
+        cmdVersion = New OleDbCommand("SELECT * FROM tblVersion WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY Version", cnSOA)
 
         drVersion = cmdVersion.ExecuteReader()
 
@@ -246,7 +246,7 @@ Public Class frmBUGDetails
 
         'initialize the nicepanel
         ' Initialize NicePanel with NicePanelStyles
-        InitializeNicePanelAppearance(NicePanel1)
+        SetupNicePanel(NicePanel1)
 
         'call to populate the bug combos
         DoPopulateBugCombos()

@@ -21,7 +21,7 @@ Public Class frmCustomerDetails
         Dim rowInsert As Object, dblSoftwareID As Long
 
         cmdInsert = New OleDb.OleDbDataAdapter("SELECT * FROM tblCustomer", _
-            glbConTicketSystem)
+            cnSOA)
         ' OLE DB binds "?" markers by position, so the Parameters.Add calls below must stay in the
         ' same order as this column list.
         cmdInsert.InsertCommand = New OleDb.OleDbCommand( _
@@ -34,7 +34,7 @@ Public Class frmCustomerDetails
             "CustomerPurchaseDate,CustomerLicenseQuantity,CustomerPurchaseMemo," & _
             "CustomerSoftwareUniqueID,CustomerSoftwareLicenseKey," & _
             "CustomerSoftwarePrice) " & _
-            "VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", glbConTicketSystem)
+            "VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", cnSOA)
         cmdInsert.InsertCommand.Parameters.Add( _
             "@CustomerName", OleDb.OleDbType.VarChar, 50, "CustomerName")
         cmdInsert.InsertCommand.Parameters.Add( _
@@ -137,8 +137,8 @@ Public Class frmCustomerDetails
 
         ' The order list is only told about customers of the software it currently shows. Updates
         ' always notify it.
-        If dblSoftwareID = glbdblSoftwareID Then
-            fncUtility.frmOrderList.DoAddCustomer(mlngCustomerID)
+        If dblSoftwareID = g_lngCurrentSoftware Then
+            g_frmCustomer.DoAddCustomer(mlngCustomerID)
         End If
 
         cmdInsert = Nothing
@@ -153,7 +153,7 @@ Public Class frmCustomerDetails
         cmdUpdate = New OleDb.OleDbDataAdapter
         cmdUpdate.SelectCommand = New OleDb.OleDbCommand( _
             "SELECT * FROM tblCustomer WHERE CustomerID=" & mlngCustomerID, _
-            glbConTicketSystem)
+            cnSOA)
         ' The update parameters are positional too and must follow the SET list. The row key is
         ' written into the command text, not bound.
         cmdUpdate.UpdateCommand = New OleDb.OleDbCommand( _
@@ -165,7 +165,7 @@ Public Class frmCustomerDetails
             "CustomerPurchaseStatus=?,CustomerPurchaseMethord=?," & _
             "CustomerPurchaseDate=?,CustomerLicenseQuantity=?,CustomerPurchaseMemo=?," & _
             "CustomerSoftwareUniqueID=?,CustomerSoftwareLicenseKey=?,CustomerSoftwarePrice=? " & _
-            "WHERE CustomerID=" & mlngCustomerID, glbConTicketSystem)
+            "WHERE CustomerID=" & mlngCustomerID, cnSOA)
         cmdUpdate.UpdateCommand.Parameters.Add( _
             "@CustomerName", OleDb.OleDbType.VarChar, 50, "CustomerName")
         cmdUpdate.UpdateCommand.Parameters.Add( _
@@ -248,7 +248,7 @@ Public Class frmCustomerDetails
 
         cmdUpdate.Update(recUpdate, "tblCustomer")
 
-        fncUtility.frmOrderList.DoUpdateCustomer(mlngCustomerID)
+        g_frmCustomer.DoUpdateCustomer(mlngCustomerID)
 
         cmdUpdate = Nothing
         recUpdate = Nothing
@@ -256,7 +256,7 @@ Public Class frmCustomerDetails
 
     Public Sub DoGetCustomer(ByVal lngCustomerID As Long)
         Dim cmdTemp As New OleDb.OleDbCommand("SELECT * FROM tblCustomer" & _
-            " WHERE CustomerID=" & lngCustomerID, glbConTicketSystem)
+            " WHERE CustomerID=" & lngCustomerID, cnSOA)
         Dim recTemp As OleDb.OleDbDataReader = cmdTemp.ExecuteReader
 
         ' The result of Read is not checked. Every column read below must hold a value for the
@@ -298,7 +298,7 @@ Public Class frmCustomerDetails
 #Region " Form Event Procedures "
 
     Private Sub frmCustomerDetails_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        fncUtility.subGetFormResources(Me.NicePanel1)
+        SetupNicePanel(Me.NicePanel1)
 
         ' glbCustomerDetail True means a new customer is being added. Only then are today's date
         ' and a fresh customer ID filled in.
@@ -311,7 +311,7 @@ Public Class frmCustomerDetails
 
     Private Sub frmCustomerDetails_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Closed
         ' The shared reference is cleared so that the next request builds a new dialog.
-        fncUtility.frmCustomerDetails = Nothing
+        g_frmCustomerDetails = Nothing
     End Sub
 
     Private Sub txtTotalPrice_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtTotalPrice.Validating
@@ -356,7 +356,7 @@ Public Class frmCustomerDetails
             Exit Sub
         End If
 
-        If Not fncEmailValidated(txtCustomerEmail.Text) Then
+        If Not IsValidEmail(txtCustomerEmail.Text) Then
             MessageBox.Show("Invalid Email.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             eventArgs.Cancel = True
         End If
@@ -423,7 +423,7 @@ Public Class frmCustomerDetails
 
     Private Sub subGetSoftware()
         Dim cmdTemp As New OleDb.OleDbCommand("SELECT SoftwareID,SoftwareName " & _
-            "FROM tblSoftware", glbConTicketSystem)
+            "FROM tblSoftware", cnSOA)
         Dim recTemp As OleDb.OleDbDataReader = cmdTemp.ExecuteReader
         Dim i As Integer, j As Integer
 
@@ -436,7 +436,7 @@ Public Class frmCustomerDetails
             cmbCustomerSoftware.Items.Add(recTemp("SoftwareName"))
             j = j + 1
             ' i remains -1 when no row matches the current software, so nothing gets selected.
-            If recTemp("SoftwareID") = glbdblSoftwareID Then i = j
+            If recTemp("SoftwareID") = g_lngCurrentSoftware Then i = j
         End While
 
         recTemp.Close()
@@ -487,7 +487,7 @@ Public Class frmCustomerDetails
         Dim strDate As String = Format(Today, "yyyyMMdd")
         Dim cmdTemp As New OleDb.OleDbCommand("SELECT CustomerSOAID FROM tblCustomer " & _
             "WHERE CustomerSOAID LIKE '" & strDate & "%' ORDER BY CustomerSOAID", _
-            glbConTicketSystem)
+            cnSOA)
         Dim i As Integer
         Dim recTemp As OleDb.OleDbDataReader = cmdTemp.ExecuteReader
 

@@ -76,7 +76,7 @@ Public Class frmCustomerFind
     '--------------------------------------------------------------------------------------------------
     Private Sub frmCustomerFind_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         'Code needed for proper initialization for MDI Forms
-        frmSOMain.rForm = Nothing
+        rForm = Nothing
     End Sub
 
     Private Sub btnFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindNext.Click
@@ -88,7 +88,7 @@ Public Class frmCustomerFind
     ' Purpose:     Code needed to adhere to Microsoft User Interface Guidelines
     '--------------------------------------------------------------------------------------------------
     Private Sub frmCustomerFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        gConfigureForm(NicePanel1)
+        SetupNicePanel(NicePanel1)
     End Sub
 
     '----------------------------------------------------------------------------------------------------
@@ -147,9 +147,9 @@ Public Class frmCustomerFind
         End If
 
 
-        ' Only gSoftwareID is concatenated into the SQL. All typed text goes through parameters.
+        ' Only g_lngCurrentSoftware is concatenated into the SQL. All typed text goes through parameters.
         strSQL = "SELECT CustomerID FROM tblCustomer WHERE SoftwareID=" & _
-            CStr(gSoftwareID) & strSQL
+            CStr(g_lngCurrentSoftware) & strSQL
         ' The key joins the SQL with every parameter value, separated by a null character, so
         ' "ab"+"c" and "a"+"bc" give different keys. Pressing Find Next with unchanged fields
         ' keeps stepping through the same matches, and any change runs the query again.
@@ -163,7 +163,7 @@ Public Class frmCustomerFind
 
             'Search and find all occurrances and save them in a collection
             m_oFoundIDColl = New Collection
-            oCmd = New OleDbCommand(strSQL, gCnn)
+            oCmd = New OleDbCommand(strSQL, cnSOA)
             For Each strValue As String In oValues
                 ' OleDb parameters bind by position, not by name, so they must be added in the
                 ' same order as the "?" marks were appended to strSQL.
@@ -186,16 +186,16 @@ Public Class frmCustomerFind
             ' match is Item(1).
             lGridCustomerID = CLng(m_oFoundIDColl.Item(m_lFoundColl_Index))
             m_lFoundGrid_Index = m_lFoundGrid_Index + 1
-            If m_lFoundGrid_Index < frmCustomers.vsfGrid.Rows.Count Then
+            If m_lFoundGrid_Index < g_frmCustomer.vsfGrid.Rows.Count Then
                 'Get the row number of the next occurance from the flex grid
-                iIndex = frmCustomers.vsfGrid.FindRow(CStr(lGridCustomerID), m_lFoundGrid_Index, _
-                        frmCustomers.vsfGrid.Cols("CustomerID").Index, False, False, False)
+                iIndex = g_frmCustomer.vsfGrid.FindRow(CStr(lGridCustomerID), m_lFoundGrid_Index, _
+                        g_frmCustomer.vsfGrid.Cols("CustomerID").Index, False, False, False)
 
                 ' Only a row above 0 and within the grid is selected. Other results leave the
                 ' current selection as it is.
-                If ((iIndex > 0) And (iIndex < frmCustomers.vsfGrid.Rows.Count)) Then
+                If ((iIndex > 0) And (iIndex < g_frmCustomer.vsfGrid.Rows.Count)) Then
                     'Select the Customer record in the List flexgrid
-                    frmCustomers.vsfGrid.Select(iIndex, 0)
+                    g_frmCustomer.vsfGrid.Select(iIndex, 0)
                 End If
             Else
                 MessageBox.Show("Search finished.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

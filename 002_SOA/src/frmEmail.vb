@@ -15,7 +15,7 @@ Public Class frmEmail
 #End Region
 
     Private Sub frmEmail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        SetStyle(NicePanel1)
+        SetupNicePanel(NicePanel1)
         DoInitGrid()
 
         ' Keeps txtBody_TextChanged quiet while the first template is loaded into the view.
@@ -116,7 +116,7 @@ Public Class frmEmail
         iRecordCount = vsfGridTemplate.Rows.Count
 
         str = CStr(iRecordCount) & " Email templates"
-        gREf.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = str
+        g_frmMain.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = str
     End Sub
 
 
@@ -129,7 +129,7 @@ Public Class frmEmail
         ' Lets pending paint messages run before the query blocks the UI thread.
         System.Windows.Forms.Application.DoEvents()
         OleDbCommand1 = New System.Data.OleDb.OleDbCommand("SELECT EmailTemplateID,EmailTemplateName FROM tblEmailTemplate ORDER BY EmailTemplateName")
-        OleDbCommand1.Connection = gCon
+        OleDbCommand1.Connection = cnSOA
         rstTemp = OleDbCommand1.ExecuteReader
         row = 0
         ' mblnLoad is True only while the rows below are being added.
@@ -159,7 +159,7 @@ Public Class frmEmail
         frmEmailTemplateInst.Text = "Edit Email Template"
         ' Marks the shared template dialog as editing, not adding. It is set before the dialog
         ' loads the record.
-        blnNewEmailTemplate = False
+        gblnIsAddEmailTemplateMode = False
         frmEmailTemplateInst.mlngEmailTemplateID = lngEmailTemplateID
         frmEmailTemplateInst.DoGetEmailTemplate(lngEmailTemplateID)
         ' Modal, so this call returns only after the editor closes.
@@ -190,8 +190,8 @@ Public Class frmEmail
             Datda.SelectCommand.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngTemplateID
             Datda.DeleteCommand.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngTemplateID
 
-            Datda.SelectCommand.Connection = gCon
-            Datda.DeleteCommand.Connection = gCon
+            Datda.SelectCommand.Connection = cnSOA
+            Datda.DeleteCommand.Connection = cnSOA
 
             ' Precondition: the ID must still exist in the table. Rows(0) is taken as the matching
             ' row, and Update then runs DeleteCommand for it.
@@ -218,7 +218,7 @@ Public Class frmEmail
         str = "SELECT EmailTemplateID,EmailTemplateName FROM tblEmailTemplate WHERE EmailTemplateID=?"
         OleDbCommand1 = New System.Data.OleDb.OleDbCommand(str)
         OleDbCommand1.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngEmailTemplateID
-        OleDbCommand1.Connection = gCon
+        OleDbCommand1.Connection = cnSOA
         rstTemp = OleDbCommand1.ExecuteReader
         ' Precondition: the ID was just saved. The result of Read is not checked before the fields
         ' are read.
@@ -242,26 +242,26 @@ Public Class frmEmail
     Private Sub DoLoadControls()
 
         If vsfGrid.Rows.Count > 1 Then
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
         Else
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
         End If
         Dim row As Integer
         row = vsfGrid.RowSel
         If row < 0 Then
             ' This second check always sets all three items, so the final toolbar state follows
             ' vsfGrid.RowSel alone.
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
         Else
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
-            gREf.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
+            g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
         End If
     End Sub
 
@@ -374,19 +374,152 @@ Public Class frmEmail
     Private Sub frmEmail_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         ' Clears the shared reference so the next request creates a new form instead of using a
         ' disposed one.
-        frmEmailInst = Nothing
+        g_frmEmail = Nothing
     End Sub
 
     Private Sub frmEmail_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' The Email toolbar is shared by the main window, so it is shown only while this form is
         ' active.
-        gREf.DotNetBarManager1.Bars("ToolBar_Email").Visible = True
+        g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Visible = True
         DoStatus()
     End Sub
 
     Private Sub frmEmail_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
-        gREf.DotNetBarManager1.Bars("ToolBar_Email").Visible = False
+        g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Visible = False
         ' Clears the template count so another window does not show it.
-        gREf.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = ""
+        g_frmMain.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = ""
     End Sub
+
+    ''' <summary>
+    ''' Shows the template's subject, attachment and body. Showing is no edit, so txtBody_TextChanged
+    ''' stays quiet.
+    ''' </summary>
+    Public Sub DoGetEmailTemplate(ByVal lngEmailTemplateID As Long)
+        Dim OleDbCommand1 As System.Data.OleDb.OleDbCommand
+        Dim rstTemp As System.Data.OleDb.OleDbDataReader
+        Dim blnFirst As Boolean
+
+        OleDbCommand1 = New System.Data.OleDb.OleDbCommand("SELECT * FROM tblEmailTemplate WHERE EmailTemplateID=?", cnSOA)
+        OleDbCommand1.Parameters.Add("@EmailTemplateID", System.Data.OleDb.OleDbType.Integer).Value = lngEmailTemplateID
+        rstTemp = OleDbCommand1.ExecuteReader
+        rstTemp.Read()
+        blnFirst = mblnFisrt
+        mblnFisrt = True
+        txtSubject.Text = rstTemp.Item("EmailTemplateSubject")
+        txtAttachment.Text = rstTemp.Item("EmailTemplateAttachment")
+        txtBody.Text = rstTemp.Item("EmailTemplateBody")
+        mblnFisrt = blnFirst
+        rstTemp.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Sends the shown Email through frmSendMail to the recipients chosen in cmbRecipient, each with
+    ''' the macros replaced by that customer's, product's and author's values.
+    ''' </summary>
+    Public Sub DoSendEmail()
+        Dim Datda As New System.Data.OleDb.OleDbDataAdapter
+        Dim myDataset As New DataSet
+        Dim prmValue As System.Data.OleDb.OleDbParameter
+        Dim strSQL As String
+        Dim strSender As String
+        Dim row As Integer
+        Dim rowCustomer As DataRow
+        Dim rowSoftware As DataRow
+
+        ' A blank sender means the default sender of the settings.
+        strSender = Trim(txtEmailSender.Text)
+        If strSender = "" Then strSender = My.Settings.DefaultSender
+        If Not IsValidEmail(strSender) Then
+            MessageBox.Show("Invalid Email. Enter the sender, or set the default sender in Settings.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            txtEmailSender.Focus()
+            Exit Sub
+        End If
+
+        ' Each Fill below appends the customers of one ID or of one status group to tblCustomer.
+        myDataset.Tables.Add("tblCustomer")
+        Select Case cmbRecipient.SelectedIndex
+            Case 0
+                ' The rows selected in the customer list.
+                Datda.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM tblCustomer WHERE CustomerID=?", cnSOA)
+                prmValue = Datda.SelectCommand.Parameters.Add("@CustomerID", System.Data.OleDb.OleDbType.Integer)
+                If Not g_frmCustomer Is Nothing Then
+                    With g_frmCustomer.vsfGrid
+                        For row = Math.Max(Math.Min(.Row, .RowSel), .Rows.Fixed) To Math.Max(.Row, .RowSel)
+                            prmValue.Value = .Item(row, .Cols("CustomerID").Index)
+                            Datda.Fill(myDataset, "tblCustomer")
+                        Next
+                    End With
+                End If
+            Case 1, 2
+                ' Newsletter subscribers of the checked groups, of the current product or of all.
+                strSQL = "SELECT * FROM tblCustomer WHERE CustomerSendNewsletter<>0 AND CustomerPurchaseStatus=?"
+                If cmbRecipient.SelectedIndex = 1 Then strSQL = strSQL & " AND SoftwareID=?"
+                If chkUseOrderDateFilter.Checked = True Then
+                    If cmbBeforeAfter.Text = "After" Then strSQL = strSQL & " AND CustomerPurchaseDate>=?" Else strSQL = strSQL & " AND CustomerPurchaseDate<?"
+                End If
+                Datda.SelectCommand = New System.Data.OleDb.OleDbCommand(strSQL, cnSOA)
+                prmValue = Datda.SelectCommand.Parameters.Add("@CustomerPurchaseStatus", System.Data.OleDb.OleDbType.VarChar)
+                If cmbRecipient.SelectedIndex = 1 Then Datda.SelectCommand.Parameters.Add("@SoftwareID", System.Data.OleDb.OleDbType.BigInt).Value = g_lngCurrentSoftware
+                ' "After" starts with the day after the chosen date; "Before" ends before it.
+                If chkUseOrderDateFilter.Checked = True Then Datda.SelectCommand.Parameters.Add("@CustomerPurchaseDate", System.Data.OleDb.OleDbType.DBDate).Value = IIf(cmbBeforeAfter.Text = "After", dtpOrderDate.Value.Date.AddDays(1), dtpOrderDate.Value.Date)
+                For row = 0 To clbRecipient.CheckedItems.Count - 1
+                    prmValue.Value = clbRecipient.CheckedItems(row)
+                    Datda.Fill(myDataset, "tblCustomer")
+                Next
+            Case Else
+                MessageBox.Show("Please choose the recipients.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                cmbRecipient.Focus()
+                Exit Sub
+        End Select
+        If myDataset.Tables("tblCustomer").Rows.Count = 0 Then
+            MessageBox.Show("No customer matches the recipients.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+
+        Datda.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM tblSoftware", cnSOA)
+        Datda.Fill(myDataset, "tblSoftware")
+
+        g_frmSendMail = New frmSendMail
+        g_frmSendMail.mstrSender = strSender
+        g_frmSendMail.mstrAttachment = Trim(txtAttachment.Text)
+        For Each rowCustomer In myDataset.Tables("tblCustomer").Rows
+            rowSoftware = myDataset.Tables("tblSoftware").Select("SoftwareID=" & rowCustomer("SoftwareID"))(0)
+            g_frmSendMail.mcolMessages.Add(New String() {rowCustomer("CustomerEmail") & "", rowCustomer("CustomerName") & "", _
+                DoReplaceMacros(txtSubject.Text, rowCustomer, rowSoftware), DoReplaceMacros(txtBody.Text, rowCustomer, rowSoftware)})
+        Next
+        g_frmSendMail.ShowDialog()
+
+        Datda = Nothing
+        myDataset = Nothing
+    End Sub
+
+    Private Function DoReplaceMacros(ByVal str As String, ByVal rowCustomer As DataRow, ByVal rowSoftware As DataRow) As String
+        Dim strCustomerMacros() As String = {"<RNAME>", "CustomerName", "<REMAIL>", "CustomerEmail", "<RCUSTOMERID>", "CustomerSOAID", _
+            "<RCOMPANY>", "CustomerCompany", "<RADDRESS>", "CustomerAddress", "<RCITY>", "CustomerCity", "<RZIP>", "CustomerZip", _
+            "<RSTATE>", "CustomerProvince", "<RCOUNTRY>", "CustomerCountry", "<RORDERID>", "CustomerOrderID", _
+            "<RLICENSES>", "CustomerLicenseQuantity", "<RHARDWAREID>", "CustomerSoftwareUniqueID", "<RREGISTRATIONKEY>", "CustomerSoftwareLicenseKey"}
+        Dim strSoftwareMacros() As String = {"<SName>", "SoftwareName", "<SHORTDESCRIPTION>", "SoftwareDescription", _
+            "<DETAILDESCRIPTION>", "SoftwareMemo", "<VERSION>", "SoftwareVersion", "<PLATFORMS>", "SoftwarePlatforms", _
+            "<DOWNLOADLINKS>", "SoftwareDownloadLink", "<HOMEPAGE>", "SoftwareHomepage", "<REGISTRATIONDES>", "SoftwareRegistrationDescription", _
+            "<EVARESTRICTION>", "SoftwareEvaluationRestrictions", "<SCREENSHOTLINK>", "SoftwareScreenshotURL"}
+        Dim i As Integer
+
+        For i = 0 To UBound(strCustomerMacros) Step 2
+            str = str.Replace(strCustomerMacros(i), rowCustomer(strCustomerMacros(i + 1)) & "")
+        Next
+        str = str.Replace("<RPRICE>", Format(rowCustomer("CustomerSoftwarePrice"), "########0.00"))
+        For i = 0 To UBound(strSoftwareMacros) Step 2
+            str = str.Replace(strSoftwareMacros(i), rowSoftware(strSoftwareMacros(i + 1)) & "")
+        Next
+        With My.Settings
+            str = str.Replace("<ANAME>", .AuthorName).Replace("<ACOMPANY>", .AuthorCompany).Replace("<COMPANYHOMEPAGE>", .AuthorHomepage)
+            str = str.Replace("<AEMAIL>", .AuthorEmail).Replace("<AADDRESS>", .AuthorAddress).Replace("<ACITY>", .AuthorCity)
+            str = str.Replace("<AZIP>", .AuthorZip).Replace("<ASTATE>", .AuthorState).Replace("<ACOUNTRY>", .AuthorCountry)
+            str = str.Replace("<APHONE>", .AuthorPhone).Replace("<AFAX>", .AuthorFax)
+        End With
+        str = str.Replace("<DATE>", Today.ToShortDateString)
+        str = str.Replace("<DATE+15>", Today.AddDays(15).ToShortDateString)
+        str = str.Replace("<DATE+30>", Today.AddDays(30).ToShortDateString)
+        Return str
+    End Function
 End Class

@@ -12,7 +12,7 @@ Partial Class frmGenerateVersionHistory
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub frmGenerateVersionHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call InitNicePanel1_For_GenerateVersionHistory(NicePanel1)
+        Call SetupNicePanel(NicePanel1)
 
         ' The HTML box starts unchecked, so the first view is the text form.
         txtVersionHistory.Text = GenerateTextVersionHistory()
@@ -100,7 +100,7 @@ Partial Class frmGenerateVersionHistory
         Dim intVersionCount As Long
         Dim intBugCount As Long
 
-        Dim strOutput As String = "Version History of " & Software_GetSoftwareNameByID(SoftwareID)
+        Dim strOutput As String = "Version History of " & Software_GetSoftwareNameByID(g_lngCurrentSoftware)
         Dim isNeedBugList As Boolean
 
         ' 生成 DatSet
@@ -108,12 +108,12 @@ Partial Class frmGenerateVersionHistory
         dtsInCountry.Tables.Add("tblVersion")
         ' Versions are listed newest first, following the database's descending sort of the
         ' Version column.
-        datrVersion = New OleDb.OleDbDataAdapter("SELECT * FROM tblVersion WHERE SoftwareID=" & SoftwareID & " ORDER BY Version DESC", gstrDBConn)
+        datrVersion = New OleDb.OleDbDataAdapter("SELECT * FROM tblVersion WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY Version DESC", cnSOA)
         datrVersion.Fill(dtsInCountry, "tblVersion")
         dtsInCountry.Tables.Add("tblBug")
         ' The bug table is scanned in full for every version, so within one version the bugs
         ' appear in BugExistVersion order.
-        datrBug = New OleDb.OleDbDataAdapter("SELECT * FROM tblBug WHERE SoftwareID=" & SoftwareID & " ORDER BY BugExistVersion", gstrDBConn)
+        datrBug = New OleDb.OleDbDataAdapter("SELECT * FROM tblBug WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY BugExistVersion", cnSOA)
         datrBug.Fill(dtsInCountry, "tblBug")
 
         intVersionCount = dtsInCountry.Tables("tblVersion").Rows.Count
@@ -174,7 +174,7 @@ Partial Class frmGenerateVersionHistory
         Dim intVersionCount As Long
         Dim intBugCount As Long
 
-        Dim strSoftwareName As String = Software_GetSoftwareNameByID(SoftwareID)
+        Dim strSoftwareName As String = Software_GetSoftwareNameByID(g_lngCurrentSoftware)
         ' Starts as Nothing; VB's & operator treats Nothing as an empty string, so the appends
         ' below build the document from the start.
         Dim strOutputGeneral As String
@@ -192,10 +192,10 @@ Partial Class frmGenerateVersionHistory
         ' 生成 DatSet
         dtsInCountry = New DataSet
         dtsInCountry.Tables.Add("tblVersion")
-        datrVersion = New OleDb.OleDbDataAdapter("SELECT * FROM tblVersion WHERE SoftwareID=" & SoftwareID & " ORDER BY Version DESC", gstrDBConn)
+        datrVersion = New OleDb.OleDbDataAdapter("SELECT * FROM tblVersion WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY Version DESC", cnSOA)
         datrVersion.Fill(dtsInCountry, "tblVersion")
         dtsInCountry.Tables.Add("tblBug")
-        datrBug = New OleDb.OleDbDataAdapter("SELECT * FROM tblBug WHERE SoftwareID=" & SoftwareID & " ORDER BY BugExistVersion", gstrDBConn)
+        datrBug = New OleDb.OleDbDataAdapter("SELECT * FROM tblBug WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY BugExistVersion", cnSOA)
         datrBug.Fill(dtsInCountry, "tblBug")
 
         intVersionCount = dtsInCountry.Tables("tblVersion").Rows.Count

@@ -40,64 +40,64 @@ Public Class frmMain
 
             Case "mnuGenerateLicense"
                 'Testing for license generator
-                If frmOptions.txtLicenseGenerator.Text = "" Then
+                If g_frmSoftware.txtLicenseGenerator.Text = "" Then
                     MessageBox.Show("There is not a license generator, you must first select the license generator file.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    frmOptions.txtLicenseGenerator.Focus()
+                    g_frmSoftware.txtLicenseGenerator.Focus()
                     Exit Sub
                 End If
 
                 ' Only a missing file is reported to the user. Any other exception from Shell is
                 ' not caught here.
                 Try
-                    liShellReturn = Shell(frmOptions.txtLicenseGenerator.Text, AppWinStyle.NormalFocus)
+                    liShellReturn = Shell(g_frmSoftware.txtLicenseGenerator.Text, AppWinStyle.NormalFocus)
                 Catch ex As FileNotFoundException
                     MessageBox.Show("The license generator can not run.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End Try
 
             Case "mnuUsersNew"
-                frmCustomer.DoAddCustomer2()
+                g_frmCustomer.DoAddCustomer2()
 
             Case "mnuUsersDelete"
-                frmCustomer.DoDeleteCustomer()
+                g_frmCustomer.DoDeleteCustomer()
 
             Case "mnuUsersEdit"
                 'Edit the selected customer
-                If frmCustomer.vsfGrid.RowSel <= 0 Then Exit Select
-                llngCustomerID = frmCustomer.vsfGrid.Item(frmCustomer.vsfGrid.RowSel, frmCustomer.vsfGrid.Cols("CustomerID").Index)
-                frmCustomer.DoEditUser(llngCustomerID)
+                If g_frmCustomer.vsfGrid.RowSel <= 0 Then Exit Select
+                llngCustomerID = g_frmCustomer.vsfGrid.Item(g_frmCustomer.vsfGrid.RowSel, g_frmCustomer.vsfGrid.Cols("CustomerID").Index)
+                g_frmCustomer.DoEditUser(llngCustomerID)
 
             Case "mnuUsersSearch"
                 'Find
-                If frmCustomerFind Is Nothing Then
-                    frmCustomerFind = New frmCustomerFind
-                    frmCustomerFind.Owner = frmCustomer
-                    frmCustomerFind.Show()
+                If rForm Is Nothing Then
+                    rForm = New frmCustomerFind
+                    rForm.Owner = g_frmCustomer
+                    rForm.Show()
                 End If
 
-                frmCustomer.Activate()
+                g_frmCustomer.Activate()
 
             Case "mnuUsersEmail"
-                frmCustomer.DoSendEmail()
+                g_frmCustomer.DoSendEmail()
 
             Case "mnuBugsNew"
                 'Add new Bug
-                frmBUGDetails = New frmBUGDetails
-                frmBUGDetails.Text = "New Bug"
+                g_frmBUGDetails = New frmBUGDetails
+                g_frmBUGDetails.Text = "New Bug"
                 ' The add-mode flag and the zero ID are set before ShowDialog, so they are already
                 ' in place when the dialog loads.
-                gblnIsAddBugMode = True
-                frmBUGDetails.mlngBugID = 0
-                frmBUGDetails.ShowDialog()
+                g_blnAddMode = True
+                g_frmBUGDetails.mlngBugID = 0
+                g_frmBUGDetails.ShowDialog()
 
             Case "mnuBugsDelete"
-                frmBug.DoDeleteBug()
+                g_frmBUG.DoDeleteBug()
 
             Case "mnuBugsEdit"
                 'Edit bug
-                If frmBug.vsfGrid.RowSel <= 0 Then Exit Select
-                llngBugID = frmBug.vsfGrid.Item(frmBug.vsfGrid.RowSel, frmBug.vsfGrid.Cols("BugID").Index)
-                frmBug.DoEditBug(llngBugID)
+                If g_frmBUG.vsfGrid.RowSel <= 0 Then Exit Select
+                llngBugID = g_frmBUG.vsfGrid.Item(g_frmBUG.vsfGrid.RowSel, g_frmBUG.vsfGrid.Cols("BugID").Index)
+                g_frmBUG.DoEditBug(llngBugID)
 
             Case "mnuVersionNew"
                 'Add new version
@@ -105,42 +105,42 @@ Public Class frmMain
                 frmVERDetails.Text = "New version"
                 ' The add-mode flag and the zero ID are set before ShowDialog, so they are already
                 ' in place when the dialog loads.
-                gblnIsAddVersionMode = True
+                blnAddMode = True
                 frmVERDetails.mlngVersionID = 0
                 frmVERDetails.ShowDialog()
 
             Case "mnuVersionDelete"
-                frmVersion.DoDeleteVersion()
+                g_frmVersion.DoDeleteVersion()
 
             Case "mnuVersionEdit"
                 'Edit version
-                frmVersion.DoEditVersion()
+                g_frmVersion.DoEditVersion()
 
             Case "mnuGenerateVersionHistory"
-                frmGenerateVersionHistory = New frmGenerateVersionHistory
-                frmGenerateVersionHistory.ShowDialog()
+                frmGenerateVersionHistory_Main = New frmGenerateVersionHistory
+                frmGenerateVersionHistory_Main.ShowDialog()
 
             Case "mnuEmailNewTemplate"
                 'Add new email template
-                frmEmailTemplate = New frmEmailTemplate
-                frmEmailTemplate.Text = "New Template"
+                frmEmailTemplateInst = New frmEmailTemplate
+                frmEmailTemplateInst.Text = "New Template"
                 ' The add-mode flag and the zero ID are set before ShowDialog, so they are already
                 ' in place when the dialog loads.
                 gblnIsAddEmailTemplateMode = True
-                frmEmailTemplate.mlngEmailTemplateID = 0
-                frmEmailTemplate.ShowDialog()
+                frmEmailTemplateInst.mlngEmailTemplateID = 0
+                frmEmailTemplateInst.ShowDialog()
 
             Case "mnuEmailEditTemplate"
                 'Edit Email Template
-                If frmEmailTemplateList.vsfGridTemplate.RowSel < 0 Then Exit Select
-                llngEmailTemplateID = frmEmailTemplateList.vsfGridTemplate.Item(frmEmailTemplateList.vsfGridTemplate.RowSel, frmEmailTemplateList.vsfGridTemplate.Cols("EmailTemplateID").Index)
-                frmEmailTemplateList.DoEditEmailTemplate(llngEmailTemplateID)
+                If g_frmEmail.vsfGridTemplate.RowSel < 0 Then Exit Select
+                llngEmailTemplateID = g_frmEmail.vsfGridTemplate.Item(g_frmEmail.vsfGridTemplate.RowSel, g_frmEmail.vsfGridTemplate.Cols("EmailTemplateID").Index)
+                g_frmEmail.DoEditEmailTemplate(llngEmailTemplateID)
 
             Case "mnuEmailDeleteTemplate"
-                frmEmailTemplateList.DoDeleteEmailTemplate()
+                g_frmEmail.DoDeleteEmailTemplate()
 
             Case "mnuEmailSend"
-                frmEmailTemplateList.DoSendEmail()
+                g_frmEmail.DoSendEmail()
 
             Case "mnuStatTable"
                 pr_Stat()
@@ -149,11 +149,11 @@ Public Class frmMain
                 pr_Chart()
 
             Case "mnuStatRefresh"
-                frmStat.DoStatRefresh()
+                g_frmStat.DoStatRefresh()
 
             Case "mnuSetting"
-                frmSetting = New frmSetting
-                frmSetting.ShowDialog()
+                g_frmSetting = New frmSetting
+                g_frmSetting.ShowDialog()
 
             Case "mnuHelpContent"
                 pr_Help()
@@ -163,8 +163,8 @@ Public Class frmMain
 
             Case "mnuAbout"
                 'About
-                frmAbout = New frmAbout
-                frmAbout.ShowDialog()
+                g_frmAbout = New frmAbout
+                g_frmAbout.ShowDialog()
                 Application.DoEvents()
 
             Case "mnuHelpWebsite"
@@ -174,8 +174,8 @@ Public Class frmMain
                 Process.Start("http://www.bralatec.com")
 
             Case "mnuHelpRegistration"
-                frmRegistration = New frmRegistration
-                frmRegistration.ShowDialog()
+                g_frmRegistration = New frmRegistration
+                g_frmRegistration.ShowDialog()
 
             Case "mnuHelpPurchase"
                 Process.Start("http://www.bralatec.com/purchase.htm")
@@ -193,11 +193,11 @@ Public Class frmMain
         'Create child form if the bar is docking window
         If Item.Name = "dwSoftwareList" Then
             dwItem = CType(Item, DevComponents.DotNetBar.DockContainerItem)
-            frmSoftwareList = New frmSoftwareList
+            goFrmExplorer = New frmSoftwareList
             ' A Form must be non-top-level before it can be set as another control's child.
             ' Without this, assigning it to the dock container fails.
-            frmSoftwareList.TopLevel = False
-            dwItem.Control = frmSoftwareList
+            goFrmExplorer.TopLevel = False
+            dwItem.Control = goFrmExplorer
 
             dwItem.Control.Show()
         End If
@@ -210,9 +210,9 @@ Public Class frmMain
         Dim lsEncDBPath As String
 
         'Close the database
-        conMain.Close()
+        cnSOA.Close()
 
-        conMain = Nothing
+        cnSOA = Nothing
 
         Application.DoEvents()
 
@@ -288,21 +288,21 @@ Public Class frmMain
 
         If StatItem.Checked = True Then
             If Item.SelectedItem.Text = "Current Software" Then
-                frmStat.DoStat(gstrProductName)
+                g_frmStat.DoStat(g_lngCurrentSoftware)
             End If
 
             If Item.SelectedItem.Text = "All Software" Then
-                frmStat.DoStatAll()
+                g_frmStat.DoStatAll()
             End If
         Else
             ChartItem = CType(DotNetBarManager1.GetItem("cmbStatYear"), DevComponents.DotNetBar.ComboBoxItem)
 
             If Item.SelectedItem.Text = "Current Software" Then
-                frmStat.DoChart(gstrProductName, CType(ChartItem.SelectedItem, String))
+                g_frmStat.DoChart(g_lngCurrentSoftware, CType(ChartItem.SelectedItem, String))
             End If
 
             If Item.SelectedItem.Text = "All Software" Then
-                frmStat.DoChartAll(CType(ChartItem.SelectedItem, String))
+                g_frmStat.DoChartAll(CType(ChartItem.SelectedItem, String))
             End If
         End If
 
@@ -392,11 +392,11 @@ Public Class frmMain
         YearItem.Enabled = False
 
         If Item.SelectedItem.Text = "Current Software" Then
-            frmStat.DoStat(gstrProductName)
+            g_frmStat.DoStat(g_lngCurrentSoftware)
         End If
 
         If Item.SelectedItem.Text = "All Software" Then
-            frmStat.DoStatAll()
+            g_frmStat.DoStatAll()
         End If
 
     End Sub
@@ -421,17 +421,17 @@ Public Class frmMain
         YearItem.Enabled = True
 
         If Item.SelectedItem.Text = "Current Software" Then
-            frmStat.DoChart(gstrProductName, CType(YearItem.SelectedItem, String))
+            g_frmStat.DoChart(g_lngCurrentSoftware, CType(YearItem.SelectedItem, String))
         End If
 
         If Item.SelectedItem.Text = "All Software" Then
-            frmStat.DoChartAll(CType(YearItem.SelectedItem, String))
+            g_frmStat.DoChartAll(CType(YearItem.SelectedItem, String))
         End If
 
     End Sub
 
     Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        gshwInterruptedFlag = gshwPreviousTime
+        gshwInterruptedFlag = g_lngSoftwareLimitCount
 
         If Not (gshwInterruptedFlag = 2 Or _
                 gshwInterruptedFlag = 5 Or _
@@ -454,8 +454,8 @@ Public Class frmMain
 
         MessageBox.Show("SOA expired, register SOA at http://www.bralatec.com to continue use it.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-        frmRegistration = New frmRegistration
-        frmRegistration.ShowDialog()
+        g_frmRegistration = New frmRegistration
+        g_frmRegistration.ShowDialog()
 
         Application.Exit()
     End Sub
@@ -505,7 +505,7 @@ Public Class frmMain
 
         ' This keeps the current connection string, not a file name, so the old database can be
         ' reopened if the chosen file fails to open.
-        lsDBFile = conMain.ConnectionString
+        lsDBFile = cnSOA.ConnectionString
 
         bResult = MessageBox.Show("All opened windows will be closed, continue?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
@@ -516,7 +516,7 @@ Public Class frmMain
         End If
 
         ' If flushing fails, nothing is switched and the current database stays open.
-        If tbFlushAllTable() = False Then
+        If gb_CheckInputData() = False Then
             Exit Sub
         End If
 
@@ -535,26 +535,26 @@ Public Class frmMain
             Exit Sub
         End If
 
-        conMain.Close()
-        conMain = Nothing
-        conMain = New OleDb.OleDbConnection
+        cnSOA.Close()
+        cnSOA = Nothing
+        cnSOA = New OleDb.OleDbConnection
         ' Jet OLEDB opens the chosen .dbs file with the database password. The old connection is
         ' closed and released above before this one is opened.
-        conMain.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & lsBackUpFile & _
+        cnSOA.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & lsBackUpFile & _
                                     ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
         Try
-            conMain.Open()
+            cnSOA.Open()
         Catch ex As Exception
             MessageBox.Show("Can not open database file: " & lsBackUpFile & " .", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Error)
             'change to previous database
-            conMain.ConnectionString = lsDBFile
-            conMain.Open()
+            cnSOA.ConnectionString = lsDBFile
+            cnSOA.Open()
             Exit Sub
         End Try
 
         'successful to open backup database
         'refresh all forms
-        frmSoftwareList.DoRefreshSoftwareList()
+        goFrmExplorer.DoRefreshSoftwareList()
 
     End Sub
 

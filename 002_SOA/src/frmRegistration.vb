@@ -34,9 +34,9 @@ Public Class frmRegistration
     End Sub
 
     Private Sub frmRegistration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        SOAApplication.setBackgroundImage(NicePanel1)
+        SetupNicePanel(NicePanel1)
         ' Read-only so the buyer copies this ID exactly into their order.
-        Me.txtUserID.Text = SOAApplication.getHardwareSerial
+        Me.txtUserID.Text = getHardwareSerial
     End Sub
 
     Private Sub btnPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPurchase.Click

@@ -14,7 +14,7 @@ Public Class frmShowColumns
     ''' </summary>
     Private Sub Form_CLosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         'removes reference
-        Common.Globals.ShowColumnsForm = Nothing
+        ShowColumnsForm = Nothing
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -30,7 +30,7 @@ Public Class frmShowColumns
 
     Private Sub frmShowColumns_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'initialize the NicePanel Size, color, style, etc
-        Common.Globals.SetupNicePanel(Me.NicePanel1)
+        SetupNicePanel(Me.NicePanel1)
         'populate the CheckedBoxList with columns in Ihe grid
         Me.PopulateColumnList()
     End Sub
@@ -40,9 +40,9 @@ Public Class frmShowColumns
         Dim v As Integer = 1
 
         ' Column 0 is never listed here, and UpdateColumns never changes it.
-        For v = 1 To Common.Globals.MainForm.vsfGrid.Cols.Count - 1
-            stName = Common.Globals.MainForm.vsfGrid.Cols(v).Name
-            bVisible = Common.Globals.MainForm.vsfGrid.Cols(v).Visible
+        For v = 1 To g_frmCustomer.vsfGrid.Cols.Count - 1
+            stName = g_frmCustomer.vsfGrid.Cols(v).Name
+            bVisible = g_frmCustomer.vsfGrid.Cols(v).Visible
             ' Each Case must equal the grid column's Name exactly. A column whose name has no Case
             ' adds no item, which shifts the item-to-column pairing that UpdateColumns relies on.
             Select Case stName
@@ -99,9 +99,9 @@ Public Class frmShowColumns
         ' List item i - 1 stands for grid column i, so every grid column from 1 on must have been
         ' added as an item, in grid order. If the list has fewer items than that, GetItemChecked
         ' throws ArgumentOutOfRangeException.
-        For i = 1 To Common.Globals.MainForm.vsfGrid.Cols.Count - 1
+        For i = 1 To g_frmCustomer.vsfGrid.Cols.Count - 1
             bVisible = clbColumns.GetItemChecked(i - 1)
-            Common.Globals.MainForm.vsfGrid.Cols(i).Visible = bVisible
+            g_frmCustomer.vsfGrid.Cols(i).Visible = bVisible
         Next
     End Sub
 End Class

@@ -4,7 +4,7 @@ Partial Public Class frmSoftware
     Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' Edit form for the tblSoftware row chosen by SelectedSoftwareID. It loads that row when the
+	''' Edit form for the tblSoftware row chosen by g_lngCurrentSoftware. It loads that row when the
 	''' form opens and writes it back each time the form is deactivated or closed.
 	''' </summary>
 	Public Sub New()
@@ -18,7 +18,7 @@ Partial Public Class frmSoftware
 	Private Sub frmSoftware_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Dim panel As PureComponents.NicePanel.NicePanel
 		panel = NicePanel1
-		SetTransparent(panel)
+		SetupNicePanel(panel)
 		NicePanel1 = panel
 		' The data must be loaded before the menu state is set, because the menu depends on the
 		' stored licence path.
@@ -101,7 +101,7 @@ Partial Public Class frmSoftware
 		' Closing saves once more, and the global reference is cleared so the form is not reused
 		' after it closes.
 		Call UpdateData()
-		goFrmSoftware = Nothing
+		g_frmSoftware = Nothing
 	End Sub
 
 	Private Sub txtSoftwareName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSoftwareName.TextChanged
@@ -115,7 +115,7 @@ Partial Public Class frmSoftware
 		' Every switch away from this form saves the row and hides the software toolbar. Activated
 		' shows the toolbar again.
 		Call UpdateData()
-		goFrmAppMainForm.DotNetBarManager1.Bars("ToolBar_Software").Visible = False
+		g_frmMain.DotNetBarManager1.Bars("ToolBar_Software").Visible = False
 	End Sub
 
 	Private Sub txtDownloadSize_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDownloadSize.Validating
@@ -160,14 +160,14 @@ Partial Public Class frmSoftware
 	End Sub
 
 	Private Sub frmSoftware_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-		goFrmAppMainForm.DotNetBarManager1.Bars("ToolBar_Software").Visible = True
+		g_frmMain.DotNetBarManager1.Bars("ToolBar_Software").Visible = True
 	End Sub
 
 	Private Sub txtSoftwareSupportEmail_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSoftwareSupportEmail.Validating
 		txtSoftwareSupportEmail.Text = Trim(txtSoftwareSupportEmail.Text)
 		' The email is optional. Blank passes, and only non-blank text is checked.
 		If txtSoftwareSupportEmail.Text = "" Then Exit Sub
-		If Not ValidEmailAddress(txtSoftwareSupportEmail.Text) Then
+		If Not IsValidEmail(txtSoftwareSupportEmail.Text) Then
 			MessageBox.Show("Invalid Email.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 			e.Cancel = True
 		End If
@@ -183,8 +183,8 @@ Partial Public Class frmSoftware
 		Dim dsTMP As DataSet = New DataSet
 		Dim dr As OleDbDataAdapter = New OleDbDataAdapter
 		Dim row As Object
-		dr.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", goConnection)
-		dr.SelectCommand.Parameters.AddWithValue("@SoftwareID", SelectedSoftwareID)
+		dr.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", cnSOA)
+		dr.SelectCommand.Parameters.AddWithValue("@SoftwareID", g_lngCurrentSoftware)
 		dr.Fill(dsTMP, "tblSoftware")
 		row = dsTMP.Tables("tblSoftware").Rows(0)
 
@@ -216,12 +216,12 @@ Partial Public Class frmSoftware
 		Dim dsTMP As DataSet = New DataSet
 		Dim dr As OleDbDataAdapter = New OleDbDataAdapter
 		Dim row As Object
-		dr.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", goConnection)
-		dr.SelectCommand.Parameters.AddWithValue("@SoftwareID", SelectedSoftwareID)
+		dr.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", cnSOA)
+		dr.SelectCommand.Parameters.AddWithValue("@SoftwareID", g_lngCurrentSoftware)
 		' OleDb binds the question marks by position and ignores parameter names, so the
 		' Parameters.Add calls below must stay in the same order as the placeholders in this
 		' statement.
-		dr.UpdateCommand = New OleDbCommand("UPDATE tblSoftware SET SoftwareName=?,SoftwareVersion=?,SoftwareType=?,SoftwarePlatforms=?,LicenseGenerator=?,SoftwareHomepage=?,SoftwareDownloadLink=?,SoftwareDescription=?,SoftwareMemo=?,SoftwareEvaluationRestrictions=?,SoftwarePadURL=?,SoftwareScreenshotURL=?,SoftwareSupportEmail=?,SoftwareReleaseDate=?,SoftwareDownloadSize=?,SoftwareExpirationDate=?,SoftwarePrice=?,SoftwareRegistrationDescription=? WHERE SoftwareID=?", goConnection)
+		dr.UpdateCommand = New OleDbCommand("UPDATE tblSoftware SET SoftwareName=?,SoftwareVersion=?,SoftwareType=?,SoftwarePlatforms=?,LicenseGenerator=?,SoftwareHomepage=?,SoftwareDownloadLink=?,SoftwareDescription=?,SoftwareMemo=?,SoftwareEvaluationRestrictions=?,SoftwarePadURL=?,SoftwareScreenshotURL=?,SoftwareSupportEmail=?,SoftwareReleaseDate=?,SoftwareDownloadSize=?,SoftwareExpirationDate=?,SoftwarePrice=?,SoftwareRegistrationDescription=? WHERE SoftwareID=?", cnSOA)
 		dr.UpdateCommand.Parameters.Add("@SoftwareName", OleDbType.VarChar, 100, "SoftwareName")
 		dr.UpdateCommand.Parameters.Add("@SoftwareVersion", OleDbType.VarChar, 20, "SoftwareVersion")
 		dr.UpdateCommand.Parameters.Add("@SoftwareType", OleDbType.VarChar, 50, "SoftwareType")
@@ -244,7 +244,7 @@ Partial Public Class frmSoftware
 		' comes after every SET placeholder.
 		dr.UpdateCommand.Parameters.Add("@SoftwareID", OleDbType.BigInt, 8, "SoftwareID")
 		dr.Fill(dsTMP, "tblSoftware")
-		' The form needs an existing row for SelectedSoftwareID. If the query returns nothing,
+		' The form needs an existing row for g_lngCurrentSoftware. If the query returns nothing,
 		' Rows(0) throws.
 		row = dsTMP.Tables("tblSoftware").Rows(0)
 
@@ -277,7 +277,7 @@ Partial Public Class frmSoftware
 		row("SoftwareRegistrationDescription") = txtRegistrationDescription.Text
 		' The row is written back only if Update finds it modified. SoftwareID is set to the same
 		' key that selected it, so the UPDATE still targets that row.
-		row("SoftwareID") = SelectedSoftwareID
+		row("SoftwareID") = g_lngCurrentSoftware
 		dr.Update(dsTMP, "tblSoftware")
 
 		row = Nothing
@@ -299,13 +299,18 @@ Partial Public Class frmSoftware
 		Return True
 	End Function
 
+	' Close checks only the box that has the focus (Mono's Close would check every box, even untouched blank ones).
+	Public Overrides Function ValidateChildren() As Boolean
+		Return ValidateInput()
+	End Function
+
 	Private Sub GetLicenseGeneratorPath()
 		' Only an empty path disables the menu item. The file is not checked to see whether it
 		' exists.
 		If txtLicenseGenerator.Text = "" Then
-			goFrmAppMainForm.DotNetBarManager1.Bars("ToolBar_Software").Items("mnuGenerateLicense").Enabled = False
+			g_frmMain.DotNetBarManager1.Bars("ToolBar_Software").Items("mnuGenerateLicense").Enabled = False
 		Else
-			goFrmAppMainForm.DotNetBarManager1.Bars("ToolBar_Software").Items("mnuGenerateLicense").Enabled = True
+			g_frmMain.DotNetBarManager1.Bars("ToolBar_Software").Items("mnuGenerateLicense").Enabled = True
 		End If
 	End Sub
 

@@ -8,12 +8,12 @@ Public Class frmVersionDetails
 
     Private Sub AddVersion()
 
-        Dim adoVersion As New OleDbDataAdapter("SELECT * FROM tblVersion", glbAccessConnection)
+        Dim adoVersion As New OleDbDataAdapter("SELECT * FROM tblVersion", cnSOA)
         Dim objVersion As Object
         Dim sdsVersion As New DataSet
 
         'Create Insert Command
-        adoVersion.InsertCommand = New OleDbCommand("INSERT INTO tblVersion (SoftwareID,Version,VersionReleaseDate,VersionDescription) " & "VALUES(?,?,?,?)", glbAccessConnection)
+        adoVersion.InsertCommand = New OleDbCommand("INSERT INTO tblVersion (SoftwareID,Version,VersionReleaseDate,VersionDescription) " & "VALUES(?,?,?,?)", cnSOA)
         ' OleDb binds the ? placeholders by position, not by name, so these parameters must stay
         ' in the same order as the INSERT column list.
         adoVersion.InsertCommand.Parameters.Add("@SoftawreID", OleDbType.BigInt, 8, "SoftwareID")
@@ -25,7 +25,7 @@ Public Class frmVersionDetails
         adoVersion.Fill(sdsVersion, "tblVersion")
 
         objVersion = sdsVersion.Tables("tblVersion").NewRow
-        objVersion("SoftwareID") = mlngSoftwareID
+        objVersion("SoftwareID") = g_lngCurrentSoftware
         objVersion("Version") = Trim(txtVersion.Text)
         objVersion("VersionReleaseDate") = dtpReleaseDate.Value
         objVersion("VersionDescription") = txtVersionDescription.Text
@@ -45,7 +45,7 @@ Public Class frmVersionDetails
         objVersion = sdsVersion.Tables("tblVersion").Rows(0)
         mlngVersionID = objVersion("NewID")
 
-        gclsMenu.DoAddVersion(mlngVersionID)
+        g_frmVersion.DoAddVersion(mlngVersionID)
 
         'Clean up
         objVersion = Nothing
@@ -62,11 +62,11 @@ Public Class frmVersionDetails
         Dim sdsVersion As DataSet = New DataSet()
 
         'Create Select and Update Command. 
-        adoVersion.SelectCommand = New OleDbCommand("SELECT * FROM tblVersion WHERE VersionID=" & mlngVersionID, glbAccessConnection)
+        adoVersion.SelectCommand = New OleDbCommand("SELECT * FROM tblVersion WHERE VersionID=" & mlngVersionID, cnSOA)
 
         ' VersionID is joined into the text, so only the three SET values are positional
         ' parameters, in this order.
-        adoVersion.UpdateCommand = New OleDbCommand("UPDATE tblVersion SET Version=?,VersionReleaseDate=?,VersionDescription=? WHERE VersionID=" & mlngVersionID, glbAccessConnection)
+        adoVersion.UpdateCommand = New OleDbCommand("UPDATE tblVersion SET Version=?,VersionReleaseDate=?,VersionDescription=? WHERE VersionID=" & mlngVersionID, cnSOA)
 
         adoVersion.UpdateCommand.Parameters.Add("@Version", OleDbType.VarChar, 25, "Version")
         adoVersion.UpdateCommand.Parameters.Add("@VersionReleaseDate", OleDbType.DBDate, 8, "VersionReleaseDate")
@@ -83,7 +83,7 @@ Public Class frmVersionDetails
         'Update record in table
         adoVersion.Update(sdsVersion, "tblVersion")
 
-        gclsMenu.DoUpdateVersion(mlngVersionID)
+        g_frmVersion.DoUpdateVersion(mlngVersionID)
 
         'Clean up
         adoVersion = Nothing
@@ -109,8 +109,8 @@ Public Class frmVersionDetails
         Dim cmdCommand As OleDbCommand
         Dim drVersion As OleDbDataReader
 
-        cmdCommand = New OleDbCommand("SELECT * FROM tblVersion WHERE VersionID=" & lngVersionID, glbAccessConnection)
-        ' ExecuteReader needs glbAccessConnection to be open already, unlike Fill, which opens a
+        cmdCommand = New OleDbCommand("SELECT * FROM tblVersion WHERE VersionID=" & lngVersionID, cnSOA)
+        ' ExecuteReader needs cnSOA to be open already, unlike Fill, which opens a
         ' closed connection itself.
         drVersion = cmdCommand.ExecuteReader
         drVersion.Read()
@@ -128,7 +128,7 @@ Public Class frmVersionDetails
 
     Private Sub frmVersionDetails_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
-        SetFontMenuSupport(NicePanel1)
+        SetupNicePanel(NicePanel1)
 
     End Sub
 
@@ -151,7 +151,7 @@ Public Class frmVersionDetails
     End Sub
 
     Private Sub frmVersionDetails_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Closed
-        gfrmVersionDetails = Nothing
+        frmVERDetails = Nothing
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click

@@ -138,7 +138,7 @@ Namespace DevComponents.DotNetBar
             If mBuilt Then Return
             mBuilt = True
             Dim doc As New XmlDocument
-            doc.Load(Path.Combine(Application.StartupPath, DefinitionName))
+            doc.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, DefinitionName))
             For Each node As XmlElement In doc.DocumentElement.SelectNodes("bar")
                 Dim b As New Bar(Me, node)
                 mBars.Add(b)

@@ -8,60 +8,68 @@ Imports System.Text.RegularExpressions
 
 Namespace Global.aa
 Module ag
-    Public re As OleDbConnection
-    Public rf As frmMain
-    Public rg As frmSoftware
-    Public rh As frmCustomer
-    Public ri As frmBUG
-    Public rj As frmBUGDetails
-    Public rk As frmVersion
-    Public rl As frmVersionDetails
-    Public rm As frmCustomerDetails
-    Public rn As frmSoftwareList
-    Public ro As frmShowColumns
-    Public rp As frmGenerateVersionHistory
-    Public rq As frmEmail
-    Public rr As frmEmailTemplate
-    Public rs As frmSetting
-    Public rt As frmAbout
-    Public ru As frmSendMail
-    Public rv As frmStat
-    Public rw As frmSplash
-    Public rx As frmCustomerFind
-    Public ry As frmRegistration
-    Public rz As Long
-    Public sa As Boolean
-    Public sb As Boolean
-    Public sc As Boolean
-    Public sd As Boolean
+    Public cnSOA As OleDbConnection
+    Public g_frmMain As frmMain
+    Public g_frmSoftware As frmSoftware
+    Public g_frmCustomer As frmCustomer
+    Public g_frmBUG As frmBUG
+    Public g_frmBUGDetails As frmBUGDetails
+    Public g_frmVersion As frmVersion
+    Public frmVERDetails As frmVersionDetails
+    Public g_frmCustomerDetails As frmCustomerDetails
+    Public goFrmExplorer As frmSoftwareList
+    Public ShowColumnsForm As frmShowColumns
+    Public frmGenerateVersionHistory_Main As frmGenerateVersionHistory
+    Public g_frmEmail As frmEmail
+    Public frmEmailTemplateInst As frmEmailTemplate
+    Public g_frmSetting As frmSetting
+    Public g_frmAbout As frmAbout
+    Public g_frmSendMail As frmSendMail
+    Public g_frmStat As frmStat
+    Public g_frmSplash As frmSplash
+    Public rForm As frmCustomerFind
+    Public g_frmRegistration As frmRegistration
+    Public g_lngCurrentSoftware As Long
+    Public g_blnAddMode As Boolean
+    Public blnAddMode As Boolean
+    Public glbCustomerDetail As Boolean
+    Public gblnIsAddEmailTemplateMode As Boolean
     ''' <summary>
-    ''' Registered name from a valid license. Empty means unlicensed, which makes tv run the trial
+    ''' Registered name from a valid license. Empty means unlicensed, which makes Main run the trial
     ''' checks.
     ''' </summary>
-    Public se As String
+    Public gstrPWD As String
     ''' <summary>
     ''' Licensed number of users. ReadLicense sets it to 2 and raises it only for a valid license.
     ''' </summary>
-    Public sf As Integer
-    Public sg As Integer
-    Public Const sh As String = "www.bralatec.com"
+    Public g_lngSoftwareLimitCount As Integer
+    Public gshwInterruptedFlag As Integer
+    Public Const gstrDBPassword As String = "www.bralatec.com"
 
     ''' <summary>
     ''' Matches by process name, so any other process with the same executable name also counts as a
     ''' running copy.
     ''' </summary>
-    Public Function si() As Integer
+    Public Function PrevInstance() As Integer
         'return 1 if another instance is already running
         If Process.GetProcessesByName(Process.GetCurrentProcess().ProcessName).Length > 1 Then
             Return 1
         End If
+        ' Mono names the other copies after the runtime, not the program, so their command lines are read.
+        For Each proc As Process In Process.GetProcesses()
+            If proc.Id <> Process.GetCurrentProcess().Id And File.Exists("/proc/" & proc.Id & "/cmdline") Then
+                For Each arg As String In File.ReadAllText("/proc/" & proc.Id & "/cmdline").Split(ChrW(0))
+                    If LCase(Path.GetFileName(arg)) = LCase(Process.GetCurrentProcess().ProcessName & ".exe") Then Return 1
+                Next
+            End If
+        Next
         Return 0
     End Function
 
     <STAThread()> _
-    Public Sub tv()
+    Public Sub Main()
 
-        If si() = 1 Then
+        If PrevInstance() = 1 Then
             MessageBox.Show("Software and Order Administration already running.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Application.Exit()
             Exit Sub
@@ -96,17 +104,17 @@ Module ag
             Exit Sub
         End If
 
-        re = New OleDbConnection
-        ' The database password is taken from the constant sh.
-        re.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & dbPath & ";Jet OLEDB:Database Password=" & sh
+        cnSOA = New OleDbConnection
+        ' The database password is taken from the constant gstrDBPassword.
+        cnSOA.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & dbPath & ";Jet OLEDB:Database Password=" & gstrDBPassword
         Try
-            re.Open()
+            cnSOA.Open()
         Catch ex As Exception
             ' On a failed open, the backup file is copied over the database and the open is tried
             ' once more.
             If File.Exists(backupPath) = True Then
                 File.Copy(backupPath, dbPath, True)
-                re.Open()
+                cnSOA.Open()
             Else
                 MessageBox.Show("SOA.dbs is not correct, Software and Order Administration can not run.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Application.Exit()
@@ -114,24 +122,24 @@ Module ag
             End If
         End Try
 
-        se = ""
-        sf = 0
-        rw = New frmSplash
+        gstrPWD = ""
+        g_lngSoftwareLimitCount = 0
+        g_frmSplash = New frmSplash
         Application.DoEvents()
-        rw.ShowDialog()
+        g_frmSplash.ShowDialog()
         Application.DoEvents()
         ReadLicense()
 
-        rf = New frmMain
-        rf.WindowState = FormWindowState.Normal
+        g_frmMain = New frmMain
+        g_frmMain.WindowState = FormWindowState.Normal
         ' Trial checks run only when ReadLicense did not set a registered name.
-        If se = "" Then
+        If gstrPWD = "" Then
             ' CheckTrialInfo must run before WriteTrialInfo, because WriteTrialInfo reads the
-            ' Timer1 state that the check sets. Both need rf to exist already.
+            ' Timer1 state that the check sets. Both need g_frmMain to exist already.
             CheckTrialInfo()
             WriteTrialInfo()
         End If
-        Application.Run(rf)
+        Application.Run(g_frmMain)
         Application.DoEvents()
 
     End Sub
@@ -140,14 +148,14 @@ Module ag
     ''' Returns the name for the given ID. Read() is not checked, so reading the item throws when no
     ''' row matches.
     ''' </summary>
-    Public Function si(ByVal softwareID As Long) As String
+    Public Function Software_GetSoftwareNameByID(ByVal softwareID As Long) As String
         'return software name of given software ID
 
         Dim cmd As OleDbCommand
         Dim reader As OleDbDataReader
         Dim softwareName As String
 
-        cmd = New OleDbCommand("SELECT SoftwareName FROM tblSoftware WHERE SoftwareID=" & softwareID, re)
+        cmd = New OleDbCommand("SELECT SoftwareName FROM tblSoftware WHERE SoftwareID=" & softwareID, cnSOA)
         reader = cmd.ExecuteReader
         reader.Read()
         softwareName = CType(reader.Item("SoftwareName"), String)
@@ -157,7 +165,7 @@ Module ag
 
     End Function
 
-    Public Function si(ByVal address As String, Optional ByVal subject As String = "", Optional ByVal body As String = "") As Boolean
+    Public Function SendMessage(ByVal address As String, Optional ByVal subject As String = "", Optional ByVal body As String = "") As Boolean
         Dim success As Boolean = True
 
         Dim url As String
@@ -183,7 +191,7 @@ Module ag
     ''' <summary>
     ''' Only letters, digits, '-', '_', '@' and '.' are allowed; an empty string fails the pattern.
     ''' </summary>
-    Public Function si(ByVal email As String) As Boolean
+    Public Function IsValidEmail(ByVal email As String) As Boolean
         'Return True if email is correct
         'Return False if email is not correct
 
@@ -231,14 +239,14 @@ Module ag
     ''' Applies column widths saved in tblColumnWidth for this form's Name to the grid's columns of
     ''' the same name.
     ''' </summary>
-    Public Sub si(ByVal frm As Form, ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid)
+    Public Sub SetColumnWidth(ByVal frm As Form, ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid)
         'Update gridview column width
         Dim cmd As OleDbCommand
         Dim dr As OleDbDataReader
 
         Dim formName As String
         formName = frm.Name
-        cmd = New OleDbCommand("SELECT ColumnName,ColumnWidth FROM tblColumnWidth WHERE FormName=?", re)
+        cmd = New OleDbCommand("SELECT ColumnName,ColumnWidth FROM tblColumnWidth WHERE FormName=?", cnSOA)
         cmd.Parameters.AddWithValue("@FormName", formName)
         dr = cmd.ExecuteReader
         While dr.Read
@@ -272,10 +280,10 @@ Module ag
     End Function
 
     ''' <summary>
-    ''' Hex text of the rijndael-encrypted drive serial. ReadLicense and ty use the same algorithm,
+    ''' Hex text of the rijndael-encrypted drive serial. ReadLicense and DecryptString use the same algorithm,
     ''' encoding, charset and passphrase; all of them must change together.
     ''' </summary>
-    Public Function sj() As String
+    Public Function getHardwareSerial() As String
         'return license based on Hard drive
 
         Dim serial As String
@@ -301,9 +309,9 @@ Module ag
     End Function
 
     ''' <summary>
-    ''' Reverses sj and any other value encrypted with the same settings.
+    ''' Reverses getHardwareSerial and any other value encrypted with the same settings.
     ''' </summary>
-    Public Function ty(ByVal text As String) As String
+    Public Function DecryptString(ByVal text As String) As String
         'return decrypted string
         Dim crypt As Crypt2
         Dim result As String
@@ -321,14 +329,14 @@ Module ag
     End Function
 
     ''' <summary>
-    ''' sf is set to 2 before parsing, so every early exit leaves 2 users and an empty se, which
-    ''' makes tv run the trial checks.
+    ''' g_lngSoftwareLimitCount is set to 2 before parsing, so every early exit leaves 2 users and an empty gstrPWD, which
+    ''' makes Main run the trial checks.
     ''' </summary>
     Private Sub ReadLicense()
         'read license key from registry
         'License is "#2#"+HardDrive Serial Number+"#"+Registered Name+"#"+Date+"#"+Number of users
 
-        sf = 2
+        g_lngSoftwareLimitCount = 2
 
         Dim serial As String
         Dim license As String
@@ -393,12 +401,12 @@ Module ag
         crypt.SecretKey = crypt.GenerateSecretKey("LICENSE_KEY_PASSPHRASE")
 
         Dim encrypted As String
-        ' The serial from the license is encrypted again and compared with sj(), which encrypts
+        ' The serial from the license is encrypted again and compared with getHardwareSerial(), which encrypts
         ' the current drive serial with the same settings.
         encrypted = crypt.EncryptStringENC(licenseSerial)
         crypt = Nothing
         Dim expected As String
-        expected = sj()
+        expected = getHardwareSerial()
         If encrypted.Length <> expected.Length Then Exit Sub
         For i As Integer = 1 To licenseSerial.Length
             If Mid(encrypted, i, 1) <> Mid(expected, i, 1) Then Exit Sub
@@ -445,8 +453,8 @@ Module ag
         End If
 
         'do not check registered user now.
-        se = userName
-        sf = users
+        gstrPWD = userName
+        g_lngSoftwareLimitCount = users
 
     End Sub
 
@@ -482,7 +490,7 @@ Module ag
         ' A set Timer1 is the signal left by CheckTrialInfo when any check failed. In that case
         ' all ten registry values are overwritten with one fixed string, and the sub returns
         ' before the database row is touched.
-        If rf.Timer1.Enabled = True Then
+        If g_frmMain.Timer1.Enabled = True Then
             'MUST EXPIRED
             'Write Registry
             regKey = Registry.LocalMachine.OpenSubKey("Software", True)
@@ -606,13 +614,13 @@ Module ag
 
         crypt = Nothing
 
-        adapter = New OleDbDataAdapter("SELECT * FROM tblTrialInfo", re)
+        adapter = New OleDbDataAdapter("SELECT * FROM tblTrialInfo", cnSOA)
         ds = New DataSet()
 
-        adapter.InsertCommand = New OleDbCommand("INSERT INTO tblTrialInfo (TrialInfoA,TrialInfoB,TrialInfoC,TrialInfoD,TrialInfoE,TrialInfoF,TrialInfoG,TrialInfoH,TrialInfoI,TrialInfoJ) VALUES(?,?,?,?,?,?,?,?,?,?)", re)
+        adapter.InsertCommand = New OleDbCommand("INSERT INTO tblTrialInfo (TrialInfoA,TrialInfoB,TrialInfoC,TrialInfoD,TrialInfoE,TrialInfoF,TrialInfoG,TrialInfoH,TrialInfoI,TrialInfoJ) VALUES(?,?,?,?,?,?,?,?,?,?)", cnSOA)
         ' This UPDATE has no WHERE clause, so it rewrites every row of tblTrialInfo with these
         ' values.
-        adapter.UpdateCommand = New OleDbCommand("UPDATE tblTrialInfo SET TrialInfoA=?,TrialInfoB=?,TrialInfoC=?,TrialInfoD=?,TrialInfoE=?,TrialInfoF=?,TrialInfoG=?,TrialInfoH=?,TrialInfoI=?,TrialInfoJ=?", re)
+        adapter.UpdateCommand = New OleDbCommand("UPDATE tblTrialInfo SET TrialInfoA=?,TrialInfoB=?,TrialInfoC=?,TrialInfoD=?,TrialInfoE=?,TrialInfoF=?,TrialInfoG=?,TrialInfoH=?,TrialInfoI=?,TrialInfoJ=?", cnSOA)
 
         ' OLE DB parameters are positional, so this order must match the order of the ?
         ' placeholders in the SQL.
@@ -640,7 +648,7 @@ Module ag
 
         adapter.Fill(ds, "tblTrialInfo")
 
-        Dim dr As Object
+        Dim dr As DataRow
         If ds.Tables.Item("tblTrialInfo").Rows.Count > 0 Then
             'update
             dr = ds.Tables.Item("tbltrialInfo").Rows(0)
@@ -690,7 +698,7 @@ Module ag
 
     ''' <summary>
     ''' Compares the registry copy (rijndael) with the database copy (twofish) field by field, then
-    ''' checks the first-use and last-use dates. Any failure enables rf.Timer1. A missing registry
+    ''' checks the first-use and last-use dates. Any failure enables g_frmMain.Timer1. A missing registry
     ''' key or an empty tblTrialInfo leaves Timer1 as it is.
     ''' </summary>
     Private Sub CheckTrialInfo()
@@ -759,7 +767,7 @@ Module ag
         regJ = crypt.DecryptStringENC(regJ)
         crypt = Nothing
 
-        cmd = New OleDbCommand("SELECT * FROM tblTrialInfo", re)
+        cmd = New OleDbCommand("SELECT * FROM tblTrialInfo", cnSOA)
         dr = cmd.ExecuteReader
 
         dr.Read()
@@ -810,52 +818,52 @@ Module ag
         ' TrialInfoG is not among the fields compared for equality; it is only checked as a date
         ' below.
         If regA <> dbA Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regB <> dbB Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regC <> dbC Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regD <> dbD Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regE <> dbE Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regF <> dbF Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regH <> dbH Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regI <> dbI Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If regJ <> dbJ Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         'Check Registry
-        today = Today
+        today = Date.Today
 
         ' The dates were stored with CType(Date, String) in the current culture, so parsing them
         ' back depends on the same regional settings.
@@ -866,24 +874,24 @@ Module ag
         ' most 30 days after first use. Example: first use 1 Mar gives a limit of 31 Mar, so 31
         ' Mar passes and 1 Apr fails.
         If today.CompareTo(firstUsed) < 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If today.CompareTo(lastUsed) < 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         firstUsed = firstUsed.AddDays(30)
 
         If today.CompareTo(firstUsed) > 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If lastUsed.CompareTo(firstUsed) > 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
@@ -892,24 +900,24 @@ Module ag
         lastUsed = CType(dbG, Date)   'last saved in db
         firstUsed = CType(dbI, Date)   'first used
         If today.CompareTo(firstUsed) < 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If today.CompareTo(lastUsed) < 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         firstUsed = firstUsed.AddDays(30)
 
         If today.CompareTo(firstUsed) > 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
         If lastUsed.CompareTo(firstUsed) > 0 Then
-            rf.Timer1.Enabled = True
+            g_frmMain.Timer1.Enabled = True
             Exit Sub
         End If
 
@@ -919,16 +927,16 @@ Module ag
     ''' Closes the main child forms. The result depends only on whether these six variables are
     ''' Nothing afterwards; Close itself does not assign them.
     ''' </summary>
-    Public Function tx() As Boolean
+    Public Function gb_CheckInputData() As Boolean
         'return true if everything is closed
-        If Not rg Is Nothing Then rg.Close()
-        If Not rh Is Nothing Then rh.Close()
-        If Not ri Is Nothing Then ri.Close()
-        If Not rk Is Nothing Then rk.Close()
-        If Not rq Is Nothing Then rq.Close()
-        If Not rv Is Nothing Then rv.Close()
+        If Not g_frmSoftware Is Nothing Then g_frmSoftware.Close()
+        If Not g_frmCustomer Is Nothing Then g_frmCustomer.Close()
+        If Not g_frmBUG Is Nothing Then g_frmBUG.Close()
+        If Not g_frmVersion Is Nothing Then g_frmVersion.Close()
+        If Not g_frmEmail Is Nothing Then g_frmEmail.Close()
+        If Not g_frmStat Is Nothing Then g_frmStat.Close()
 
-        If rg Is Nothing = False Or rh Is Nothing = False Or rq Is Nothing = False Or ri Is Nothing = False Or rk Is Nothing = False Or rv Is Nothing = False Then
+        If g_frmSoftware Is Nothing = False Or g_frmCustomer Is Nothing = False Or g_frmEmail Is Nothing = False Or g_frmBUG Is Nothing = False Or g_frmVersion Is Nothing = False Or g_frmStat Is Nothing = False Then
             Return False
         Else
             Return True
@@ -937,23 +945,23 @@ Module ag
     End Function
 
     ''' <summary>
-    ''' Takes its colors from the MainMenu bar of rf, so rf must exist first.
+    ''' Takes its colors from the MainMenu bar of g_frmMain, so g_frmMain must exist first.
     ''' </summary>
-    Public Sub si(ByRef panel As PureComponents.NicePanel.NicePanel)
-        panel.Style.ContainerStyle.BackColor = rf.DotNetBarManager1.Bars("MainMenu").ColorScheme.MenuBarBackground
-        panel.Style.ContainerStyle.FadeColor = rf.DotNetBarManager1.Bars("MainMenu").ColorScheme.BarBackground
+    Public Sub SetupNicePanel(ByRef panel As PureComponents.NicePanel.NicePanel)
+        panel.Style.ContainerStyle.BackColor = g_frmMain.DotNetBarManager1.Bars("MainMenu").ColorScheme.MenuBarBackground
+        panel.Style.ContainerStyle.FadeColor = g_frmMain.DotNetBarManager1.Bars("MainMenu").ColorScheme.BarBackground
     End Sub
 
-    Public Sub si(ByRef grid As C1.Win.C1FlexGrid.C1FlexGrid, Optional ByVal formName As String = "")
+    Public Sub SetGridLayout(ByRef grid As C1.Win.C1FlexGrid.C1FlexGrid, Optional ByVal formName As String = "")
         'set color scheme for c1flexgrid
 
         Dim colCount As Integer
         colCount = grid.Cols.Count
 
-        grid.Styles.Fixed.BackColor = rf.DotNetBarManager1.Bars("MainMenu").ColorScheme.MenuBarBackground
+        grid.Styles.Fixed.BackColor = g_frmMain.DotNetBarManager1.Bars("MainMenu").ColorScheme.MenuBarBackground
         ' frmStat keeps its own normal cell background; only the fixed cells get the menu color.
         If formName <> "frmStat" Then
-            grid.Styles.Normal.BackColor = rf.DotNetBarManager1.Bars("MainMenu").ColorScheme.BarBackground
+            grid.Styles.Normal.BackColor = g_frmMain.DotNetBarManager1.Bars("MainMenu").ColorScheme.BarBackground
         End If
 
     End Sub
@@ -962,7 +970,7 @@ Module ag
     ''' Maps Environment.OSVersion to a display name. Platform and version combinations not listed
     ''' here leave osName unassigned.
     ''' </summary>
-    Public Function ua() As String
+    Public Function mf_strGetOSVersion() As String
 
         Dim osInfo As OperatingSystem
         Dim osName As String
