@@ -112,6 +112,35 @@ public class TooltipTests
 	}
 
 	[Fact]
+	public void TheDoughnutSliceUnderTheMouseShowsItsOwnShare()
+	{
+		using (Form form = new Form())
+		{
+			MouseChart chart = Chart(ChartType.DoughnutChart3D, form, 30, 50, 20);
+			chart.Tooltips.FormatString = "<SERIES_LABEL>: <PERCENT_VALUE:0>%";
+
+			chart.MoveMouse(PointOn(chart, typeof(Wedge), 0));
+			Assert.Equal("Item 0: 30%", Window(form, chart).Text);
+		}
+	}
+
+	[Theory]
+	[InlineData(ChartType.PieChart3D, 3)]
+	[InlineData(ChartType.DoughnutChart3D, 3)]
+	[InlineData(ChartType.FunnelChart3D, 4)]
+	public void TheOthersItemListsTheValuesItGroups(ChartType type, int othersRow)
+	{
+		using (Form form = new Form())
+		{
+			MouseChart chart = Chart(type, form, 60, 30, 2, 1);
+			chart.Tooltips.FormatString = "<SERIES_LABEL>: <DATA_VALUE:0> (<PERCENT_VALUE:0>%)";
+
+			chart.MoveMouse(PointOn(chart, typeof(Path), othersRow));
+			Assert.Equal("Others: 2, 1 (3%)", Window(form, chart).Text);
+		}
+	}
+
+	[Fact]
 	public void DisplayNeverShowsNoTooltip()
 	{
 		using (Form form = new Form())

@@ -242,11 +242,10 @@ namespace Infragistics.UltraChart.Core
 			Rectangle strip;
 			if (side == LegendLocation.Left)
 			{
-				// A left title reads upwards; its horizontal alignment runs bottom to top.
+				// A left title reads upwards; its vertical alignment places it along the edge.
 				style.Orientation = TextOrientation.VerticalLeftFacing;
 				style.HorizontalAlign = StringAlignment.Center;
-				style.VerticalAlign = title.HorizontalAlign == StringAlignment.Near ? StringAlignment.Far
-					: title.HorizontalAlign == StringAlignment.Far ? StringAlignment.Near : StringAlignment.Center;
+				style.VerticalAlign = title.VerticalAlign;
 				strip = new Rectangle(rect.X, rect.Y, extent, rect.Height);
 				rect = new Rectangle(rect.X + extent, rect.Y, rect.Width - extent, rect.Height);
 			}
@@ -296,7 +295,10 @@ namespace Infragistics.UltraChart.Core
 			// The primitive's own value wins (others slices, stacked items); else the cell's.
 			double value = primitive.Value is double ? (double)primitive.Value : inData ? chartData.GetValue(primitive.Row, primitive.Column) : 0.0;
 			string rowLabel = inData ? Convert.ToString(chartData.GetRowLabel(primitive.Row)) : "";
-			string columnLabel = inData ? Convert.ToString(chartData.GetColumnLabel(primitive.Column)) : "";
+			// An Others item (past the data rows, or tagged with the values it groups) is named by its own point.
+			if (primitive.DataPoint != null && (!inData || (primitive.Tags != null && primitive.Tags.ContainsKey("OthersList"))))
+				rowLabel = primitive.DataPoint.Label;
+			string columnLabel = chartData != null && primitive.Column < chartData.GetColumnCount() ? Convert.ToString(chartData.GetColumnLabel(primitive.Column)) : "";
 			string layerID = primitive.Layer != null ? primitive.Layer.GetType().Name : "";
 			return new ChartDataEventArgs(primitive, primitive.Row, primitive.Column, value, rowLabel, columnLabel, layerID);
 		}

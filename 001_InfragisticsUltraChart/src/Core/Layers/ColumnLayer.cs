@@ -109,6 +109,10 @@ namespace Infragistics.UltraChart.Core.Layers
 				yLabelWidth = Math.Max(yLabelWidth, (int)Math.Ceiling(Platform.GetLabelSizePixels(label, yStyle).Width));
 			}
 			LabelStyle xStyle = GetLabelStyle(xAxis.Labels);
+			// Along the X axis the vertical alignment places an item label in its slot (Center:
+			// under its columns), the horizontal one across the axis.
+			xStyle.HorizontalAlign = xAxis.Labels.VerticalAlign;
+			xStyle.VerticalAlign = xAxis.Labels.HorizontalAlign;
 			int xLabelHeight = (int)Math.Ceiling(Platform.GetLabelSizePixels("Xg", xStyle).Height);
 			int labelHalf = (int)Math.Ceiling(Platform.GetLabelSizePixels("0", yStyle).Height) / 2;
 

@@ -262,6 +262,7 @@ namespace Infragistics.UltraChart.Core.Layers
 				// values here, and they are dropped.
 				double othersCriteria = sumForRow * da.OthersCategoryPercent / 100;
 				double othersCumulativeValue = 0;
+				this.othersArrayList = new ArrayList();
 				int controlIndex = 0;
 			
 				for (int rowIndex = 0; rowIndex < numberOfRows; rowIndex++)
@@ -285,8 +286,9 @@ namespace Infragistics.UltraChart.Core.Layers
 					if (val !=0 && val <= othersCriteria)
 					{
 						othersCumulativeValue += val;
-						// The last row that went into Others provides the label and the data point
-						// for the Others slice.
+						this.othersArrayList.Add(val);
+						// The last row that went into Others provides the row of the Others
+						// slice.
 						controlIndex = rowIndex;
 					}
 				}
@@ -358,7 +360,7 @@ namespace Infragistics.UltraChart.Core.Layers
 							curSeries.Points.Count, innerPieSeriesIndex, val,
 							colorAppearance, null, data, true, true );
 
-						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, controlIndex, innerPieSeriesIndex, data.GetRowLabel(controlIndex) as string, curSeries.Points[ controlIndex ], curSeries, true, da.OthersCategoryText );
+						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, controlIndex, innerPieSeriesIndex, data.GetRowLabel(controlIndex) as string, curSeries.Points[ controlIndex ], curSeries, true, da.OthersCategoryText, this.othersArrayList );
 					}
 					else
 					{
@@ -377,7 +379,7 @@ namespace Infragistics.UltraChart.Core.Layers
 							dataPointCount, innerPieSeriesIndex, val,
 							colorAppearance, null, data, true, true );
 						
-						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, controlIndex, innerPieSeriesIndex, data.GetRowLabel(controlIndex) as string,null,null,true,da.OthersCategoryText);
+						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, controlIndex, innerPieSeriesIndex, data.GetRowLabel(controlIndex) as string,null,null,true,da.OthersCategoryText,this.othersArrayList);
 					}
 				}
 

@@ -204,6 +204,7 @@ namespace Infragistics.UltraChart.Core.Layers
                 // 5%, values up to 10 go into the others slice.
                 double totalForOthers = total * pieApp.OthersCategoryPercent / 100.0;
 				double totalOfOthers = 0.0;	//the sum of all values at or under the others percentage of total
+				this.othersArrayList = new ArrayList();
 
 				int lastIndexOfOthers = 0; //the last index of the "others slice"
 				
@@ -225,8 +226,9 @@ namespace Infragistics.UltraChart.Core.Layers
 					if( val != 0.0 && val <= totalForOthers )
 					{
 						totalOfOthers += val;
-						// The others slice takes its label and point from the last qualifying row,
-						// not the first.
+						this.othersArrayList.Add(val);
+						// The others slice takes its row from the last qualifying row, not the
+						// first.
 						lastIndexOfOthers = row;
 					}
 				}
@@ -282,7 +284,7 @@ namespace Infragistics.UltraChart.Core.Layers
                         // the color that follows the last point's color. The val passed here is
                         // the last row's value, not the others total.
                         this.GetColors(out surfaceColor, out outlineColor, this.ChartColorModel, numericSeries.Points.Count, columnIndex, val, colorApp, null, data, true, true);
-                        the_pieChart.AddSlice(totalOfOthers, surfaceColor, outlineColor, pieApp.BreakOthersSlice, columnIndex, lastIndexOfOthers, columnIndex, data.GetRowLabel(lastIndexOfOthers) as String, numericSeries.Points[lastIndexOfOthers], numericSeries, true, pieApp.OthersCategoryText);
+                        the_pieChart.AddSlice(totalOfOthers, surfaceColor, outlineColor, pieApp.BreakOthersSlice, columnIndex, lastIndexOfOthers, columnIndex, data.GetRowLabel(lastIndexOfOthers) as String, numericSeries.Points[lastIndexOfOthers], numericSeries, true, pieApp.OthersCategoryText, this.othersArrayList);
 					}
 					else
 					{
@@ -299,7 +301,7 @@ namespace Infragistics.UltraChart.Core.Layers
 						}
 
 						this.GetColors( out surfaceColor, out outlineColor, this.ChartColorModel, itemCount, columnIndex, val, colorApp, null, data, true, true );
-                        the_pieChart.AddSlice(totalOfOthers, surfaceColor, outlineColor, pieApp.BreakOthersSlice, columnIndex, lastIndexOfOthers, columnIndex, data.GetRowLabel(lastIndexOfOthers) as String, null, null, true, pieApp.OthersCategoryText);
+                        the_pieChart.AddSlice(totalOfOthers, surfaceColor, outlineColor, pieApp.BreakOthersSlice, columnIndex, lastIndexOfOthers, columnIndex, data.GetRowLabel(lastIndexOfOthers) as String, null, null, true, pieApp.OthersCategoryText, this.othersArrayList);
 					}
 
 				}

@@ -28,6 +28,7 @@ namespace Infragistics.UltraChart.Core.Layers
 			public string Label;
 			public NumericDataPoint Point;
 			public NumericSeries Series;
+			public Hashtable Tags;
 		}
 
 		private const double HoleRadius = 0.5;
@@ -77,10 +78,11 @@ namespace Infragistics.UltraChart.Core.Layers
 
 		/// <summary>
 		/// Adds a slice to a ring (0 is the innermost); slices follow each other clockwise in
-		/// the order they are added.
+		/// the order they are added. The Others slice gets a point of its own, labelled othersText,
+		/// and is tagged with the values it groups (othersList, boxed doubles).
 		/// </summary>
 		public void AddSlice(double value, Color surface, Color outline, bool explode, int ring, int row, int column, string label,
-			NumericDataPoint point, NumericSeries series, bool isOthers, string othersText)
+			NumericDataPoint point, NumericSeries series, bool isOthers, string othersText, ArrayList othersList = null)
 		{
 			Slice slice = new Slice();
 			slice.Value = value;
@@ -91,8 +93,13 @@ namespace Infragistics.UltraChart.Core.Layers
 			slice.Row = row;
 			slice.Column = column;
 			slice.Label = isOthers ? othersText : label;
-			slice.Point = point;
+			slice.Point = isOthers ? new NumericDataPoint(value, othersText) : point;
 			slice.Series = series;
+			if (isOthers)
+			{
+				slice.Tags = new Hashtable();
+				slice.Tags["OthersList"] = othersList;
+			}
 
 			this.slices.Add(slice);
 			this.initialized = false;
@@ -157,6 +164,7 @@ namespace Infragistics.UltraChart.Core.Layers
 				data.Series = slice.Series;
 				data.Percent = slice.Value / totals[slice.Ring] * 100;
 				data.Ring = slice.Ring;
+				data.Tags = slice.Tags;
 
 				// the cap turned toward the eye
 				List<Vector3D> cap = new List<Vector3D>();
@@ -281,6 +289,7 @@ namespace Infragistics.UltraChart.Core.Layers
 			face.Series = data.Series;
 			face.Percent = data.Percent;
 			face.Ring = data.Ring;
+			face.Tags = data.Tags;
 			face.Key = angle;
 			face.Half = angle < Math.PI / 2 ? 1 : 0;
 			return face;

@@ -54,6 +54,7 @@ namespace Infragistics.UltraChart.Core.Layers
 		public NumericDataPoint DataPoint;
 		public NumericSeries Series;
 		public double Percent;
+		public Hashtable Tags;
 
 		// drawing order keys, used by the pie
 		public int Half;
@@ -310,6 +311,9 @@ namespace Infragistics.UltraChart.Core.Layers
 				fill.Series = face.Series;
 				fill.Percent = face.Percent;
 				fill.Caps = PCaps.HitTest | PCaps.Tooltip;
+				// the tooltip takes its <PERCENT_VALUE> (and an Others item's values) from the tags
+				fill.Tags = face.Tags != null ? face.Tags : new Hashtable();
+				fill.Tags["PERCENT_VALUE"] = face.Percent;
 
 				// the stroke in the fill color closes the hairline gaps between faces
 				fill.PE.Fill = face.Fill;
