@@ -28,7 +28,7 @@ Public Class frmBUGDetails
         '*********************************************************
 
         Dim dadBug As OleDbDataAdapter
-        Dim objNewRow As Object
+        Dim objNewRow As DataRow
         Dim dtsBug As DataSet
 
         dadBug = New OleDbDataAdapter("SELECT * FROM tblBug", cnSOA)
@@ -220,6 +220,8 @@ Public Class frmBUGDetails
         drVersion = cmdVersion.ExecuteReader()
 
         'add a blank item at the start of the fixed combobox
+        cmbBugExistVersion.Items.Clear()
+        cmbBugFixedVersion.Items.Clear()
         cmbBugFixedVersion.Items.Add("")
 
         Do While drVersion.Read()

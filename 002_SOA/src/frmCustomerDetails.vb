@@ -18,7 +18,7 @@ Public Class frmCustomerDetails
     Private Sub DoInsertCustomer()
         Dim cmdInsert As OleDb.OleDbDataAdapter
         Dim recInsert As New DataSet
-        Dim rowInsert As Object, dblSoftwareID As Long
+        Dim rowInsert As DataRow, dblSoftwareID As Long
 
         cmdInsert = New OleDb.OleDbDataAdapter("SELECT * FROM tblCustomer", _
             cnSOA)

@@ -9,7 +9,7 @@ Public Class frmVersionDetails
     Private Sub AddVersion()
 
         Dim adoVersion As New OleDbDataAdapter("SELECT * FROM tblVersion", cnSOA)
-        Dim objVersion As Object
+        Dim objVersion As DataRow
         Dim sdsVersion As New DataSet
 
         'Create Insert Command

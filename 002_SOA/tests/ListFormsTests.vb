@@ -1,0 +1,322 @@
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Mono.Data.Sqlite
+Imports aa
+Imports Xunit
+
+''' <summary>
+''' The customer, bug and version lists over a database made from SOA.sql with one product. Each
+''' test runs on its own UI thread; modal dialogs and questions are answered by a timer.
+''' </summary>
+<Collection("SOA program")>
+Public Class ListFormsTests
+
+    Private mDbPath As String
+
+    Private Const CustomerColumns As String = "CustomerName,CustomerCompany,CustomerSOAID,CustomerEmail,SoftwareID," &
+        "CustomerSendNewsletter,CustomerAddress,CustomerCity,CustomerProvince,CustomerZip,CustomerCountry,CustomerPhone," &
+        "CustomerFax,CustomerMemo,CustomerOrderID,CustomerPurchaseStatus,CustomerPurchaseMethord,CustomerPurchaseDate," &
+        "CustomerLicenseQuantity,CustomerPurchaseMemo,CustomerSoftwareUniqueID,CustomerSoftwareLicenseKey,CustomerSoftwarePrice"
+
+    <Fact>
+    Public Sub AddedCustomerReachesTheList()
+        RunUi(Sub()
+                  OpenCustomers()
+                  WhenShown(Function() g_frmCustomerDetails, Sub(d As frmCustomerDetails)
+                                                                 d.txtCustomerName.Text = "Eve Stone"
+                                                                 d.btnOK.PerformClick()
+                                                             End Sub)
+                  g_frmCustomer.DoAddCustomer2()
+
+                  Assert.Equal({"Eve Stone"}, Cells(g_frmCustomer.vsfGrid, "CustomerName"))
+                  Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblCustomer WHERE CustomerName='Eve Stone' AND SoftwareID=1"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditedCustomerReachesTheList()
+        RunUi(Sub()
+                  AddCustomer("Dan Lee")
+                  OpenCustomers()
+                  WhenShown(Function() g_frmCustomerDetails, Sub(d As frmCustomerDetails)
+                                                                 Assert.Equal("Dan Lee", d.txtCustomerName.Text)
+                                                                 d.txtCustomerName.Text = "Daniel Lee"
+                                                                 d.btnOK.PerformClick()
+                                                             End Sub)
+                  g_frmCustomer.DoEditUser(1)
+
+                  Assert.Equal({"Daniel Lee"}, Cells(g_frmCustomer.vsfGrid, "CustomerName"))
+                  Assert.Equal("Daniel Lee", Scalar("SELECT CustomerName FROM tblCustomer WHERE CustomerID=1"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindStepsThroughTheMatchingCustomers()
+        RunUi(Sub()
+                  AddCustomer("Anna Berg")
+                  AddCustomer("Carl Holm")
+                  AddCustomer("Daniel Lee")
+                  OpenCustomers()
+                  rForm = New frmCustomerFind
+                  rForm.Show()
+                  rForm.txtName.Text = "an"
+
+                  rForm.btnFindNext.PerformClick()
+                  Assert.Equal("Anna Berg", g_frmCustomer.vsfGrid(g_frmCustomer.vsfGrid.RowSel, g_frmCustomer.vsfGrid.Cols("CustomerName").Index))
+                  rForm.btnFindNext.PerformClick()
+                  Assert.Equal("Daniel Lee", g_frmCustomer.vsfGrid(g_frmCustomer.vsfGrid.RowSel, g_frmCustomer.vsfGrid.Cols("CustomerName").Index))
+                  rForm.Close()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedCustomerLeavesListAndTable()
+        RunUi(Sub()
+                  AddCustomer("Anna Berg")
+                  AddCustomer("Carl Holm")
+                  OpenCustomers()
+                  g_frmCustomer.vsfGrid.Select(1, 0)
+                  AnswerYes()
+                  g_frmCustomer.DoDeleteCustomer()
+
+                  Assert.Equal({"Carl Holm"}, Cells(g_frmCustomer.vsfGrid, "CustomerName"))
+                  Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM tblCustomer WHERE CustomerName='Anna Berg'"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddedBugReachesListAndTable()
+        RunUi(Sub()
+                  OpenBugs()
+                  ' As Bugs > New does.
+                  g_frmBUGDetails = New frmBUGDetails
+                  g_blnAddMode = True
+                  g_frmBUGDetails.mlngBugID = 0
+                  WhenShown(Function() g_frmBUGDetails, Sub(d As frmBUGDetails)
+                                                            d.txtBugDescription.Text = "Crash on save"
+                                                            d.btnOK.PerformClick()
+                                                        End Sub)
+                  g_frmBUGDetails.ShowDialog()
+
+                  Assert.Equal({"Crash on save"}, Cells(g_frmBUG.vsfGrid, "BugDescription"))
+                  Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblBug WHERE BugDescription='Crash on save' AND SoftwareID=1"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditedBugReachesListAndTable()
+        RunUi(Sub()
+                  AddBug("Crash on save")
+                  OpenBugs()
+                  WhenShown(Function() g_frmBUGDetails, Sub(d As frmBUGDetails)
+                                                            Assert.Equal("Crash on save", d.txtBugDescription.Text)
+                                                            d.txtBugDescription.Text = "Crash on first save"
+                                                            d.btnOK.PerformClick()
+                                                        End Sub)
+                  g_frmBUG.DoEditBug(1)
+
+                  Assert.Equal({"Crash on first save"}, Cells(g_frmBUG.vsfGrid, "BugDescription"))
+                  Assert.Equal("Crash on first save", Scalar("SELECT BugDescription FROM tblBug WHERE BugID=1"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedBugLeavesListAndTable()
+        RunUi(Sub()
+                  AddBug("Crash on save")
+                  AddBug("Typo in menu")
+                  OpenBugs()
+                  g_frmBUG.vsfGrid.Select(2, 0)
+                  AnswerYes()
+                  g_frmBUG.DoDeleteBug()
+
+                  Assert.Equal({"Crash on save"}, Cells(g_frmBUG.vsfGrid, "BugDescription"))
+                  Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM tblBug WHERE BugDescription='Typo in menu'"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddedVersionReachesListAndTable()
+        RunUi(Sub()
+                  OpenVersions()
+                  ' As Version > New does.
+                  frmVERDetails = New frmVersionDetails
+                  blnAddMode = True
+                  frmVERDetails.mlngVersionID = 0
+                  WhenShown(Function() frmVERDetails, Sub(d As frmVersionDetails)
+                                                          d.txtVersion.Text = "1.2"
+                                                          d.btnOK.PerformClick()
+                                                      End Sub)
+                  frmVERDetails.ShowDialog()
+
+                  Assert.Equal({"1.2"}, Cells(g_frmVersion.vsfGrid, "Version"))
+                  Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblVersion WHERE Version='1.2' AND SoftwareID=1"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditedVersionReachesListAndTable()
+        RunUi(Sub()
+                  AddVersion("1.0")
+                  AddVersion("1.1")
+                  OpenVersions()
+                  g_frmVersion.vsfGrid.Select(2, 0)
+                  WhenShown(Function() frmVERDetails, Sub(d As frmVersionDetails)
+                                                          Assert.Equal("1.1", d.txtVersion.Text)
+                                                          d.txtVersion.Text = "1.1.1"
+                                                          d.btnOK.PerformClick()
+                                                      End Sub)
+                  g_frmVersion.DoEditVersion()
+
+                  Assert.Equal({"1.0", "1.1.1"}, Cells(g_frmVersion.vsfGrid, "Version"))
+                  Assert.Equal("1.1.1", Scalar("SELECT Version FROM tblVersion WHERE VersionID=2"))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedVersionLeavesListAndTable()
+        RunUi(Sub()
+                  AddVersion("1.0")
+                  AddVersion("1.1")
+                  OpenVersions()
+                  g_frmVersion.vsfGrid.Select(1, 0)
+                  AnswerYes()
+                  g_frmVersion.DoDeleteVersion()
+
+                  Assert.Equal({"1.1"}, Cells(g_frmVersion.vsfGrid, "Version"))
+                  Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM tblVersion WHERE Version='1.0'"))
+              End Sub)
+    End Sub
+
+#Region " Helpers "
+
+    ' Makes the database, opens the program's connection on it and runs body on an STA thread.
+    Private Sub RunUi(ByVal body As Action)
+        Dim failure As Exception = Nothing
+
+        mDbPath = Path.Combine(Path.GetTempPath(), "SOA.ListForms." & Guid.NewGuid().ToString("N") & ".dbs")
+        Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
+        Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('Order Desk')")
+
+        Dim ui As New Thread(
+            Sub()
+                ' An exception inside a dialog's event handler is recorded and the dialogs are closed.
+                Dim onError As ThreadExceptionEventHandler = Sub(sender, e)
+                                                                 If failure Is Nothing Then failure = e.Exception
+                                                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                     f.Close()
+                                                                 Next
+                                                             End Sub
+                AddHandler Application.ThreadException, onError
+                Try
+                    ' The program's connection class is its own OleDb stand-in, created by name.
+                    cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
+                    cnSOA.Open()
+                    g_lngCurrentSoftware = 1
+                    g_frmMain = New frmMain
+                    body()
+                Catch ex As Exception
+                    If failure Is Nothing Then failure = ex
+                Finally
+                    RemoveHandler Application.ThreadException, onError
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        f.Close()
+                    Next
+                    If cnSOA IsNot Nothing Then cnSOA.Close()
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+
+        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the forms did not finish in time")
+        File.Delete(mDbPath)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub OpenCustomers()
+        g_frmCustomer = New frmCustomer
+        g_frmCustomer.Show()
+    End Sub
+
+    Private Sub OpenBugs()
+        g_frmBUG = New frmBUG
+        g_frmBUG.Show()
+    End Sub
+
+    Private Sub OpenVersions()
+        g_frmVersion = New frmVersion
+        g_frmVersion.Show()
+    End Sub
+
+    ' Once the form that getForm returns is shown (a modal loop is running), act on it.
+    Private Sub WhenShown(Of T As Form)(ByVal getForm As Func(Of T), ByVal act As Action(Of T))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim f As T = getForm()
+                                   If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                                   timer.Stop()
+                                   act(f)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ' Answers the next Yes/No question with Yes.
+    Private Sub AnswerYes()
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                                           timer.Stop()
+                                           f.DialogResult = DialogResult.Yes
+                                           Exit Sub
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ' The texts of a column's data rows (row 0 is the header).
+    Private Function Cells(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal column As String) As String()
+        Dim result As New List(Of String)
+        For r As Integer = 1 To grid.Rows.Count - 1
+            result.Add(CStr(grid(r, grid.Cols(column).Index)))
+        Next
+        Return result.ToArray()
+    End Function
+
+    Private Sub AddCustomer(ByVal name As String)
+        Execute("INSERT INTO tblCustomer (" & CustomerColumns & ") VALUES (@name,'','20240101' || @name,'',1,1,'','','','','','','','','','Registered','','2024-01-01 00:00:00',1,'','','',10)", name)
+    End Sub
+
+    Private Sub AddBug(ByVal description As String)
+        Execute("INSERT INTO tblBug (SoftwareID,BugExistVersion,BugPriority,BugImportance,BugFixedVersion,BugReporter,BugDescription) VALUES (1,'',3,3,'','',@name)", description)
+    End Sub
+
+    Private Sub AddVersion(ByVal version As String)
+        Execute("INSERT INTO tblVersion (SoftwareID,Version,VersionReleaseDate,VersionDescription) VALUES (1,@name,'2024-01-01 00:00:00','')", version)
+    End Sub
+
+    Private Sub Execute(ByVal sql As String, Optional ByVal name As String = "")
+        Using con As New SqliteConnection("Data Source=" & mDbPath)
+            con.Open()
+            Using cmd As New SqliteCommand(sql, con)
+                cmd.Parameters.AddWithValue("@name", name)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Function Scalar(ByVal sql As String) As Object
+        Using con As New SqliteConnection("Data Source=" & mDbPath)
+            con.Open()
+            Using cmd As New SqliteCommand(sql, con)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+#End Region
+
+End Class
