@@ -192,9 +192,9 @@ Public Class frmStat
     End Sub
 
     ''' <summary>
-    ''' Shows the chart of the registered sales of strYear ("All": of every year), one series per
-    ''' year (per year and product when lngSoftwareID is 0, every product) with a value per month,
-    ''' or the "No sales." chart when there are none.
+    ''' Shows the chart of the registered sales of strYear ("All": of every year): one series per
+    ''' year (per year and product when lngSoftwareID is 0, which takes every product) with a value
+    ''' per month, or the "No sales." chart when there are none.
     ''' </summary>
     Public Sub DoChart(ByVal lngSoftwareID As Long, ByVal strYear As String)
         Dim rdrSales As OleDbDataReader
