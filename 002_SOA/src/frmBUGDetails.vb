@@ -220,8 +220,6 @@ Public Class frmBUGDetails
         drVersion = cmdVersion.ExecuteReader()
 
         'add a blank item at the start of the fixed combobox
-        cmbBugExistVersion.Items.Clear()
-        cmbBugFixedVersion.Items.Clear()
         cmbBugFixedVersion.Items.Add("")
 
         Do While drVersion.Read()
@@ -251,7 +249,7 @@ Public Class frmBUGDetails
         SetupNicePanel(NicePanel1)
 
         'call to populate the bug combos
-        DoPopulateBugCombos()
+        If g_blnAddMode = True Then DoPopulateBugCombos()
 
     End Sub
 

@@ -28,15 +28,15 @@ Public Class frmMain
                 ' SendKeys goes to whichever window has focus. With no active form in this
                 ' application, the keystroke is not sent at all.
                 If Form.ActiveForm Is Nothing Then Exit Select
-                SendKeys.Send("^{x}")
+                SendKeys.Send("^x")
 
             Case "mnuEditCopy"
                 If Form.ActiveForm Is Nothing Then Exit Select
-                SendKeys.Send("^{c}")
+                SendKeys.Send("^c")
 
             Case "mnuEditPaste"
                 If Form.ActiveForm Is Nothing Then Exit Select
-                SendKeys.Send("^{v}")
+                SendKeys.Send("^v")
 
             Case "mnuGenerateLicense"
                 'Testing for license generator
@@ -168,17 +168,17 @@ Public Class frmMain
                 Application.DoEvents()
 
             Case "mnuHelpWebsite"
-                Process.Start("http://www.bralatec.com")
+                OpenDocument("http://www.bralatec.com")
 
             Case "lblBralaTec"
-                Process.Start("http://www.bralatec.com")
+                OpenDocument("http://www.bralatec.com")
 
             Case "mnuHelpRegistration"
                 g_frmRegistration = New frmRegistration
                 g_frmRegistration.ShowDialog()
 
             Case "mnuHelpPurchase"
-                Process.Start("http://www.bralatec.com/purchase.htm")
+                OpenDocument("http://www.bralatec.com/purchase.htm")
 
         End Select
 
@@ -203,6 +203,11 @@ Public Class frmMain
         End If
 
     End Sub
+
+    ' Closing checks only the active window's focused box (Mono's Close would check every box of every window).
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ActiveMdiChild Is Nothing OrElse ActiveMdiChild.ValidateChildren()
+    End Function
 
     Private Sub frmMain_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim lsTempDBPath As String
@@ -571,7 +576,7 @@ Public Class frmMain
         End If
 
         ' Opens the help file through its shell file association.
-        Process.Start(lsHelpPath)
+        OpenDocument(lsHelpPath)
     End Sub
 
 End Class

@@ -40,6 +40,6 @@ Public Class frmRegistration
     End Sub
 
     Private Sub btnPurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPurchase.Click
-        System.Diagnostics.Process.Start("http://www.bralatec.com/purchase.htm")
+        OpenDocument("http://www.bralatec.com/purchase.htm")
     End Sub
 End Class

@@ -130,6 +130,31 @@ Public Class EmailTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CustomersEmailFirstOpensTheWindowForTheCustomerSelected()
+        Using sink As New SmtpSink
+            RunUi(Sub()
+                      AddData()
+                      SetSettings(sink.Port)
+                      ' The customer list in the main window, the third customer selected.
+                      g_frmMain.Show()
+                      g_frmCustomer = New frmCustomer
+                      g_frmCustomer.MdiParent = g_frmMain
+                      g_frmCustomer.Show()
+                      g_frmCustomer.vsfGrid.Select(3, 0)
+                      ' Customers > Email opens the Email window beside it.
+                      g_frmCustomer.DoSendEmail()
+                      Application.DoEvents()
+                      Assert.Equal("Current Selected Customers", g_frmEmail.cmbRecipient.Text)
+                      SendEmail()
+                      ' Disposed, not closed: on closing, the main window copies SOA.dbs beside the test host.
+                      g_frmMain.Dispose()
+                  End Sub)
+
+            Assert.Equal({"dee@example.com"}, sink.Messages.Select(Function(m) m.Recipient).ToArray())
+        End Using
+    End Sub
+
 #Region " Helpers "
 
     ' Makes the database, opens the program's connection on it and runs body on an STA thread.

@@ -86,6 +86,36 @@ Public Class ListFormsTests
     End Sub
 
     <Fact>
+    Public Sub CustomerToolbarShowsOnlyWhileTheListIsActive()
+        RunUi(Sub()
+                  g_frmMain.Show()
+                  Dim bar As DevComponents.DotNetBar.Bar = g_frmMain.DotNetBarManager1.Bars("ToolBar_Users")
+                  g_frmCustomer = New frmCustomer
+                  g_frmCustomer.MdiParent = g_frmMain
+                  g_frmCustomer.Show()
+                  Application.DoEvents()
+                  Assert.True(bar.Visible)
+
+                  g_frmBUG = New frmBUG
+                  g_frmBUG.MdiParent = g_frmMain
+                  g_frmBUG.Show()
+                  Application.DoEvents()
+                  Assert.False(bar.Visible)
+                  g_frmCustomer.Activate()
+                  Application.DoEvents()
+                  Assert.True(bar.Visible)
+
+                  ' Closed while active, the list takes its toolbar with it.
+                  g_frmCustomer.Close()
+                  Application.DoEvents()
+                  Assert.False(bar.Visible)
+                  Assert.True(g_frmMain.DotNetBarManager1.Bars("ToolBar_Bugs").Visible)
+                  ' Disposed, not closed: on closing, the main window copies SOA.dbs beside the test host.
+                  g_frmMain.Dispose()
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AddedBugReachesListAndTable()
         RunUi(Sub()
                   OpenBugs()

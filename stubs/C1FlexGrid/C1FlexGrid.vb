@@ -304,7 +304,11 @@ Namespace C1.Win.C1FlexGrid
             AddHandler View.MouseMove, AddressOf View_Mouse
             AddHandler View.MouseDown, AddressOf View_Mouse
             AddHandler View.MouseLeave, Sub(s, e) mMouseRow = -1
-            AddHandler View.Click, Sub(s, e) OnClick(e)
+            ' A click on the cursor row reports a cursor the grid put there itself (see SetDataRowCount).
+            AddHandler View.Click, Sub(s, e)
+                                       NoteCursor(True, False)
+                                       OnClick(e)
+                                   End Sub
             AddHandler View.DoubleClick, Sub(s, e) OnDoubleClick(e)
             ' The original's defaults: 10 columns and 50 rows, one of each fixed.
             mCols.Count = 10
@@ -347,9 +351,12 @@ Namespace C1.Win.C1FlexGrid
             End Get
         End Property
 
+        ' The other end of the selected rows (shift+click in row selection), or Row.
         Public ReadOnly Property RowSel As Integer
             Get
-                Return Row
+                Dim rows As List(Of Integer) = View.SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Index + mRows.Fixed).ToList()
+                If rows.Count < 2 OrElse Not rows.Contains(Row) Then Return Row
+                Return If(Row = rows.Min(), rows.Max(), rows.Min())
             End Get
         End Property
 
@@ -458,6 +465,11 @@ Namespace C1.Win.C1FlexGrid
             View.CurrentCell = View.Rows(row - mRows.Fixed).Cells(col)
         End Sub
 
+        ' The drawing view is never bound, and Mono's view drops its cursor on a new binding context
+        ' (one is made above it when a form with a list box first shows), so it is not told of one.
+        Protected Overrides Sub OnBindingContextChanged(ByVal e As EventArgs)
+        End Sub
+
         ' The grid's context menu is the drawing view's.
         Protected Overrides Sub OnContextMenuChanged(ByVal e As EventArgs)
             MyBase.OnContextMenuChanged(e)
@@ -471,6 +483,7 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Friend Sub SetDataRowCount(ByVal n As Integer)
+            Dim hadCursor As Boolean = View.CurrentCell IsNot Nothing
             mQuiet = True
             Try
                 If n < View.RowCount Then
@@ -485,7 +498,8 @@ Namespace C1.Win.C1FlexGrid
                 If View.CurrentCell Is Nothing AndAlso View.RowCount > 0 AndAlso VisibleColumns().Count > 0 Then
                     View.CurrentCell = View.Rows(0).Cells(VisibleColumns()(0).Index)
                 End If
-                NoteCursor(False, False)
+                ' A cursor put on the rows here is not noted, so the first click on it reports it.
+                If hadCursor OrElse View.CurrentCell Is Nothing Then NoteCursor(False, False)
             Finally
                 mQuiet = False
             End Try
@@ -513,6 +527,7 @@ Namespace C1.Win.C1FlexGrid
         Friend Sub ApplySettings()
             View.ReadOnly = Not mAllowEditing
             View.SelectionMode = If(mSelectionMode = SelectionModeEnum.Row, DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode.CellSelect)
+            View.MultiSelect = mSelectionMode = SelectionModeEnum.Row
             View.BorderStyle = If(mBorderStyle = Util.BaseControls.BorderStyleEnum.FixedSingle, System.Windows.Forms.BorderStyle.FixedSingle, System.Windows.Forms.BorderStyle.Fixed3D)
         End Sub
 

@@ -2,6 +2,7 @@
 ' (clicking a tab activates that child), the active child's tab checked, and a close button for
 ' the active child. The strip shows only while the form has MDI children.
 Imports System.Drawing
+Imports System.Reflection
 Imports System.Windows.Forms
 
 Namespace DevComponents.DotNetBar
@@ -11,6 +12,7 @@ Namespace DevComponents.DotNetBar
 
         Private mMdiForm As Form
         Private ReadOnly mHooked As New HashSet(Of Form)
+        Private mActive As Form
 
         Public Property AutoHideSystemBox As Boolean
         Public Property CanReorderTabs As Boolean
@@ -59,8 +61,15 @@ Namespace DevComponents.DotNetBar
             Dim children As New List(Of Form)
             For Each child As Form In mMdiForm.MdiChildren
                 If Not child.IsDisposed AndAlso child.Visible Then children.Add(child)
-                If mHooked.Add(child) Then AddHandler child.FormClosed, Sub(s, e) LaterRefresh()
+                If mHooked.Add(child) Then Hook(child)
             Next
+            ' Mono raises a child's Activated and Deactivate only now and then: what it left out is
+            ' raised here, once the activation has settled.
+            Dim active As Form = If(children.Contains(mMdiForm.ActiveMdiChild), mMdiForm.ActiveMdiChild, Nothing)
+            If active IsNot mActive Then
+                If mActive IsNot Nothing Then Raise(mActive, "OnDeactivate")
+                If active IsNot Nothing Then Raise(active, "OnActivated")
+            End If
             For Each child As Form In children
                 Dim target As Form = child
                 Dim tab As New ToolStripButton(child.Text) With {.Checked = child Is mMdiForm.ActiveMdiChild}
@@ -74,6 +83,20 @@ Namespace DevComponents.DotNetBar
                 Items.Add(closeButton)
             End If
             Visible = children.Count > 0
+        End Sub
+
+        ' Notes the child last raised Activated. Closing the active child deactivates it.
+        Private Sub Hook(ByVal child As Form)
+            AddHandler child.Activated, Sub(s, e) mActive = child
+            AddHandler child.Deactivate, Sub(s, e) If mActive Is child Then mActive = Nothing
+            AddHandler child.FormClosed, Sub(s, e)
+                                             If mActive Is child Then Raise(child, "OnDeactivate")
+                                             LaterRefresh()
+                                         End Sub
+        End Sub
+
+        Private Shared Sub Raise(ByVal child As Form, ByVal method As String)
+            GetType(Form).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(child, New Object() {EventArgs.Empty})
         End Sub
 
     End Class

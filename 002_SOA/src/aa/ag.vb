@@ -165,6 +165,19 @@ Module ag
 
     End Function
 
+    ''' <summary>
+    ''' Opens a file or an address (http:, mailto:) with the program the desktop assigns to it.
+    ''' Mono hands neither on to the desktop, so on Linux xdg-open is started with it; a path's
+    ''' backslashes become slashes, as MONO_IOMAP does for the program's own file calls.
+    ''' </summary>
+    Public Sub OpenDocument(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & target.Replace("\", "/") & """")
+        Else
+            Process.Start(target)
+        End If
+    End Sub
+
     Public Function SendMessage(ByVal address As String, Optional ByVal subject As String = "", Optional ByVal body As String = "") As Boolean
         Dim success As Boolean = True
 
@@ -180,7 +193,7 @@ Module ag
             url = url & "body=" & body
         End If
         Try
-            Process.Start(url)
+            OpenDocument(url)
         Catch
             success = False
         End Try
