@@ -1,0 +1,365 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
+Imports aa
+Imports Xunit
+
+''' <summary>
+''' File → Backup Database and Open Database, the SOA.sck copy made on closing and used by the start,
+''' and the trial's date rules as Sub Main runs them. The program keeps SOA.dbs and SOA.sck beside the
+''' running program, which here is the test host; the registry is Mono's file registry, moved beside
+''' the tests with MONO_REGISTRY_PATH. Message boxes are answered by a timer that keeps their texts.
+''' </summary>
+<Collection("SOA program")>
+Public Class FileAndTrialTests
+    Implements IDisposable
+
+    Private Shared ReadOnly RegistryDir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "registry")
+    Private ReadOnly mDbPath As String = Path.Combine(Application.StartupPath, "SOA.dbs")
+    Private ReadOnly mSckPath As String = Path.Combine(Application.StartupPath, "SOA.sck")
+    Private ReadOnly mFiles As New List(Of String)
+
+    Shared Sub New()
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", RegistryDir)
+    End Sub
+
+    Public Sub New()
+        ' Mono reads MONO_REGISTRY_PATH at the first use of the registry; no test may run on the machine's.
+        Dim store As Object = Type.GetType("Microsoft.Win32.KeyHandler").GetProperty("MachineStore", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Assert.Equal(RegistryDir, store)
+        Registry.LocalMachine.DeleteSubKeyTree("Software\BralaTec", False)
+        mFiles.AddRange({mDbPath, mSckPath, Path.Combine(Application.StartupPath, "SOA.lyt")})
+        Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As String In mFiles
+            File.Delete(f)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BackupIsCopiedAndOpenDatabaseSwitchesToItOrKeepsTheCurrentOne()
+        Dim backup As String = TempFile("backup.dbs")
+        Dim notes As String = TempFile("notes.dbs")
+        File.WriteAllText(notes, "not a database")
+        MakeDatabase("Order Desk")
+
+        RunUi(Sub()
+                  cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
+                  cnSOA.Open()
+                  ' No product window is open yet, as at the program's start.
+                  g_frmSoftware = Nothing : g_frmCustomer = Nothing : g_frmBUG = Nothing : g_frmVersion = Nothing : g_frmEmail = Nothing : g_frmStat = Nothing
+                  g_frmMain = New frmMain
+                  g_frmMain.Show()
+                  Application.DoEvents()
+
+                  ChooseFile(g_frmMain.SaveFileDialog1, backup)
+                  ClickMenu("mnuFileBackupDB")
+                  Assert.Equal({"Order Desk"}, ProductsIn(backup))
+
+                  Execute(mDbPath, "INSERT INTO tblSoftware (SoftwareName) VALUES ('Help Desk')")
+                  goFrmExplorer.DoRefreshSoftwareList()
+                  OpenFirstProduct()
+                  Assert.NotNull(g_frmSoftware)
+
+                  ' A file that is no database: the open windows are closed, the current database stays.
+                  Dim texts As List(Of String) = AnswerYes()
+                  ChooseFile(g_frmMain.OpenFileDialog1, notes)
+                  ClickMenu("mnuFileOpenBackupDB")
+                  Assert.Equal({"All opened windows will be closed, continue?", "Can not open database file: " & notes & " ."}, texts)
+                  Assert.Null(g_frmSoftware)
+                  Assert.Equal(mDbPath, cnSOA.DataSource)
+                  Assert.Equal({"Help Desk", "Order Desk"}, TreeProducts())
+
+                  ' The backup opens and the tree shows its products.
+                  ChooseFile(g_frmMain.OpenFileDialog1, backup)
+                  ClickMenu("mnuFileOpenBackupDB")
+                  Assert.Equal(backup, cnSOA.DataSource)
+                  Assert.Equal({"Order Desk"}, TreeProducts())
+                  g_frmMain.Close()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACorruptDatabaseIsRestoredAtTheStartFromTheCopyMadeOnClosing()
+        MakeDatabase("Order Desk")
+        Assert.Empty(Start().Messages)
+        Assert.True(File.Exists(mSckPath))
+
+        File.WriteAllText(mDbPath, New String("x"c, 4096))
+        Dim started As StartResult = Start()
+        Assert.Empty(started.Messages)
+        Assert.Equal({"Order Desk"}, started.Products)
+        Assert.Equal({"Order Desk"}, ProductsIn(mDbPath))
+    End Sub
+
+    <Fact>
+    Public Sub TheFirstStartRecordsTheFirstUseAndLaterStartsKeepIt()
+        MakeDatabase("Order Desk")
+        Assert.False(Start().Expired)
+        Dim firstUse As String = CStr(Registry.LocalMachine.OpenSubKey("Software\BralaTec\SOA").GetValue("TrialInfoI"))
+        Assert.NotEmpty(firstUse)
+        Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblTrialInfo"))
+
+        Assert.False(Start().Expired)
+        Assert.Equal(firstUse, CStr(Registry.LocalMachine.OpenSubKey("Software\BralaTec\SOA").GetValue("TrialInfoI")))
+    End Sub
+
+    ''' <summary>
+    ''' First and last use, in days before today, stored in the registry and the database; whether the
+    ''' start finds the trial expired. An expired start spoils the registry copy, so the next start
+    ''' expires as well.
+    ''' </summary>
+    <Theory>
+    <InlineData(30, 0, False)>
+    <InlineData(31, 1, True)>
+    <InlineData(10, -1, True)>
+    <InlineData(-1, -1, True)>
+    Public Sub TheTrialRunsThirtyDaysFromTheFirstUseUpToTheLastUse(ByVal firstDaysAgo As Integer, ByVal lastDaysAgo As Integer, ByVal expired As Boolean)
+        MakeDatabase("Order Desk")
+        WriteTrial(Today.AddDays(-firstDaysAgo), Today.AddDays(-lastDaysAgo))
+        Assert.Equal(expired, Start().Expired)
+        Assert.Equal(expired, Start().Expired)
+    End Sub
+
+    <Fact>
+    Public Sub DisagreeingCopiesExpireWithTheMessageThenTheRegistrationDialogAndTheEnd()
+        MakeDatabase("Order Desk")
+        Assert.False(Start().Expired)
+        Execute(mDbPath, "UPDATE tblTrialInfo SET TrialInfoA = TrialInfoB")
+
+        Dim started As StartResult = Start(closeWhenShown:=False)
+        Assert.True(started.Expired)
+        Assert.Equal({"SOA expired, register SOA at http://www.bralatec.com to continue use it."}, started.Messages)
+        Assert.True(started.RegistrationShown)
+    End Sub
+
+#Region " Helpers "
+
+    Private Class StartResult
+        Public Expired As Boolean
+        Public Products As String()
+        Public Messages As New List(Of String)
+        Public RegistrationShown As Boolean
+    End Class
+
+    ' Runs the program's start (Sub Main) on its own UI thread. Message boxes are answered with OK
+    ' and the registration dialog with Cancel; once the main window shows, its state is kept and,
+    ' with closeWhenShown, the window is closed (which ends the start).
+    Private Function Start(Optional ByVal closeWhenShown As Boolean = True) As StartResult
+        Dim result As New StartResult
+        Dim failure As Exception = Nothing
+
+        Dim ui As New Thread(
+            Sub()
+                Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
+                AddHandler Application.ThreadException, onError
+                g_frmMain = Nothing
+                g_frmRegistration = Nothing
+                Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+                AddHandler timer.Tick, Sub()
+                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                               If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
+                                                   ' Mono's message box keeps its text in this field.
+                                                   result.Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                                   f.DialogResult = DialogResult.OK
+                                               End If
+                                           Next
+                                           If g_frmRegistration IsNot Nothing AndAlso g_frmRegistration.Visible Then
+                                               result.RegistrationShown = True
+                                               g_frmRegistration.btnCancel.PerformClick()
+                                           End If
+                                           If g_frmMain IsNot Nothing AndAlso g_frmMain.Visible AndAlso result.Products Is Nothing Then
+                                               result.Expired = g_frmMain.Timer1.Enabled
+                                               result.Products = TreeProducts()
+                                               If closeWhenShown Then g_frmMain.Close()
+                                           End If
+                                       End Sub
+                timer.Start()
+                Try
+                    ag.Main()
+                Catch ex As Exception
+                    If failure Is Nothing Then failure = ex
+                Finally
+                    timer.Dispose()
+                    RemoveHandler Application.ThreadException, onError
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+
+        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the start did not end in time")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Return result
+    End Function
+
+    ' Runs body on an STA thread.
+    Private Sub RunUi(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim ui As New Thread(
+            Sub()
+                Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
+                AddHandler Application.ThreadException, onError
+                Try
+                    body()
+                Catch ex As Exception
+                    If failure Is Nothing Then failure = ex
+                Finally
+                    RemoveHandler Application.ThreadException, onError
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        f.Close()
+                    Next
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+
+        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the forms did not finish in time")
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ' Clicks the main menu's item of that name.
+    Private Sub ClickMenu(ByVal name As String)
+        MenuItems(Strips(g_frmMain).OfType(Of MenuStrip)().First().Items).First(Function(i) i.Name = name).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Function MenuItems(ByVal items As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+        Return items.Cast(Of ToolStripItem)().SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem, {i}.Concat(MenuItems(CType(i, ToolStripMenuItem).DropDownItems)), {i}))
+    End Function
+
+    Private Function Strips(ByVal parent As Control) As IEnumerable(Of ToolStrip)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) If(TypeOf c Is ToolStrip, {CType(c, ToolStrip)}, Strips(c)))
+    End Function
+
+    ' Once the file dialog is shown, types the path into its file name box and presses Save/Open.
+    Private Sub ChooseFile(ByVal dialog As FileDialog, ByVal path As String)
+        ' Mono's file dialog keeps its file name box and its Save/Open button in these fields.
+        Dim box As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox)
+        Dim button As Button = CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Button)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   If box.FindForm() Is Nothing OrElse Not box.FindForm().Visible Then Exit Sub
+                                   timer.Stop()
+                                   box.Text = path
+                                   button.PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ' Answers every message box with Yes; the returned list collects their texts.
+    Private Function AnswerYes() As List(Of String)
+        Dim texts As New List(Of String)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
+                                           texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                           f.DialogResult = DialogResult.Yes
+                                           Exit Sub
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return texts
+    End Function
+
+    ' Selects the first product's "Software" node, which opens the product editor.
+    Private Sub OpenFirstProduct()
+        goFrmExplorer.trvSoftware.SelectedNode = goFrmExplorer.trvSoftware.Nodes(0).FirstNode
+        Application.DoEvents()
+    End Sub
+
+    Private Function TreeProducts() As String()
+        Return goFrmExplorer.trvSoftware.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).OrderBy(Function(t) t).ToArray()
+    End Function
+
+    Private Function TempFile(ByVal name As String) As String
+        Dim p As String = Path.Combine(Path.GetTempPath(), "SOA.File." & Guid.NewGuid().ToString("N") & "." & name)
+        mFiles.Add(p)
+        Return p
+    End Function
+
+    ' SOA.dbs beside the program, made from SOA.sql, with one product.
+    Private Sub MakeDatabase(ByVal product As String)
+        File.Delete(mDbPath)
+        Execute(mDbPath, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
+        Execute(mDbPath, "INSERT INTO tblSoftware (SoftwareName) VALUES ('" & product & "')")
+    End Sub
+
+    ' Stores the trial data as WriteTrialInfo stores it on the day of the last use: the same ten
+    ' dates in the registry (rijndael) and in tblTrialInfo (twofish), the first use as given.
+    Private Sub WriteTrial(ByVal firstUse As Date, ByVal lastUse As Date)
+        Dim dates As New Dictionary(Of String, Date) From {
+            {"TrialInfoA", lastUse.AddDays(1)}, {"TrialInfoB", lastUse.AddDays(17)}, {"TrialInfoC", lastUse.AddDays(29)},
+            {"TrialInfoD", lastUse.AddDays(31)}, {"TrialInfoE", lastUse.AddDays(37)}, {"TrialInfoF", lastUse.AddDays(7)},
+            {"TrialInfoG", lastUse}, {"TrialInfoH", lastUse.AddDays(13)}, {"TrialInfoI", firstUse}, {"TrialInfoJ", lastUse.AddDays(61)}}
+
+        Dim regKey As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\BralaTec\SOA")
+        For Each pair As KeyValuePair(Of String, Date) In dates
+            regKey.SetValue(pair.Key, Encrypt(CType(pair.Value, String), "rijndael", "TRIAL_REGISTRY_PASSPHRASE"))
+        Next
+        regKey.Close()
+
+        Using con As New SqliteConnection("Data Source=" & mDbPath)
+            con.Open()
+            Using cmd As New SqliteCommand("INSERT INTO tblTrialInfo (" & String.Join(",", dates.Keys) & ") VALUES (@" & String.Join(",@", dates.Keys) & ")", con)
+                For Each pair As KeyValuePair(Of String, Date) In dates
+                    cmd.Parameters.AddWithValue("@" & pair.Key, Encrypt(CType(pair.Value, String), "twofish", "TRIAL_DATABASE_PASSPHRASE"))
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Function Encrypt(ByVal text As String, ByVal algorithm As String, ByVal passphrase As String) As String
+        Dim crypt As New Chilkat.Crypt2
+        crypt.CryptAlgorithm = algorithm
+        crypt.EncodingMode = "Hex"
+        crypt.Charset = "unicode"
+        crypt.SecretKey = crypt.GenerateSecretKey(passphrase)
+        Return crypt.EncryptStringENC(text)
+    End Function
+
+    Private Function ProductsIn(ByVal dbPath As String) As String()
+        Dim names As New List(Of String)
+        Using con As New SqliteConnection("Data Source=" & dbPath)
+            con.Open()
+            Using cmd As New SqliteCommand("SELECT SoftwareName FROM tblSoftware ORDER BY SoftwareName", con)
+                Using reader As SqliteDataReader = cmd.ExecuteReader()
+                    While reader.Read()
+                        names.Add(reader.GetString(0))
+                    End While
+                End Using
+            End Using
+        End Using
+        Return names.ToArray()
+    End Function
+
+    Private Sub Execute(ByVal dbPath As String, ByVal sql As String)
+        Using con As New SqliteConnection("Data Source=" & dbPath)
+            con.Open()
+            Using cmd As New SqliteCommand(sql, con)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Function Scalar(ByVal sql As String) As Object
+        Using con As New SqliteConnection("Data Source=" & mDbPath)
+            con.Open()
+            Using cmd As New SqliteCommand(sql, con)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+#End Region
+
+End Class
