@@ -332,7 +332,7 @@ Public Class frmEmail
         ' Blank is allowed and means the default sender is used.
         If strSender = "" Then Exit Sub
         If Not IsValidEmail(txtEmailSender.Text) Then
-            MessageBox.Show("Invalid Email.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            RefuseInput(txtEmailSender, "Invalid Email.")
             ' Cancelling keeps focus in the box until the address passes IsValidEmail or is
             ' cleared.
             e.Cancel = True

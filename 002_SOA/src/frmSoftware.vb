@@ -121,7 +121,7 @@ Partial Public Class frmSoftware
 	Private Sub txtDownloadSize_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDownloadSize.Validating
 		' IsNumeric rejects blank text too, so once this box has focus it cannot be left empty.
 		If Not IsNumeric(txtDownloadSize.Text) Then
-			MessageBox.Show("Invalid value.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			RefuseInput(txtDownloadSize, "Invalid value.")
 			e.Cancel = True
 			Exit Sub
 		End If
@@ -129,7 +129,7 @@ Partial Public Class frmSoftware
 
 	Private Sub txtPrice_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtPrice.Validating
 		If Not IsNumeric(txtPrice.Text) Then
-			MessageBox.Show("Invalid value.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			RefuseInput(txtPrice, "Invalid value.")
 			e.Cancel = True
 			Exit Sub
 		End If
@@ -138,7 +138,7 @@ Partial Public Class frmSoftware
 	Private Sub txtSoftwareName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSoftwareName.Validating
 		' A name made only of spaces counts as blank.
 		If Trim(txtSoftwareName.Text) = "" Then
-			MessageBox.Show("Software name can not be left blank.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			RefuseInput(txtSoftwareName, "Software name can not be left blank.")
 			e.Cancel = True
 		End If
 	End Sub
@@ -168,7 +168,7 @@ Partial Public Class frmSoftware
 		' The email is optional. Blank passes, and only non-blank text is checked.
 		If txtSoftwareSupportEmail.Text = "" Then Exit Sub
 		If Not IsValidEmail(txtSoftwareSupportEmail.Text) Then
-			MessageBox.Show("Invalid Email.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+			RefuseInput(txtSoftwareSupportEmail, "Invalid Email.")
 			e.Cancel = True
 		End If
 	End Sub
@@ -287,13 +287,15 @@ Partial Public Class frmSoftware
 
 	''' <summary>
 	''' Moving focus to the version box fires Validating on the control that had focus. If that
-	''' handler cancels, focus stays where it was and the name check returns False. DoEvents lets
-	''' the focus change finish before the check.
+	''' handler cancels, focus goes back to that control and the name check returns False. DoEvents
+	''' lets the focus change finish before the check.
 	''' </summary>
 	Public Function ValidateInput() As Boolean
 		txtSoftwareVersion.Focus()
 		Application.DoEvents()
 		If Not Me.ActiveControl.Name = "txtSoftwareVersion" Then
+			' Mono leaves the focus where it was, as in the tree, so the refused box takes it back.
+			Me.ActiveControl.Focus()
 			Return False
 		End If
 		Return True

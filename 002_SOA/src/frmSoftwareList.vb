@@ -170,10 +170,10 @@ Public Class frmSoftwareList
             p_lngSoftwareKey = nodActive.Parent.Tag
         End If
 
-        ' gb_CheckInputData runs while the old product is still current. Its result is ignored, so
-        ' the switch always happens.
+        ' gb_CheckInputData runs while the old product is still current. If a window refuses to
+        ' close, the old product stays current.
         If p_lngSoftwareKey <> g_lngCurrentSoftware Then
-            gb_CheckInputData()
+            If gb_CheckInputData() = False Then Exit Sub
             g_lngCurrentSoftware = p_lngSoftwareKey
         End If
 

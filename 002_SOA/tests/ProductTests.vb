@@ -82,6 +82,24 @@ Public Class ProductTests
               End Sub, "('Order Desk')")
     End Sub
 
+    <Fact>
+    Public Sub BlankNameIsRefusedOnceAndKeepsItsProduct()
+        RunUi(Sub()
+                  Dim messages As List(Of String) = Answer(DialogResult.OK)
+                  OpenProduct(1)
+                  g_frmSoftware.txtSoftwareName.Focus()
+                  g_frmSoftware.txtSoftwareName.Text = ""
+
+                  ' Switching to the other product is refused; coming back to the editor asks no more.
+                  OpenProduct(2)
+                  Assert.Equal(1L, g_lngCurrentSoftware)
+                  OpenProduct(1)
+                  Assert.Equal({"Software name can not be left blank."}, messages)
+                  Assert.Same(g_frmSoftware.txtSoftwareName, g_frmSoftware.ActiveControl)
+                  g_frmSoftware.txtSoftwareName.Text = "Order Desk"
+              End Sub, "('Order Desk'), ('Bug Tracker')")
+    End Sub
+
 #Region " Helpers "
 
     ' Makes the database (with the given products, each with one customer, bug and version), opens

@@ -204,6 +204,18 @@ Module ag
     ''' <summary>
     ''' Only letters, digits, '-', '_', '@' and '.' are allowed; an empty string fails the pattern.
     ''' </summary>
+    ' Shows a Validating handler's refusal. Mono raises Validating again while the focus stays in the
+    ' refused box: a second time for the same click, and each time the main window is activated again,
+    ' as when the message closes (the message came back without end). Those refuse without a message.
+    Private mblnRefusing As Boolean
+
+    Public Sub RefuseInput(ByVal box As Control, ByVal text As String)
+        If mblnRefusing OrElse box.FindForm().ActiveControl Is box Then Exit Sub
+        mblnRefusing = True
+        MessageBox.Show(text, "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        box.BeginInvoke(New MethodInvoker(Sub() mblnRefusing = False))
+    End Sub
+
     Public Function IsValidEmail(ByVal email As String) As Boolean
         'Return True if email is correct
         'Return False if email is not correct
