@@ -3,7 +3,6 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports aa
 Imports Xunit
 
@@ -14,8 +13,6 @@ Imports Xunit
 ''' </summary>
 <Collection("SOA program")>
 Public Class EmailTests
-
-    Private mDbPath As String
 
     <Fact>
     Public Sub SavedTemplateIsShownAgain()
@@ -157,45 +154,10 @@ Public Class EmailTests
 
 #Region " Helpers "
 
-    ' Makes the database, opens the program's connection on it and runs body on an STA thread.
+    ' Makes the database and runs body on the program over it.
     Private Sub RunUi(ByVal body As Action)
-        Dim failure As Exception = Nothing
-
-        mDbPath = Path.Combine(Path.GetTempPath(), "SOA.Email." & Guid.NewGuid().ToString("N") & ".dbs")
-        Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
-
-        Dim ui As New Thread(
-            Sub()
-                Dim onError As ThreadExceptionEventHandler = Sub(sender, e)
-                                                                 If failure Is Nothing Then failure = e.Exception
-                                                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                                     f.Close()
-                                                                 Next
-                                                             End Sub
-                AddHandler Application.ThreadException, onError
-                Try
-                    cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
-                    cnSOA.Open()
-                    g_lngCurrentSoftware = 1
-                    g_frmMain = New frmMain
-                    body()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    RemoveHandler Application.ThreadException, onError
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        f.Close()
-                    Next
-                    If cnSOA IsNot Nothing Then cnSOA.Close()
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the forms did not finish in time")
-        File.Delete(mDbPath)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        CreateDatabase()
+        RunProgram(body)
     End Sub
 
     ' As the tree's Email node does.
@@ -234,18 +196,6 @@ Public Class EmailTests
         timer.Stop()
     End Sub
 
-    ' Once the form that getForm returns is shown (a modal loop is running), act on it.
-    Private Sub WhenShown(Of T As Form)(ByVal getForm As Func(Of T), ByVal act As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim f As T = getForm()
-                                   If f Is Nothing OrElse Not f.Visible Then Exit Sub
-                                   timer.Stop()
-                                   act(f)
-                               End Sub
-        timer.Start()
-    End Sub
-
     Private Function TemplateNames() As String()
         Dim result As New List(Of String)
         With g_frmEmail.vsfGridTemplate
@@ -279,24 +229,6 @@ Public Class EmailTests
         Dim file As String = Path.Combine(Path.GetTempPath(), "SOA.Email.PriceList.txt")
         System.IO.File.WriteAllText(file, "Price list")
         Return file
-    End Function
-
-    Private Sub Execute(ByVal sql As String)
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Function Scalar(ByVal sql As String) As Object
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
     End Function
 
 #End Region

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Threading
 Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports Mono.Data.Sqlite
@@ -48,9 +47,8 @@ Public Class FileAndTrialTests
         File.WriteAllText(notes, "not a database")
         MakeDatabase("Order Desk")
 
-        RunUi(Sub()
-                  cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
-                  cnSOA.Open()
+        RunSta(Sub()
+                  OpenConnection()
                   ' No product window is open yet, as at the program's start.
                   g_frmSoftware = Nothing : g_frmCustomer = Nothing : g_frmBUG = Nothing : g_frmVersion = Nothing : g_frmEmail = Nothing : g_frmStat = Nothing
                   g_frmMain = New frmMain
@@ -58,18 +56,18 @@ Public Class FileAndTrialTests
                   Application.DoEvents()
 
                   ChooseFile(g_frmMain.SaveFileDialog1, backup)
-                  ClickMenu("mnuFileBackupDB")
+                  ClickItem(g_frmMain, "mnuFileBackupDB")
                   Assert.Equal({"Order Desk"}, ProductsIn(backup))
 
-                  Execute(mDbPath, "INSERT INTO tblSoftware (SoftwareName) VALUES ('Help Desk')")
+                  Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('Help Desk')")
                   goFrmExplorer.DoRefreshSoftwareList()
                   OpenFirstProduct()
                   Assert.NotNull(g_frmSoftware)
 
                   ' A file that is no database: the open windows are closed, the current database stays.
-                  Dim texts As List(Of String) = AnswerYes()
+                  Dim texts As List(Of String) = Answer(DialogResult.Yes)
                   ChooseFile(g_frmMain.OpenFileDialog1, notes)
-                  ClickMenu("mnuFileOpenBackupDB")
+                  ClickItem(g_frmMain, "mnuFileOpenBackupDB")
                   Assert.Equal({"All opened windows will be closed, continue?", "Can not open database file: " & notes & " ."}, texts)
                   Assert.Null(g_frmSoftware)
                   Assert.Equal(mDbPath, cnSOA.DataSource)
@@ -77,11 +75,11 @@ Public Class FileAndTrialTests
 
                   ' The backup opens and the tree shows its products.
                   ChooseFile(g_frmMain.OpenFileDialog1, backup)
-                  ClickMenu("mnuFileOpenBackupDB")
+                  ClickItem(g_frmMain, "mnuFileOpenBackupDB")
                   Assert.Equal(backup, cnSOA.DataSource)
                   Assert.Equal({"Order Desk"}, TreeProducts())
                   g_frmMain.Close()
-              End Sub)
+              End Sub, AddressOf CloseForms, "the forms did not finish in time")
     End Sub
 
     <Fact>
@@ -130,7 +128,7 @@ Public Class FileAndTrialTests
     Public Sub DisagreeingCopiesExpireWithTheMessageThenTheRegistrationDialogAndTheEnd()
         MakeDatabase("Order Desk")
         Assert.False(Start().Expired)
-        Execute(mDbPath, "UPDATE tblTrialInfo SET TrialInfoA = TrialInfoB")
+        Execute("UPDATE tblTrialInfo SET TrialInfoA = TrialInfoB")
 
         Dim started As StartResult = Start(closeWhenShown:=False)
         Assert.True(started.Expired)
@@ -143,7 +141,7 @@ Public Class FileAndTrialTests
     Private Class StartResult
         Public Expired As Boolean
         Public Products As String()
-        Public Messages As New List(Of String)
+        Public Messages As List(Of String)
         Public RegistrationShown As Boolean
     End Class
 
@@ -152,90 +150,30 @@ Public Class FileAndTrialTests
     ' with closeWhenShown, the window is closed (which ends the start).
     Private Function Start(Optional ByVal closeWhenShown As Boolean = True) As StartResult
         Dim result As New StartResult
-        Dim failure As Exception = Nothing
+        Dim timer As System.Windows.Forms.Timer = Nothing
 
-        Dim ui As New Thread(
-            Sub()
-                Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
-                AddHandler Application.ThreadException, onError
-                g_frmMain = Nothing
-                g_frmRegistration = Nothing
-                Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-                AddHandler timer.Tick, Sub()
-                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                               If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
-                                                   ' Mono's message box keeps its text in this field.
-                                                   result.Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                                   f.DialogResult = DialogResult.OK
-                                               End If
-                                           Next
-                                           If g_frmRegistration IsNot Nothing AndAlso g_frmRegistration.Visible Then
-                                               result.RegistrationShown = True
-                                               g_frmRegistration.btnCancel.PerformClick()
-                                           End If
-                                           If g_frmMain IsNot Nothing AndAlso g_frmMain.Visible AndAlso result.Products Is Nothing Then
-                                               result.Expired = g_frmMain.Timer1.Enabled
-                                               result.Products = TreeProducts()
-                                               If closeWhenShown Then g_frmMain.Close()
-                                           End If
-                                       End Sub
-                timer.Start()
-                Try
-                    ag.Main()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    timer.Dispose()
-                    RemoveHandler Application.ThreadException, onError
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the start did not end in time")
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        RunSta(Sub()
+                   g_frmMain = Nothing
+                   g_frmRegistration = Nothing
+                   result.Messages = Answer(DialogResult.OK)
+                   timer = New System.Windows.Forms.Timer With {.Interval = 50}
+                   AddHandler timer.Tick, Sub()
+                                              If g_frmRegistration IsNot Nothing AndAlso g_frmRegistration.Visible Then
+                                                  result.RegistrationShown = True
+                                                  g_frmRegistration.btnCancel.PerformClick()
+                                              End If
+                                              If g_frmMain IsNot Nothing AndAlso g_frmMain.Visible AndAlso result.Products Is Nothing Then
+                                                  result.Expired = g_frmMain.Timer1.Enabled
+                                                  result.Products = TreeProducts()
+                                                  If closeWhenShown Then g_frmMain.Close()
+                                              End If
+                                          End Sub
+                   timer.Start()
+                   ag.Main()
+               End Sub,
+               Sub() If timer IsNot Nothing Then timer.Dispose(),
+               "the start did not end in time")
         Return result
-    End Function
-
-    ' Runs body on an STA thread.
-    Private Sub RunUi(ByVal body As Action)
-        Dim failure As Exception = Nothing
-        Dim ui As New Thread(
-            Sub()
-                Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
-                AddHandler Application.ThreadException, onError
-                Try
-                    body()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    RemoveHandler Application.ThreadException, onError
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        f.Close()
-                    Next
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the forms did not finish in time")
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
-    End Sub
-
-    ' Clicks the main menu's item of that name.
-    Private Sub ClickMenu(ByVal name As String)
-        MenuItems(Strips(g_frmMain).OfType(Of MenuStrip)().First().Items).First(Function(i) i.Name = name).PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Function MenuItems(ByVal items As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
-        Return items.Cast(Of ToolStripItem)().SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem, {i}.Concat(MenuItems(CType(i, ToolStripMenuItem).DropDownItems)), {i}))
-    End Function
-
-    Private Function Strips(ByVal parent As Control) As IEnumerable(Of ToolStrip)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) If(TypeOf c Is ToolStrip, {CType(c, ToolStrip)}, Strips(c)))
     End Function
 
     ' Once the file dialog is shown, types the path into its file name box and presses Save/Open.
@@ -252,23 +190,6 @@ Public Class FileAndTrialTests
                                End Sub
         timer.Start()
     End Sub
-
-    ' Answers every message box with Yes; the returned list collects their texts.
-    Private Function AnswerYes() As List(Of String)
-        Dim texts As New List(Of String)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
-                                           texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = DialogResult.Yes
-                                           Exit Sub
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return texts
-    End Function
 
     ' Selects the first product's "Software" node, which opens the product editor.
     Private Sub OpenFirstProduct()
@@ -288,9 +209,8 @@ Public Class FileAndTrialTests
 
     ' SOA.dbs beside the program, made from SOA.sql, with one product.
     Private Sub MakeDatabase(ByVal product As String)
-        File.Delete(mDbPath)
-        Execute(mDbPath, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
-        Execute(mDbPath, "INSERT INTO tblSoftware (SoftwareName) VALUES ('" & product & "')")
+        CreateDatabase(mDbPath)
+        Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('" & product & "')")
     End Sub
 
     ' Stores the trial data as WriteTrialInfo stores it on the day of the last use: the same ten
@@ -340,24 +260,6 @@ Public Class FileAndTrialTests
             End Using
         End Using
         Return names.ToArray()
-    End Function
-
-    Private Sub Execute(ByVal dbPath As String, ByVal sql As String)
-        Using con As New SqliteConnection("Data Source=" & dbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Function Scalar(ByVal sql As String) As Object
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
     End Function
 
 #End Region

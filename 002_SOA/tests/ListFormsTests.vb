@@ -1,7 +1,4 @@
-Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports aa
 Imports Xunit
 
@@ -11,8 +8,6 @@ Imports Xunit
 ''' </summary>
 <Collection("SOA program")>
 Public Class ListFormsTests
-
-    Private mDbPath As String
 
     Private Const CustomerColumns As String = "CustomerName,CustomerCompany,CustomerSOAID,CustomerEmail,SoftwareID," &
         "CustomerSendNewsletter,CustomerAddress,CustomerCity,CustomerProvince,CustomerZip,CustomerCountry,CustomerPhone," &
@@ -77,7 +72,7 @@ Public Class ListFormsTests
                   AddCustomer("Carl Holm")
                   OpenCustomers()
                   g_frmCustomer.vsfGrid.Select(1, 0)
-                  AnswerYes()
+                  Answer(DialogResult.Yes, True)
                   g_frmCustomer.DoDeleteCustomer()
 
                   Assert.Equal({"Carl Holm"}, Cells(g_frmCustomer.vsfGrid, "CustomerName"))
@@ -158,7 +153,7 @@ Public Class ListFormsTests
                   AddBug("Typo in menu")
                   OpenBugs()
                   g_frmBUG.vsfGrid.Select(2, 0)
-                  AnswerYes()
+                  Answer(DialogResult.Yes, True)
                   g_frmBUG.DoDeleteBug()
 
                   Assert.Equal({"Crash on save"}, Cells(g_frmBUG.vsfGrid, "BugDescription"))
@@ -211,7 +206,7 @@ Public Class ListFormsTests
                   AddVersion("1.1")
                   OpenVersions()
                   g_frmVersion.vsfGrid.Select(1, 0)
-                  AnswerYes()
+                  Answer(DialogResult.Yes, True)
                   g_frmVersion.DoDeleteVersion()
 
                   Assert.Equal({"1.1"}, Cells(g_frmVersion.vsfGrid, "Version"))
@@ -221,48 +216,11 @@ Public Class ListFormsTests
 
 #Region " Helpers "
 
-    ' Makes the database, opens the program's connection on it and runs body on an STA thread.
+    ' Makes the database with one product and runs body on the program over it.
     Private Sub RunUi(ByVal body As Action)
-        Dim failure As Exception = Nothing
-
-        mDbPath = Path.Combine(Path.GetTempPath(), "SOA.ListForms." & Guid.NewGuid().ToString("N") & ".dbs")
-        Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
+        CreateDatabase()
         Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('Order Desk')")
-
-        Dim ui As New Thread(
-            Sub()
-                ' An exception inside a dialog's event handler is recorded and the dialogs are closed.
-                Dim onError As ThreadExceptionEventHandler = Sub(sender, e)
-                                                                 If failure Is Nothing Then failure = e.Exception
-                                                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                                     f.Close()
-                                                                 Next
-                                                             End Sub
-                AddHandler Application.ThreadException, onError
-                Try
-                    ' The program's connection class is its own OleDb stand-in, created by name.
-                    cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
-                    cnSOA.Open()
-                    g_lngCurrentSoftware = 1
-                    g_frmMain = New frmMain
-                    body()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    RemoveHandler Application.ThreadException, onError
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        f.Close()
-                    Next
-                    If cnSOA IsNot Nothing Then cnSOA.Close()
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the forms did not finish in time")
-        File.Delete(mDbPath)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        RunProgram(body)
     End Sub
 
     Private Sub OpenCustomers()
@@ -278,33 +236,6 @@ Public Class ListFormsTests
     Private Sub OpenVersions()
         g_frmVersion = New frmVersion
         g_frmVersion.Show()
-    End Sub
-
-    ' Once the form that getForm returns is shown (a modal loop is running), act on it.
-    Private Sub WhenShown(Of T As Form)(ByVal getForm As Func(Of T), ByVal act As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim f As T = getForm()
-                                   If f Is Nothing OrElse Not f.Visible Then Exit Sub
-                                   timer.Stop()
-                                   act(f)
-                               End Sub
-        timer.Start()
-    End Sub
-
-    ' Answers the next Yes/No question with Yes.
-    Private Sub AnswerYes()
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
-                                           timer.Stop()
-                                           f.DialogResult = DialogResult.Yes
-                                           Exit Sub
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
     End Sub
 
     ' The texts of a column's data rows (row 0 is the header).
@@ -327,25 +258,6 @@ Public Class ListFormsTests
     Private Sub AddVersion(ByVal version As String)
         Execute("INSERT INTO tblVersion (SoftwareID,Version,VersionReleaseDate,VersionDescription) VALUES (1,@name,'2024-01-01 00:00:00','')", version)
     End Sub
-
-    Private Sub Execute(ByVal sql As String, Optional ByVal name As String = "")
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                cmd.Parameters.AddWithValue("@name", name)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Function Scalar(ByVal sql As String) As Object
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
 #End Region
 

@@ -1,8 +1,6 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports aa
 Imports Xunit
 
@@ -14,19 +12,17 @@ Imports Xunit
 <Collection("SOA program")>
 Public Class ProductTests
 
-    Private mDbPath As String
-
     <Fact>
     Public Sub NewAddsProductsUpToTheLicensedCountThenRefuses()
         RunUi(Sub()
                   Dim messages As List(Of String) = Answer(DialogResult.OK)
-                  ClickItem("mnuNew")
-                  ClickItem("mnuNew")
+                  ClickItem(goFrmExplorer, "mnuNew")
+                  ClickItem(goFrmExplorer, "mnuNew")
                   Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM tblSoftware WHERE SoftwareName='New Software'"))
                   Assert.Equal("New Software", g_frmSoftware.txtSoftwareName.Text)
                   Assert.Empty(messages)
 
-                  ClickItem("mnuNew")
+                  ClickItem(goFrmExplorer, "mnuNew")
                   WaitFor(Function() messages.Count > 0)
                   Assert.Equal({"Your license is only allowed to administrate 2 software"}, messages)
                   Assert.Equal(2L, Scalar("SELECT COUNT(*) FROM tblSoftware"))
@@ -41,7 +37,7 @@ Public Class ProductTests
         RunUi(Sub()
                   goFrmExplorer.trvSoftware.SelectedNode = goFrmExplorer.trvSoftware.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Bug Tracker")
                   Answer(DialogResult.Yes)
-                  ClickItem("mnuDelete")
+                  ClickItem(goFrmExplorer, "mnuDelete")
 
                   Assert.Equal("0000", Scalar(String.Format(rows, 2)))
                   Assert.Equal("1111", Scalar(String.Format(rows, 1)))
@@ -105,10 +101,7 @@ Public Class ProductTests
     ' Makes the database (with the given products, each with one customer, bug and version), opens
     ' the program's connection and main window on it as Sub Main does, and runs body on an STA thread.
     Private Sub RunUi(ByVal body As Action, Optional ByVal products As String = "")
-        Dim failure As Exception = Nothing
-
-        mDbPath = Path.Combine(Path.GetTempPath(), "SOA.Products." & Guid.NewGuid().ToString("N") & ".dbs")
-        Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
+        CreateDatabase()
         If products <> "" Then
             Execute("INSERT INTO tblSoftware (SoftwareName) VALUES " & products)
             Execute("INSERT INTO tblCustomer (SoftwareID,CustomerName) SELECT SoftwareID,'Ann' FROM tblSoftware")
@@ -116,38 +109,24 @@ Public Class ProductTests
             Execute("INSERT INTO tblVersion (SoftwareID,Version) SELECT SoftwareID,'1.0' FROM tblSoftware")
         End If
 
-        Dim ui As New Thread(
-            Sub()
-                Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
-                AddHandler Application.ThreadException, onError
-                Try
-                    cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
-                    cnSOA.Open()
-                    ' As ReadLicense leaves them without a licence; no product window is open yet.
-                    g_lngSoftwareLimitCount = 2
-                    g_lngCurrentSoftware = 0
-                    g_frmSoftware = Nothing : g_frmCustomer = Nothing : g_frmBUG = Nothing : g_frmVersion = Nothing : g_frmEmail = Nothing : g_frmStat = Nothing
-                    g_frmMain = New frmMain
-                    g_frmMain.Show()
-                    Application.DoEvents()
-                    body()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    RemoveHandler Application.ThreadException, onError
-                    If g_frmSoftware IsNot Nothing Then g_frmSoftware.Close()
-                    ' Disposed, not closed: on closing, the window copies SOA.dbs beside the test host.
-                    g_frmMain.Dispose()
-                    If cnSOA IsNot Nothing Then cnSOA.Close()
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the forms did not finish in time")
-        File.Delete(mDbPath)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        RunSta(Sub()
+                   OpenConnection()
+                   ' As ReadLicense leaves them without a licence; no product window is open yet.
+                   g_lngSoftwareLimitCount = 2
+                   g_lngCurrentSoftware = 0
+                   g_frmSoftware = Nothing : g_frmCustomer = Nothing : g_frmBUG = Nothing : g_frmVersion = Nothing : g_frmEmail = Nothing : g_frmStat = Nothing
+                   g_frmMain = New frmMain
+                   g_frmMain.Show()
+                   Application.DoEvents()
+                   body()
+               End Sub,
+               Sub()
+                   If g_frmSoftware IsNot Nothing Then g_frmSoftware.Close()
+                   ' Disposed, not closed: on closing, the window copies SOA.dbs beside the test host.
+                   g_frmMain.Dispose()
+                   If cnSOA IsNot Nothing Then cnSOA.Close()
+                   File.Delete(DbPath)
+               End Sub, "the forms did not finish in time")
     End Sub
 
     ' Selects the product's "Software" node, which opens the product editor.
@@ -156,35 +135,6 @@ Public Class ProductTests
         Application.DoEvents()
     End Sub
 
-    ' Clicks the tree's toolbar button of that name.
-    Private Sub ClickItem(ByVal name As String)
-        Dim item As ToolStripItem = Strips(goFrmExplorer).SelectMany(Function(s) s.Items.Find(name, True)).First()
-        item.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Function Strips(ByVal parent As Control) As IEnumerable(Of ToolStrip)
-        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) If(TypeOf c Is ToolStrip, {CType(c, ToolStrip)}, Strips(c)))
-    End Function
-
-    ' Answers every message box with result; the returned list collects their texts.
-    Private Function Answer(ByVal result As DialogResult) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
-                                           ' Mono's message box keeps its text in this field.
-                                           texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = result
-                                           Exit Sub
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return texts
-    End Function
-
     Private Sub WaitFor(ByVal condition As Func(Of Boolean))
         Dim until As Date = Now.AddSeconds(10)
         Do While Not condition() AndAlso Now < until
@@ -192,24 +142,6 @@ Public Class ProductTests
             Thread.Sleep(20)
         Loop
     End Sub
-
-    Private Sub Execute(ByVal sql As String)
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Private Function Scalar(ByVal sql As String) As Object
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 
 #End Region
 

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Threading
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports aa
 Imports Xunit
 
@@ -17,19 +16,10 @@ Public Class StartupTests
         Dim products As New List(Of String)
         Dim failure As Exception = Nothing
 
-        File.Delete(dbPath)
-        Using con As New SqliteConnection("Data Source=" & dbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")), con)
-                cmd.ExecuteNonQuery()
-            End Using
-            For Each name As String In New String() {"Order Desk", "Bug Tracker"}
-                Using cmd As New SqliteCommand("INSERT INTO tblSoftware (SoftwareName) VALUES (@name)", con)
-                    cmd.Parameters.AddWithValue("@name", name)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
+        CreateDatabase(dbPath)
+        For Each name As String In New String() {"Order Desk", "Bug Tracker"}
+            Execute("INSERT INTO tblSoftware (SoftwareName) VALUES (@name)", name)
+        Next
 
         Dim ui As New Thread(
             Sub()

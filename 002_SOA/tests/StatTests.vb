@@ -1,7 +1,4 @@
 Imports System.IO
-Imports System.Threading
-Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports aa
 Imports Xunit
 
@@ -11,8 +8,6 @@ Imports Xunit
 ''' </summary>
 <Collection("SOA program")>
 Public Class StatTests
-
-    Private mDbPath As String
 
     <Fact>
     Public Sub TableShowsEachMonthAndTheYearTotalPerYearAndProduct()
@@ -51,45 +46,27 @@ Public Class StatTests
     ' Makes the database, opens the program's connection and frmStat on it (as the product tree
     ' does) and runs body on an STA thread.
     Private Sub RunStat(ByVal body As Action(Of frmStat))
-        Dim failure As Exception = Nothing
-
-        mDbPath = Path.Combine(Path.GetTempPath(), "SOA.Stat." & Guid.NewGuid().ToString("N") & ".dbs")
-        Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
+        CreateDatabase()
         Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('Order Desk'), ('Bug Tracker')")
         Execute("INSERT INTO tblCustomer (SoftwareID,CustomerPurchaseStatus,CustomerPurchaseDate,CustomerSoftwarePrice) VALUES " &
                 "(1,'Registered','2022-01-15 00:00:00',100), (1,'Registered','2022-01-20 00:00:00',50.5), " &
                 "(1,'Registered','2022-03-02 00:00:00',200), (2,'Registered','2022-03-10 00:00:00',75), " &
                 "(1,'Registered','2024-06-01 00:00:00',120), (2,'Trial','2024-06-30 00:00:00',80)")
 
-        Dim ui As New Thread(
-            Sub()
-                Dim onError As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
-                AddHandler Application.ThreadException, onError
-                Try
-                    ' The program's connection class is its own OleDb stand-in, created by name.
-                    cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
-                    cnSOA.Open()
-                    g_lngCurrentSoftware = 1
-                    g_frmMain = New frmMain
-                    g_frmStat = New frmStat
-                    g_frmStat.Show()
-                    body(g_frmStat)
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    RemoveHandler Application.ThreadException, onError
-                    If g_frmStat IsNot Nothing Then g_frmStat.Close()
-                    g_frmMain.Dispose()
-                    If cnSOA IsNot Nothing Then cnSOA.Close()
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the form did not finish in time")
-        File.Delete(mDbPath)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        RunSta(Sub()
+                   OpenConnection()
+                   g_lngCurrentSoftware = 1
+                   g_frmMain = New frmMain
+                   g_frmStat = New frmStat
+                   g_frmStat.Show()
+                   body(g_frmStat)
+               End Sub,
+               Sub()
+                   If g_frmStat IsNot Nothing Then g_frmStat.Close()
+                   g_frmMain.Dispose()
+                   If cnSOA IsNot Nothing Then cnSOA.Close()
+                   File.Delete(DbPath)
+               End Sub, "the form did not finish in time")
     End Sub
 
     ' The grid's data rows, their cells (hidden column 0 left out) joined by "|".
@@ -104,14 +81,5 @@ Public Class StatTests
         Next
         Return result.ToArray()
     End Function
-
-    Private Sub Execute(ByVal sql As String)
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
 
 End Class

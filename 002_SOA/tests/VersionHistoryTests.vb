@@ -1,7 +1,5 @@
 Imports System.IO
-Imports System.Threading
 Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
 Imports aa
 Imports Xunit
 
@@ -11,8 +9,6 @@ Imports Xunit
 ''' </summary>
 <Collection("SOA program")>
 Public Class VersionHistoryTests
-
-    Private mDbPath As String
 
     <Fact>
     Public Sub TextHistoryListsEachVersionWithItsFixedBugs()
@@ -52,52 +48,26 @@ Public Class VersionHistoryTests
     ' answers the file dialog with a file name and returns what the form wrote there.
     Private Function SaveHistory(ByVal html As Boolean, ByVal fixedBugs As Boolean) As String
         Dim outputFile As String = Path.Combine(Path.GetTempPath(), "SOA.History." & Guid.NewGuid().ToString("N") & If(html, ".html", ".txt"))
-        Dim failure As Exception = Nothing
-
-        mDbPath = Path.Combine(Path.GetTempPath(), "SOA.History." & Guid.NewGuid().ToString("N") & ".dbs")
-        Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SOA.sql")))
+        CreateDatabase()
         Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('Order Desk')")
         Execute("INSERT INTO tblVersion (SoftwareID,Version,VersionReleaseDate,VersionDescription) VALUES " &
                 "(1,'1.0','2024-01-15 00:00:00','First release'),(1,'1.1','2024-03-20 00:00:00','Faster printing')")
         Execute("INSERT INTO tblBug (SoftwareID,BugExistVersion,BugPriority,BugImportance,BugFixedVersion,BugReporter,BugDescription) VALUES " &
                 "(1,'1.0',3,3,'1.1','Ann','Crash on save'),(1,'1.0',2,2,'1.0','Bob','Typo in menu'),(1,'1.1',1,1,'','Cy','Slow start')")
 
-        Dim ui As New Thread(
-            Sub()
-                AddHandler Application.ThreadException, Sub(sender, e) If failure Is Nothing Then failure = e.Exception
-                Try
-                    cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & mDbPath)
-                    cnSOA.Open()
-                    g_lngCurrentSoftware = 1
-                    g_frmMain = New frmMain
-
-                    frmGenerateVersionHistory_Main = New frmGenerateVersionHistory
-                    Dim form As frmGenerateVersionHistory = frmGenerateVersionHistory_Main
-                    WhenShown(Function() form, Sub(f)
-                                                   f.chkHtml.Checked = html
-                                                   f.chkFixedBug.Checked = fixedBugs
-                                                   ' The file dialog keeps the name it is given; its OK ends it.
-                                                   f.SaveFileDialog1.FileName = outputFile
-                                                   AnswerFileDialog()
-                                                   f.btnSave.PerformClick()
-                                               End Sub)
-                    form.ShowDialog()
-                Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                Finally
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        f.Close()
-                    Next
-                    cnSOA.Close()
-                End Try
-            End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-
-        Assert.True(ui.Join(TimeSpan.FromSeconds(60)), "the form did not finish in time")
-        File.Delete(mDbPath)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        RunProgram(Sub()
+                       frmGenerateVersionHistory_Main = New frmGenerateVersionHistory
+                       Dim form As frmGenerateVersionHistory = frmGenerateVersionHistory_Main
+                       WhenShown(Function() form, Sub(f)
+                                                      f.chkHtml.Checked = html
+                                                      f.chkFixedBug.Checked = fixedBugs
+                                                      ' The file dialog keeps the name it is given; its OK ends it.
+                                                      f.SaveFileDialog1.FileName = outputFile
+                                                      AnswerFileDialog()
+                                                      f.btnSave.PerformClick()
+                                                  End Sub)
+                       form.ShowDialog()
+                   End Sub, "the form did not finish in time")
         Assert.True(File.Exists(outputFile), "no history file was written")
         Dim result As String = File.ReadAllText(outputFile)
         File.Delete(outputFile)
@@ -114,18 +84,6 @@ Public Class VersionHistoryTests
         Next
     End Sub
 
-    ' Once the form that getForm returns is shown (a modal loop is running), act on it.
-    Private Sub WhenShown(Of T As Form)(ByVal getForm As Func(Of T), ByVal act As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim f As T = getForm()
-                                   If f Is Nothing OrElse Not f.Visible Then Exit Sub
-                                   timer.Stop()
-                                   act(f)
-                               End Sub
-        timer.Start()
-    End Sub
-
     ' Answers the next file dialog with OK.
     Private Sub AnswerFileDialog()
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -139,15 +97,6 @@ Public Class VersionHistoryTests
                                    Next
                                End Sub
         timer.Start()
-    End Sub
-
-    Private Sub Execute(ByVal sql As String)
-        Using con As New SqliteConnection("Data Source=" & mDbPath)
-            con.Open()
-            Using cmd As New SqliteCommand(sql, con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
     End Sub
 
 #End Region
