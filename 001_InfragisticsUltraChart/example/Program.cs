@@ -4,8 +4,7 @@ using System.Drawing.Imaging;
 using System.IO;
 using Infragistics.Win.UltraWinChart;
 
-// Draws the chart control's default chart (a column chart) from a table and saves it as chart.png,
-// then the same data as a 3D pie, doughnut and funnel (pie3d.png, doughnut3d.png, funnel3d.png).
+// Draws the chart control's default chart (a column chart) from a table and saves it as chart.png.
 class Program
 {
 	static void Main()
@@ -31,20 +30,5 @@ class Program
 		using (FileStream file = File.Create("chart.png"))
 			chart.SaveTo(file, ImageFormat.Png);
 		Console.WriteLine("chart.png written");
-
-		// The same data as 3D charts.
-		chart.TitleLeft.Visible = false;
-		chart.Legend.Visible = false;
-		Save(chart, Infragistics.UltraChart.Shared.Styles.ChartType.PieChart3D, "pie3d.png");
-		Save(chart, Infragistics.UltraChart.Shared.Styles.ChartType.DoughnutChart3D, "doughnut3d.png");
-		Save(chart, Infragistics.UltraChart.Shared.Styles.ChartType.FunnelChart3D, "funnel3d.png");
-	}
-
-	static void Save(UltraChart chart, Infragistics.UltraChart.Shared.Styles.ChartType type, string name)
-	{
-		chart.ChartType = type;
-		using (FileStream file = File.Create(name))
-			chart.SaveTo(file, ImageFormat.Png);
-		Console.WriteLine(name + " written");
 	}
 }

@@ -75,6 +75,32 @@ public class DefaultChartTests
 		Assert.True(a.rect.Right <= b.rect.Left && b.rect.Right <= c.rect.Left);
 		Assert.Equal(a.rect.Bottom, c.rect.Bottom);
 		Assert.True(HasText(chart, "Item 1"));
+
+		// Two rows of two columns: a group's bars differ in color, each takes its column's
+		// color in every group, and the legend names the columns with those colors.
+		DataTable table = new DataTable();
+		table.Columns.Add("Year", typeof(string));
+		table.Columns.Add("Sales", typeof(double));
+		table.Columns.Add("Costs", typeof(double));
+		table.Rows.Add("2005", 10.0, 5.0);
+		table.Rows.Add("2006", 20.0, 15.0);
+		chart = Chart(table);
+		chart.Legend.Visible = true;
+		columns = Columns(chart);
+		Assert.Equal(4, columns.Count);
+		Color sales = ((Box)columns[0]).PE.Fill, costs = ((Box)columns[1]).PE.Fill;
+		Assert.NotEqual(sales, costs);
+		Assert.Equal(sales, ((Box)columns[2]).PE.Fill);
+		Assert.Equal(costs, ((Box)columns[3]).PE.Fill);
+		Assert.True(HasText(chart, "Sales") && HasText(chart, "Costs"));
+		System.Collections.Generic.List<Color> swatches = new System.Collections.Generic.List<Color>();
+		foreach (Primitive p in chart.Scene)
+		{
+			if (p is Box && p.Row < 0)
+				swatches.Add(((Box)p).PE.Fill);
+		}
+		Assert.Contains(sales, swatches);
+		Assert.Contains(costs, swatches);
 	}
 
 	[Fact]

@@ -11,7 +11,8 @@ namespace Infragistics.UltraChart.Core.Layers
 {
 	/// <summary>
 	/// The 2D column chart: one group of columns per data row (labelled on the X axis), one
-	/// column per data column in each group, heights on a value axis (Y) with tick labels.
+	/// column per data column in each group, colored by its data column, heights on a value
+	/// axis (Y) with tick labels.
 	/// </summary>
 	public class ColumnLayer : Layer
 	{
@@ -132,8 +133,9 @@ namespace Infragistics.UltraChart.Core.Layers
 					int left = this.plotArea.X + (int)Math.Round(row * groupWidth + groupWidth * 0.1 + column * columnWidth);
 					int right = this.plotArea.X + (int)Math.Round(row * groupWidth + groupWidth * 0.1 + (column + 1) * columnWidth);
 					Box box = new Box(new Rectangle(left, Math.Min(top, baseline), Math.Max(1, right - left), Math.Abs(baseline - top)));
-					box.PE.Fill = this.ChartColorModel.getFillColor(row, column, value);
-					box.PE.Stroke = this.ChartColorModel.getOutlineColor(row, column, value);
+					// Each column takes its data column's color, whatever the number of rows.
+					box.PE.Fill = this.ChartColorModel.getFillColor(column, column, value);
+					box.PE.Stroke = this.ChartColorModel.getOutlineColor(column, column, value);
 					box.Row = row;
 					box.Column = column;
 					box.Value = value;

@@ -52,12 +52,15 @@ namespace Infragistics.UltraChart.Core.Layers
 		}
 
 		/// <summary>
-		/// Whether the items are colored by row, so the legend lists rows, not columns.
+		/// Whether the items are colored by row, so the legend lists rows, not columns. The
+		/// column chart colors its columns.
 		/// </summary>
 		private bool ItemsAreRows
 		{
 			get
 			{
+				if (((Infragistics.Win.UltraWinChart.UltraChart)this.component).ChartType == ChartType.ColumnChart)
+					return false;
 				SimpleColorModel model = this.ChartColorModel as SimpleColorModel;
 				return model == null || model.GetColorByRow();
 			}
@@ -100,9 +103,10 @@ namespace Infragistics.UltraChart.Core.Layers
 				}
 
 				double value = this.data.GetRowCount() > row && this.data.GetColumnCount() > column ? this.data.GetValue(row, column) : 0.0;
+				// The item's index is its color index, as the chart layers ask for it.
 				Box swatch = new Box(new Rectangle(x, y + 1, lineHeight - 2, lineHeight - 2));
-				swatch.PE.Fill = this.ChartColorModel.getFillColor(row, column, value);
-				swatch.PE.Stroke = this.ChartColorModel.getOutlineColor(row, column, value);
+				swatch.PE.Fill = this.ChartColorModel.getFillColor(i, i, value);
+				swatch.PE.Stroke = this.ChartColorModel.getOutlineColor(i, i, value);
 				scene.Add(swatch);
 
 				LabelStyle style = new LabelStyle();
