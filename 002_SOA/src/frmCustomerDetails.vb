@@ -318,12 +318,12 @@ Public Class frmCustomerDetails
         ' IsNumeric rejects empty text, so a price is always required once the field has been
         ' visited.
         If Not IsNumeric(txtTotalPrice.Text) Then
-            MessageBox.Show("Invalid value.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            RefuseInput(txtTotalPrice, "Invalid value.")
             ' Setting Cancel keeps the focus in the field until the value is corrected.
             eventArgs.Cancel = True
 
         ElseIf CDec(txtTotalPrice.Text) < 0 Then
-            MessageBox.Show("Invalid value.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            RefuseInput(txtTotalPrice, "Invalid value.")
             eventArgs.Cancel = True
         End If
     End Sub
@@ -333,7 +333,7 @@ Public Class frmCustomerDetails
         If Trim(txtLicenseQuantity.Text) = "" Then Exit Sub
 
         If Not IsNumeric(txtLicenseQuantity.Text) Then
-            MessageBox.Show("Invalid value.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            RefuseInput(txtLicenseQuantity, "Invalid value.")
             eventArgs.Cancel = True
 
         Else
@@ -342,7 +342,7 @@ Public Class frmCustomerDetails
             txtLicenseQuantity.Text = CStr(CInt(txtLicenseQuantity.Text))
 
             If CInt(txtLicenseQuantity.Text) < 0 Then
-                MessageBox.Show("Invalid value.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                RefuseInput(txtLicenseQuantity, "Invalid value.")
                 eventArgs.Cancel = True
             End If
         End If
@@ -357,7 +357,7 @@ Public Class frmCustomerDetails
         End If
 
         If Not IsValidEmail(txtCustomerEmail.Text) Then
-            MessageBox.Show("Invalid Email.", "Software and Order Administration", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            RefuseInput(txtCustomerEmail, "Invalid Email.")
             eventArgs.Cancel = True
         End If
     End Sub

@@ -30,6 +30,35 @@ Public Class ListFormsTests
     End Sub
 
     <Fact>
+    Public Sub BadCustomerEmailIsRefusedOnceAndNotSavedWithTheCustomer()
+        RunUi(Sub()
+                  OpenCustomers()
+                  Dim messages As List(Of String) = Answer(DialogResult.OK)
+                  WhenShown(Function() g_frmCustomerDetails, Sub(d As frmCustomerDetails)
+                                                                 d.txtCustomerName.Text = "Dave Stone"
+                                                                 d.txtCustomerEmail.Focus()
+                                                                 d.txtCustomerEmail.Text = "dave@@stone"
+                                                                 ' Clicking into another box, then OK, is refused; the focus stays.
+                                                                 d.txtCustomerAddress.Focus()
+                                                                 d.btnOK.Focus()
+                                                                 For i As Integer = 1 To 20
+                                                                     Application.DoEvents()
+                                                                     Threading.Thread.Sleep(20)
+                                                                 Next
+                                                                 Assert.Equal({"Invalid Email."}, messages)
+                                                                 Assert.Same(d.txtCustomerEmail, d.ActiveControl)
+                                                                 Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM tblCustomer"))
+                                                                 d.txtCustomerEmail.Text = "dave@stone.com"
+                                                                 d.btnOK.PerformClick()
+                                                             End Sub)
+                  g_frmCustomer.DoAddCustomer2()
+
+                  Assert.Single(messages)
+                  Assert.Equal("dave@stone.com", Scalar("SELECT CustomerEmail FROM tblCustomer WHERE CustomerName='Dave Stone'"))
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EditedCustomerReachesTheList()
         RunUi(Sub()
                   AddCustomer("Dan Lee")
