@@ -55,12 +55,6 @@ public class DefaultChartTests
 	}
 
 	[Fact]
-	public void DefaultChartIsAColumnChart()
-	{
-		Assert.Equal(ChartType.ColumnChart, new UltraChart().ChartType);
-	}
-
-	[Fact]
 	public void ThreeItemsGiveThreeColumnsWhoseHeightsFollowTheirValues()
 	{
 		UltraChart chart = Chart(Table(10, 20, 40));

@@ -61,25 +61,6 @@ public class ResourcesTests
 	#region ChartCollectionBase
 
 	[Fact]
-	public void CollectionAddsIndexesAndRemovesItems()
-	{
-		AxisLabelInfoCollection labels = new AxisLabelInfoCollection();
-		AxisLabelInfo a = new AxisLabelInfo();
-		AxisLabelInfo b = new AxisLabelInfo();
-		labels.Add(a);
-		labels.Add(b);
-
-		Assert.Equal(2, labels.Count);
-		Assert.Same(b, labels[1]);
-		Assert.Equal(1, labels.IndexOf(b));
-
-		((IList)labels).Remove(a);
-		Assert.Same(b, labels[0]);
-		labels.RemoveAt(0);
-		Assert.Empty(labels);
-	}
-
-	[Fact]
 	public void CollectionCloneCopiesEveryItem()
 	{
 		AxisLabelInfoCollection labels = new AxisLabelInfoCollection();

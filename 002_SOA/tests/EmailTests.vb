@@ -1,10 +1,5 @@
-Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Threading
-Imports System.Windows.Forms
-Imports aa
-Imports Xunit
 
 ''' <summary>
 ''' E-mail templates and sending, over a database made from SOA.sql and a small SMTP server on

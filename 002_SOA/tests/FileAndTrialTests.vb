@@ -1,10 +1,4 @@
-Imports System.IO
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports Microsoft.Win32
-Imports Mono.Data.Sqlite
-Imports aa
-Imports Xunit
 
 ''' <summary>
 ''' File → Backup Database and Open Database, the SOA.sck copy made on closing and used by the start,
@@ -80,6 +74,26 @@ Public Class FileAndTrialTests
                   Assert.Equal({"Order Desk"}, TreeProducts())
                   g_frmMain.Close()
               End Sub, AddressOf CloseForms, "the forms did not finish in time")
+    End Sub
+
+    <Fact>
+    Public Sub FileExitWritesTheBarLayoutWithTheProductToolbarsHidden()
+        MakeDatabase("Order Desk")
+        RunSta(Sub()
+                   OpenConnection()
+                   g_frmSoftware = Nothing : g_frmCustomer = Nothing : g_frmBUG = Nothing : g_frmVersion = Nothing : g_frmEmail = Nothing : g_frmStat = Nothing
+                   g_frmMain = New frmMain
+                   g_frmMain.Show()
+                   Application.DoEvents()
+                   OpenFirstProduct()
+                   Assert.True(g_frmMain.DotNetBarManager1.Bars("ToolBar_Software").Visible)
+                   ClickItem(g_frmMain, "mnuFileExit")
+               End Sub, AddressOf CloseForms, "the forms did not finish in time")
+
+        Dim layout As New Xml.XmlDocument
+        layout.Load(Path.Combine(Application.StartupPath, "SOA.lyt"))
+        Assert.Equal("true", layout.SelectSingleNode("//bar[@name='MainMenu']/@visible").Value)
+        Assert.Equal("false", layout.SelectSingleNode("//bar[@name='ToolBar_Software']/@visible").Value)
     End Sub
 
     <Fact>
@@ -210,7 +224,7 @@ Public Class FileAndTrialTests
     ' SOA.dbs beside the program, made from SOA.sql, with one product.
     Private Sub MakeDatabase(ByVal product As String)
         CreateDatabase(mDbPath)
-        Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('" & product & "')")
+        Execute("INSERT INTO tblSoftware (SoftwareName) VALUES (@name)", product)
     End Sub
 
     ' Stores the trial data as WriteTrialInfo stores it on the day of the last use: the same ten

@@ -1,7 +1,3 @@
-Imports System.Windows.Forms
-Imports aa
-Imports Xunit
-
 ''' <summary>
 ''' The customer, bug and version lists over a database made from SOA.sql with one product. Each
 ''' test runs on its own UI thread; modal dialogs and questions are answered by a timer.
@@ -136,6 +132,21 @@ Public Class ListFormsTests
                   Assert.True(g_frmMain.DotNetBarManager1.Bars("ToolBar_Bugs").Visible)
                   ' Disposed, not closed: on closing, the main window copies SOA.dbs beside the test host.
                   g_frmMain.Dispose()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShowColumnsHidesTheUncheckedCustomerColumns()
+        RunUi(Sub()
+                  OpenCustomers()
+                  WhenShown(Function() ShowColumnsForm, Sub(d As frmShowColumns)
+                                                            d.clbColumns.SetItemChecked(d.clbColumns.Items.IndexOf("Email"), False)
+                                                            d.btnOK.PerformClick()
+                                                        End Sub)
+                  g_frmCustomer.mnuShowColumns.PerformClick()
+
+                  Assert.False(g_frmCustomer.vsfGrid.Cols("CustomerEmail").Visible)
+                  Assert.True(g_frmCustomer.vsfGrid.Cols("CustomerName").Visible)
               End Sub)
     End Sub
 

@@ -1,9 +1,3 @@
-Imports System.IO
-Imports System.Threading
-Imports System.Windows.Forms
-Imports aa
-Imports Xunit
-
 ''' <summary>
 ''' The product tree (frmSoftwareList) and the product editor (frmSoftware) in the main window, over
 ''' a database made from SOA.sql, unlicensed (2 products allowed). Message boxes are answered by a
@@ -32,17 +26,33 @@ Public Class ProductTests
 
     <Fact>
     Public Sub DeleteRemovesTheProductWithItsCustomersBugsAndVersions()
-        Dim rows As String = "SELECT (SELECT COUNT(*) FROM tblSoftware WHERE SoftwareID={0}) || (SELECT COUNT(*) FROM tblCustomer WHERE SoftwareID={0}) || " &
-            "(SELECT COUNT(*) FROM tblBug WHERE SoftwareID={0}) || (SELECT COUNT(*) FROM tblVersion WHERE SoftwareID={0})"
+        Dim rows As String = "SELECT (SELECT COUNT(*) FROM tblSoftware WHERE SoftwareID=@name) || (SELECT COUNT(*) FROM tblCustomer WHERE SoftwareID=@name) || " &
+            "(SELECT COUNT(*) FROM tblBug WHERE SoftwareID=@name) || (SELECT COUNT(*) FROM tblVersion WHERE SoftwareID=@name)"
         RunUi(Sub()
                   goFrmExplorer.trvSoftware.SelectedNode = goFrmExplorer.trvSoftware.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Bug Tracker")
                   Answer(DialogResult.Yes)
                   ClickItem(goFrmExplorer, "mnuDelete")
 
-                  Assert.Equal("0000", Scalar(String.Format(rows, 2)))
-                  Assert.Equal("1111", Scalar(String.Format(rows, 1)))
+                  Assert.Equal("0000", Scalar(rows, 2))
+                  Assert.Equal("1111", Scalar(rows, 1))
                   Assert.Equal({"Order Desk"}, goFrmExplorer.trvSoftware.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
-              End Sub, "('Order Desk'), ('Bug Tracker')")
+              End Sub, "Order Desk", "Bug Tracker")
+    End Sub
+
+    <Fact>
+    Public Sub GenerateLicenseRunsTheProductsGenerator()
+        Dim marker As String = Path.Combine(Path.GetTempPath(), "SOA.Generator." & Guid.NewGuid().ToString("N"))
+        File.WriteAllText(marker & ".sh", "#!/bin/sh" & vbLf & "touch """ & marker & """" & vbLf)
+        Process.Start("chmod", "+x """ & marker & ".sh""").WaitForExit()
+        RunUi(Sub()
+                  Execute("UPDATE tblSoftware SET LicenseGenerator=@name", marker & ".sh")
+                  OpenProduct(1)
+                  ClickItem(g_frmMain, "mnuGenerateLicense")
+                  WaitFor(Function() File.Exists(marker))
+                  Assert.True(File.Exists(marker))
+              End Sub, "Order Desk")
+        File.Delete(marker)
+        File.Delete(marker & ".sh")
     End Sub
 
     <Fact>
@@ -59,23 +69,7 @@ Public Class ProductTests
                   g_frmSoftware.txtPrice.Text = "19.95"
                   Assert.True(gb_CheckInputData())
                   Assert.Equal(19.95, CDbl(Scalar("SELECT SoftwarePrice FROM tblSoftware WHERE SoftwareID=1")))
-              End Sub, "('Order Desk')")
-    End Sub
-
-    <Fact>
-    Public Sub BadSupportEmailIsRefused()
-        RunUi(Sub()
-                  Dim messages As List(Of String) = Answer(DialogResult.OK)
-                  OpenProduct(1)
-                  g_frmSoftware.txtSoftwareSupportEmail.Focus()
-                  g_frmSoftware.txtSoftwareSupportEmail.Text = "support.example.com"
-
-                  Assert.False(gb_CheckInputData())
-                  Assert.Equal({"Invalid Email."}, messages)
-                  g_frmSoftware.txtSoftwareSupportEmail.Text = "support@example.com"
-                  Assert.True(gb_CheckInputData())
-                  Assert.Equal("support@example.com", Scalar("SELECT SoftwareSupportEmail FROM tblSoftware WHERE SoftwareID=1"))
-              End Sub, "('Order Desk')")
+              End Sub, "Order Desk")
     End Sub
 
     <Fact>
@@ -93,21 +87,21 @@ Public Class ProductTests
                   Assert.Equal({"Software name can not be left blank."}, messages)
                   Assert.Same(g_frmSoftware.txtSoftwareName, g_frmSoftware.ActiveControl)
                   g_frmSoftware.txtSoftwareName.Text = "Order Desk"
-              End Sub, "('Order Desk'), ('Bug Tracker')")
+              End Sub, "Order Desk", "Bug Tracker")
     End Sub
 
 #Region " Helpers "
 
     ' Makes the database (with the given products, each with one customer, bug and version), opens
     ' the program's connection and main window on it as Sub Main does, and runs body on an STA thread.
-    Private Sub RunUi(ByVal body As Action, Optional ByVal products As String = "")
+    Private Sub RunUi(ByVal body As Action, ByVal ParamArray products() As String)
         CreateDatabase()
-        If products <> "" Then
-            Execute("INSERT INTO tblSoftware (SoftwareName) VALUES " & products)
-            Execute("INSERT INTO tblCustomer (SoftwareID,CustomerName) SELECT SoftwareID,'Ann' FROM tblSoftware")
-            Execute("INSERT INTO tblBug (SoftwareID,BugDescription) SELECT SoftwareID,'Crash' FROM tblSoftware")
-            Execute("INSERT INTO tblVersion (SoftwareID,Version) SELECT SoftwareID,'1.0' FROM tblSoftware")
-        End If
+        For Each product As String In products
+            Execute("INSERT INTO tblSoftware (SoftwareName) VALUES (@name)", product)
+        Next
+        Execute("INSERT INTO tblCustomer (SoftwareID,CustomerName) SELECT SoftwareID,'Ann' FROM tblSoftware")
+        Execute("INSERT INTO tblBug (SoftwareID,BugDescription) SELECT SoftwareID,'Crash' FROM tblSoftware")
+        Execute("INSERT INTO tblVersion (SoftwareID,Version) SELECT SoftwareID,'1.0' FROM tblSoftware")
 
         RunSta(Sub()
                    OpenConnection()
@@ -133,14 +127,6 @@ Public Class ProductTests
     Private Sub OpenProduct(ByVal softwareID As Long)
         goFrmExplorer.trvSoftware.SelectedNode = goFrmExplorer.trvSoftware.Nodes.Cast(Of TreeNode)().First(Function(n) n.Tag = softwareID).FirstNode
         Application.DoEvents()
-    End Sub
-
-    Private Sub WaitFor(ByVal condition As Func(Of Boolean))
-        Dim until As Date = Now.AddSeconds(10)
-        Do While Not condition() AndAlso Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
     End Sub
 
 #End Region

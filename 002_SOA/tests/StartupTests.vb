@@ -1,9 +1,3 @@
-Imports System.IO
-Imports System.Threading
-Imports System.Windows.Forms
-Imports aa
-Imports Xunit
-
 Public Class StartupTests
 
     ''' <summary>

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports aa
-Imports Xunit
-
 ''' <summary>
 ''' The sales statistics of frmStat over a database made from SOA.sql with two products and
 ''' registered sales in 2022 and 2024 (and a trial customer, which is no sale).

@@ -1,11 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports System.Threading
-Imports System.Windows.Forms
-Imports Mono.Data.Sqlite
-Imports aa
-Imports Xunit
-
 ''' <summary>
 ''' What the tests share: the test database made from SOA.sql, the UI thread they run on and the
 ''' timers that act on dialogs and message boxes once they show.
@@ -33,10 +25,12 @@ Friend Module TestSupport
         End Using
     End Sub
 
-    Friend Function Scalar(ByVal sql As String) As Object
+    ' The first value sql selects, with @name set to name if one is given.
+    Friend Function Scalar(ByVal sql As String, Optional ByVal name As Object = Nothing) As Object
         Using con As New SqliteConnection("Data Source=" & DbPath)
             con.Open()
             Using cmd As New SqliteCommand(sql, con)
+                If name IsNot Nothing Then cmd.Parameters.AddWithValue("@name", name)
                 Return cmd.ExecuteScalar()
             End Using
         End Using
@@ -109,6 +103,15 @@ Friend Module TestSupport
                                    act(f)
                                End Sub
         timer.Start()
+    End Sub
+
+    ' Runs the UI until condition holds, for 10 seconds at most.
+    Friend Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(10)
+        Do While Not condition() AndAlso Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
     End Sub
 
     ' Answers every message box (with once, only the next) with result; the returned list

@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Windows.Forms
-Imports aa
-Imports Xunit
-
 ''' <summary>
 ''' Version > Generate Version History over a database made from SOA.sql with one product, two
 ''' versions and three bugs (one fixed in each version, one not fixed).

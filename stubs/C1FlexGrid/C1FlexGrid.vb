@@ -1,9 +1,6 @@
 ' Stand-in for the ComponentOne C1FlexGrid control (only the members the program calls), drawn
 ' by a DataGridView. Rows are numbered like the original: the fixed rows come first (with
 ' Rows.Fixed = 1, row 0 is the header row holding the column captions), then the data rows.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace C1.Win.C1FlexGrid
 

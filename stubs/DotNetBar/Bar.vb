@@ -1,9 +1,6 @@
 ' Stand-in for DevComponents DotNetBar: a bar of the manager, built from its element in the
 ' definition file. type "menu" is a menu strip, "toolbar" a tool strip, "status" a status strip,
 ' "dock" a docking window (a captioned panel around its DockContainerItem's control).
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports System.Xml
 
 Namespace DevComponents.DotNetBar
 

@@ -1,7 +1,6 @@
 ' Stand-in for DevComponents DotNetBar: a DockSite is the panel along one edge of a form that
 ' holds the manager's bars; it takes the height (top, bottom) or width (left, right) of its
 ' visible bars, and hides when it has none.
-Imports System.Windows.Forms
 
 Namespace DevComponents.DotNetBar
 

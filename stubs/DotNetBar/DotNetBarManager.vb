@@ -4,10 +4,7 @@
 ' (ItemClick, sender = the item) and asks the form for the controls of docking windows
 ' (ContainerLoadControl, sender = the DockContainerItem). SaveLayout/LoadLayout keep which bars
 ' are visible.
-Imports System.ComponentModel
 Imports System.IO
-Imports System.Windows.Forms
-Imports System.Xml
 
 Namespace DevComponents.DotNetBar
 

@@ -1,9 +1,6 @@
 ' Stand-in for DevComponents DotNetBar: the items of a bar, shown as WinForms tool strip items.
 ' As in the original, Text, Enabled and Checked set on an item go to every item of the same
 ' name in the manager (a command in the menu and on a toolbar stays in step).
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports System.Xml
 
 Namespace DevComponents.DotNetBar
 

@@ -1,9 +1,7 @@
 ' Stand-in for DevComponents DotNetBar's TabStrip in MDI mode: one tab per MDI child of MdiForm
 ' (clicking a tab activates that child), the active child's tab checked, and a close button for
 ' the active child. The strip shows only while the form has MDI children.
-Imports System.Drawing
 Imports System.Reflection
-Imports System.Windows.Forms
 
 Namespace DevComponents.DotNetBar
 

@@ -1,9 +1,6 @@
 ' Stand-in for the PureComponents NicePanel control: a container panel painted with the
 ' gradient and border of its ContainerStyle. Header and footer settings are kept as set.
-Imports System.ComponentModel
-Imports System.Drawing
 Imports System.Drawing.Drawing2D
-Imports System.Windows.Forms
 
 Namespace PureComponents.NicePanel
 

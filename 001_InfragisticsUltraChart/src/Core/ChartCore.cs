@@ -116,11 +116,6 @@ namespace Infragistics.UltraChart.Core
 			return this.chartLayer;
 		}
 
-		public LegendLayer GetLegendLayer()
-		{
-			return this.legendLayer;
-		}
-
 		protected virtual Layer CreateLayer(ChartType type)
 		{
 			switch (type)

@@ -201,9 +201,6 @@ Module ag
         Return success
     End Function
 
-    ''' <summary>
-    ''' Only letters, digits, '-', '_', '@' and '.' are allowed; an empty string fails the pattern.
-    ''' </summary>
     ' Shows a Validating handler's refusal. Mono raises Validating again while the focus stays in the
     ' refused box: a second time for the same click, and each time the main window is activated again,
     ' as when the message closes (the message came back without end). Those refuse without a message.
@@ -216,6 +213,9 @@ Module ag
         box.BeginInvoke(New MethodInvoker(Sub() mblnRefusing = False))
     End Sub
 
+    ''' <summary>
+    ''' Only letters, digits, '-', '_', '@' and '.' are allowed; an empty string fails the pattern.
+    ''' </summary>
     Public Function IsValidEmail(ByVal email As String) As Boolean
         'Return True if email is correct
         'Return False if email is not correct

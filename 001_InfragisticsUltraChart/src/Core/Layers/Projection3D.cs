@@ -32,11 +32,6 @@ namespace Infragistics.UltraChart.Core.Layers
 		{
 			return a.X * b.X + a.Y * b.Y + a.Z * b.Z;
 		}
-
-		public static Vector3D Cross(Vector3D a, Vector3D b)
-		{
-			return new Vector3D(a.Y * b.Z - a.Z * b.Y, a.Z * b.X - a.X * b.Z, a.X * b.Y - a.Y * b.X);
-		}
 	}
 
 	/// <summary>

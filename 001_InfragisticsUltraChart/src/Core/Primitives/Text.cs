@@ -32,11 +32,6 @@ namespace Infragistics.UltraChart.Core.Primitives
 			return this.text;
 		}
 
-		public void SetTextString(string text)
-		{
-			this.text = text;
-		}
-
 		public Text Clone()
 		{
 			Text t = new Text(this.bounds, this.text, this.labelStyle.Clone());

@@ -63,7 +63,6 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		private int row = 0;
 		private int column = 0;
 		private string itemFormatString = "<DATA_VALUE:00.##>";
-		private Font chartTextFont = DefaultConstants.D_TextFont;
 		private Color fontColor = Color.Black;
 		private bool visible = true;
 
@@ -106,17 +105,6 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			set
 			{
 				this.itemFormatString = value;
-				this.UpdateAll(false, true);
-			}
-		}
-
-		[NotifyParentProperty(true)]
-		public Font ChartTextFont
-		{
-			get { return this.chartTextFont; }
-			set
-			{
-				this.chartTextFont = value;
 				this.UpdateAll(false, true);
 			}
 		}

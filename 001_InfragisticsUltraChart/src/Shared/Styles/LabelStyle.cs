@@ -73,36 +73,6 @@ namespace Infragistics.UltraChart.Shared.Styles
 			}
 		}
 
-		/// <summary>
-		/// Whether text running over its bounds is cut off.
-		/// </summary>
-		[DefaultValue(true)]
-		[NotifyParentProperty(true)]
-		public bool ClipText
-		{
-			get { return this.clipText; }
-			set
-			{
-				this.clipText = value;
-				this.UpdateParentProperty();
-			}
-		}
-
-		/// <summary>
-		/// Whether text wider than its bounds is broken into lines.
-		/// </summary>
-		[DefaultValue(false)]
-		[NotifyParentProperty(true)]
-		public bool WrapText
-		{
-			get { return this.wrapText; }
-			set
-			{
-				this.wrapText = value;
-				this.UpdateParentProperty();
-			}
-		}
-
 		[DefaultValue(StringAlignment.Near)]
 		[NotifyParentProperty(true)]
 		public StringAlignment HorizontalAlign
