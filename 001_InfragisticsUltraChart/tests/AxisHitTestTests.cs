@@ -58,6 +58,17 @@ public class AxisHitTestTests
 	}
 
 	[Fact]
+	public void AWindowOverTheWholeRangeFollowsANewMaximum()
+	{
+		SetAxis3D axis = Axis(0, 100, 0, 400);
+		axis.WindowMinimum = 0;
+		axis.WindowMaximum = 100;
+		axis.Maximum = 200;
+		Assert.Equal(200.0, (double)axis.WindowMaximum, 6);
+		Assert.Equal(200.0, axis.Map(100), 6);
+	}
+
+	[Fact]
 	public void HitTestFindsAColumnAndAPointThatHitsItBack()
 	{
 		DataTable table = new DataTable();

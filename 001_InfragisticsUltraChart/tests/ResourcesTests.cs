@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.ComponentModel;
 using System.Drawing;
 using Infragistics.UltraChart.Core.Primitives;
 using Infragistics.UltraChart.Core.Util;
@@ -93,6 +94,18 @@ public class ResourcesTests
 		Assert.Equal(1, second.Invalidations);
 	}
 
+	[Fact]
+	public void CollectionFindsItsItemsThroughIList()
+	{
+		AxisLabelInfoCollection labels = new AxisLabelInfoCollection();
+		AxisLabelInfo a = new AxisLabelInfo();
+		labels.Add(new AxisLabelInfo());
+		labels.Add(a);
+
+		Assert.Equal(1, ((IList)labels).IndexOf(a));
+		Assert.True(((IList)labels).Contains(a));
+	}
+
 	#endregion
 
 	#region Location
@@ -151,6 +164,34 @@ public class ResourcesTests
 
 		labels.Offset(10, 5);
 		Assert.Equal(new Rectangle(10, 45, 200, 30), labels[1].TextPrimitive.bounds);
+	}
+
+	#endregion
+
+	#region Defaults
+
+	[Fact]
+	public void FreshAppearancesHoldTheirDeclaredDefaults()
+	{
+		foreach (ChartAppearance app in new ChartAppearance[] { new Cone3DAppearance(), new Pyramid3DAppearance() })
+		{
+			PropertyDescriptor axis = TypeDescriptor.GetProperties(app)["Axis"];
+			Assert.Equal(((DefaultValueAttribute)axis.Attributes[typeof(DefaultValueAttribute)]).Value, axis.GetValue(app));
+		}
+		Assert.False(new RadarChartAppearance().ShouldSerialize());
+	}
+
+	[Fact]
+	public void ResetOwnersLabelStyleGivesTheGanttChartItsOwnLinkedCopy()
+	{
+		CountingComponent component = new CountingComponent();
+		GanttChartAppearance gantt = new GanttChartAppearance(component);
+		gantt.ResetOwnersLabelStyle();
+		int redraws = component.Invalidations;
+
+		gantt.OwnersLabelStyle.FontColor = Color.Red;
+		Assert.Equal(Color.Black, DefaultConstants.D_GanttChartOwnersLabelStyle.FontColor);
+		Assert.Equal(redraws + 1, component.Invalidations);
 	}
 
 	#endregion

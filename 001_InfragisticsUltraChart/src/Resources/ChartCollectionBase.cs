@@ -294,7 +294,7 @@ namespace Infragistics.UltraChart.Resources
 		
 		bool IList.Contains( object item )
 		{
-			return this.Contains(item as ChartLayerAppearance);
+			return this.List.Contains(item);
 		}
 
 		#endregion // Contains
@@ -302,11 +302,11 @@ namespace Infragistics.UltraChart.Resources
         #region IndexOfIList
 
 		/// <summary>
-		/// Same cast as Contains: an item that is not a ChartLayerAppearance is looked up as null.
+		/// Looks up any item, whatever the collection's item type.
 		/// </summary>
 		int IList.IndexOf(object item)
 		{
-			return this.IndexOf(item as ChartLayerAppearance);
+			return this.IndexOf(item);
 		}
 
 		#endregion

@@ -521,9 +521,10 @@ namespace Infragistics.UltraChart.Core.Layers
 			{
 				valuesInOthers = primitiveUnderObservation.Tags["OthersList"] as ArrayList;
 			}
-			else if (core.ChartType == ChartType.PieChart || core.ChartType == ChartType.DoughnutChart)
+			else if (core.ChartType == ChartType.PieChart || core.ChartType == ChartType.DoughnutChart || primitiveUnderObservation.Layer is PieLayer)
 			{
-				PieLayer layer = (PieLayer)core.GetChartLayer();
+				// In a composite chart the flat pie is the primitive's own layer.
+				PieLayer layer = primitiveUnderObservation.Layer as PieLayer ?? (PieLayer)core.GetChartLayer();
 				valuesInOthers = layer.GetOthersListValue();
 			}
 			else

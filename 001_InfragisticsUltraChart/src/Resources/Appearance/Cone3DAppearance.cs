@@ -87,7 +87,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		/// </summary>
 		[LocalizedDescription("SR_20062_26")]
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
-		[DefaultValue( HierarchicalChartAxis.HeightAndRadius )]
+		[DefaultValue( HierarchicalChartAxis.HeightWithSlopeConstant )]
 		[NotifyParentProperty(true)]
 		[System.Web.UI.PersistenceMode( System.Web.UI.PersistenceMode.Attribute)]
 		public override HierarchicalChartAxis Axis 

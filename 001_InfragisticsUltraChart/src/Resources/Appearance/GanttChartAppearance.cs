@@ -41,9 +41,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
             // update for each setting, and turned back on when it is done.
             this._emptyPercentagesPE.SetNoUpdate(true);
             this._emptyPercentagesPE.ElementType = PaintElementType.SolidFill;
-            // The constructor makes this fill solid white with opacity 255.
-            // ResetEmptyPercentagesPE makes it transparent with opacity 0, so a reset does not
-            // give back the value the constructor set.
+            // The constructor makes this fill solid white with opacity 255, as
+            // ResetEmptyPercentagesPE does.
             this._emptyPercentagesPE.Fill = Color.White;
             this._emptyPercentagesPE.FillOpacity = 255;
             this._emptyPercentagesPE.SetNoUpdate(false);
@@ -340,8 +339,8 @@ namespace Infragistics.UltraChart.Resources.Appearance
             // earlier PaintElement stops matching this property.
             EmptyPercentagesPE = new PaintElement(this, "EmptyPercentagesPE");
             EmptyPercentagesPE.ElementType =PaintElementType.SolidFill;
-            EmptyPercentagesPE.FillOpacity = 0;
-            EmptyPercentagesPE.Fill = Color.Transparent;
+            EmptyPercentagesPE.FillOpacity = 255;
+            EmptyPercentagesPE.Fill = Color.White;
         }
 
         #endregion EmptyPercentagesPE
@@ -607,9 +606,12 @@ namespace Infragistics.UltraChart.Resources.Appearance
             [EditorBrowsableAttribute(EditorBrowsableState.Never)]
             public void ResetOwnersLabelStyle()
             {
-                // This assigns the shared default instance itself, not a clone, and does not
-                // repeat the component and parent setup from the constructor.
-                this.OwnersLabelStyle = DefaultConstants.D_GanttChartOwnersLabelStyle;
+                // Like the constructor, this takes a clone of the shared default and links it to
+                // the component and to OwnersLabelStyle.
+                this.OwnersLabelStyle = DefaultConstants.D_GanttChartOwnersLabelStyle.Clone();
+                this._ownersLabelStyle.component = this.component;
+                this._ownersLabelStyle.SetParentAppearance( this );
+                this._ownersLabelStyle.SetParentProperty( "OwnersLabelStyle" );
             }
 
 
@@ -626,8 +628,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
         [EditorBrowsableAttribute(EditorBrowsableState.Never)]
         public override bool ShouldSerialize()
         {
-            // The empty-percentages paint element is not part of this check, although Reset does
-            // not reset it either.
+            // The empty-percentages paint element is not part of this check.
             return  this.ShouldSerializeColumns () ||
                     this.ShouldSerializeItemSpacing () ||
                     this.ShouldSerializeSeriesSpacing () ||
@@ -667,6 +668,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
             // Each reset of a paint element or style replaces the object, so references held
             // earlier no longer match the properties.
             this.ResetCompletePercentagesPE ();
+            this.ResetEmptyPercentagesPE ();
                     
             // Links
             //
@@ -678,8 +680,6 @@ namespace Infragistics.UltraChart.Resources.Appearance
             // Owners
             //
             this.ResetShowOwners ();
-            // ResetEmptyPercentagesPE is not called here, so Reset leaves the empty-percentages
-            // paint element as it is.
             this.ResetOwnersLabelStyle ();
         }
 

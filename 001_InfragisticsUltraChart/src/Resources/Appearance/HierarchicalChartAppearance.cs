@@ -255,9 +255,9 @@ namespace Infragistics.UltraChart.Resources.Appearance
         public virtual void ResetChartText()
         {
             // Replaces the collection rather than clearing it, so code holding the old instance no
-            // longer sees changes. Unlike the constructor, this passes ChartComponent and does not
-            // call UpdateAll.
-            _ChartText = new ChartTextCollection(this.ChartComponent);
+            // longer sees changes. Like the constructor, this passes the appearance as the owner.
+            _ChartText = new ChartTextCollection(this);
+            this.UpdateAll(false, true);
         }
         #endregion
 
@@ -279,8 +279,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
             // The labels object gets the component directly and can be re-bound later through
             // SetComponent. The constructor may run with a null component.
             _Labels = new HierarchicalChartLabelsAppearance(chartComponent);
-            // The constructor passes the appearance itself as the owner, whereas ResetChartText
-            // passes ChartComponent.
+            // The appearance itself is the owner, as in ResetChartText.
             _ChartText = new ChartTextCollection(this);
         }
         #endregion Constructors

@@ -606,6 +606,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 				this.ShouldSerializeBorderColor()						||
 				this.ShouldSerializeBorderStyle()						||
 				this.ShouldSerializeBorderThickness()					||
+				this.ShouldSerializeDataAssociation()					||
 				this.ShouldSerializeFont()								||
 				this.ShouldSerializeFontColor()							||
 				this.ShouldSerializeFormatString()						||
@@ -652,8 +653,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		[ EditorBrowsable( EditorBrowsableState.Never ) ]
 		public void ResetDataAssociation( )
 		{
-			// Assigns the field directly rather than going through the DataAssociation setter.
-			this.chartTypeData = Infragistics.UltraChart.Shared.Styles.ChartTypeData.DefaultData;
+			this.DataAssociation = Infragistics.UltraChart.Shared.Styles.ChartTypeData.DefaultData;
 		}
 
 		/// <summary>

@@ -309,8 +309,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		[ EditorBrowsable( EditorBrowsableState.Never ) ]
 		public void ResetNullHandling( )
 		{
-			// Assigns the field directly rather than going through the NullHandling setter.
-			this.nullHandling = Infragistics.UltraChart.Shared.Styles.NullHandling.Zero;
+			this.NullHandling = Infragistics.UltraChart.Shared.Styles.NullHandling.Zero;
 		}
 
 		/// <summary>

@@ -86,7 +86,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		///		the mathematically calculated radius will depend on the height
 		/// </summary>
 		[LocalizedDescription("SR_20062_26")]
-		[DefaultValue( HierarchicalChartAxis.HeightAndRadius )]
+		[DefaultValue( HierarchicalChartAxis.HeightWithSlopeConstant )]
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
 		[NotifyParentProperty(true)]
 		[System.Web.UI.PersistenceMode( System.Web.UI.PersistenceMode.Attribute)]

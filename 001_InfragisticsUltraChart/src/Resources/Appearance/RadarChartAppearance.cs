@@ -23,7 +23,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		private bool colorFill = false;
 		private LineCapStyle endStyle = LineCapStyle.NoAnchor;
 		private bool midPointAnchors = true;
-		private float splineTension	= 0.0f;
+		private float splineTension	= 0.3f;
 		private NullHandling _nullHandling = NullHandling.Zero;
 
 		/// <summary>
