@@ -62,7 +62,7 @@ Public Class frmCustomerDetails
         cmdInsert.InsertCommand.Parameters.Add( _
             "@CustomerFax", OleDb.OleDbType.VarChar, 50, "CustomerFax")
         cmdInsert.InsertCommand.Parameters.Add( _
-            "@CustomerMemo", OleDb.OleDbType.VarChar, 2000, "CustomerMemo")
+            "@CustomerMemo", OleDb.OleDbType.VarChar, 10000, "CustomerMemo")
         cmdInsert.InsertCommand.Parameters.Add( _
             "@CustomerOrderID", OleDb.OleDbType.VarChar, 50, "CustomerOrderID")
         cmdInsert.InsertCommand.Parameters.Add( _
@@ -75,7 +75,7 @@ Public Class frmCustomerDetails
         cmdInsert.InsertCommand.Parameters.Add( _
             "@CustomerLicenseQuantity", OleDb.OleDbType.BigInt, 8, "CustomerLicenseQuantity")
         cmdInsert.InsertCommand.Parameters.Add( _
-            "@CustomerPurchaseMemo", OleDb.OleDbType.VarChar, 2000, "CustomerPurchaseMemo")
+            "@CustomerPurchaseMemo", OleDb.OleDbType.VarChar, 10000, "CustomerPurchaseMemo")
         cmdInsert.InsertCommand.Parameters.Add( _
             "@CustomerSoftwareUniqueID", OleDb.OleDbType.VarChar, 2000, "CustomerSoftwareUniqueID")
         cmdInsert.InsertCommand.Parameters.Add( _
@@ -110,10 +110,11 @@ Public Class frmCustomerDetails
         rowInsert("CustomerPurchaseStatus") = Trim(cmbCustomerStatus.Text)
         rowInsert("CustomerPurchaseMethord") = Trim(cmbPurchaseMethord.Text)
         rowInsert("CustomerPurchaseDate") = dtpPurchaseDate.Value
-        ' A blank quantity leaves the column unset. On insert that means the row's default value;
-        ' on update the stored value stays as it was.
+        ' A blank quantity is saved as 0, the column's default; on update the stored value stays
+        ' as it was.
+        rowInsert("CustomerLicenseQuantity") = 0
         If Trim(txtLicenseQuantity.Text) <> "" Then _
-            rowInsert("CustomerLicenseQuantity") = CInt(txtLicenseQuantity.Text)
+            rowInsert("CustomerLicenseQuantity") = CLng(txtLicenseQuantity.Text)
         rowInsert("CustomerPurchaseMemo") = Trim(txtPurchaseMemo.Text)
         rowInsert("CustomerSoftwareUniqueID") = Trim(txtCustomerSoftwareUniqueID.Text)
         rowInsert("CustomerSoftwareLicenseKey") = Trim(txtCustomerSoftwareLicenseKey.Text)
@@ -240,7 +241,7 @@ Public Class frmCustomerDetails
         rowUpdate("CustomerPurchaseMethord") = Trim(cmbPurchaseMethord.Text)
         rowUpdate("CustomerPurchaseDate") = dtpPurchaseDate.Value
         If Trim(txtLicenseQuantity.Text) <> "" Then _
-            rowUpdate("CustomerLicenseQuantity") = CInt(txtLicenseQuantity.Text)
+            rowUpdate("CustomerLicenseQuantity") = CLng(txtLicenseQuantity.Text)
         rowUpdate("CustomerPurchaseMemo") = txtPurchaseMemo.Text
         rowUpdate("CustomerSoftwareUniqueID") = Trim(txtCustomerSoftwareUniqueID.Text)
         rowUpdate("CustomerSoftwareLicenseKey") = Trim(txtCustomerSoftwareLicenseKey.Text)
@@ -338,10 +339,10 @@ Public Class frmCustomerDetails
 
         Else
             ' The text is rewritten in whole-number form: "007" becomes "7", and "2.6" is rounded
-            ' to "3" by CInt.
-            txtLicenseQuantity.Text = CStr(CInt(txtLicenseQuantity.Text))
+            ' to "3" by CLng.
+            txtLicenseQuantity.Text = CStr(CLng(txtLicenseQuantity.Text))
 
-            If CInt(txtLicenseQuantity.Text) < 0 Then
+            If CLng(txtLicenseQuantity.Text) < 0 Then
                 RefuseInput(txtLicenseQuantity, "Invalid value.")
                 eventArgs.Cancel = True
             End If

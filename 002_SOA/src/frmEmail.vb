@@ -241,7 +241,7 @@ Public Class frmEmail
     End Sub
     Private Sub DoLoadControls()
 
-        If vsfGrid.Rows.Count > 1 Then
+        If vsfGridTemplate.Rows.Count > 0 Then
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = True
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = True
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = True
@@ -251,10 +251,10 @@ Public Class frmEmail
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False
         End If
         Dim row As Integer
-        row = vsfGrid.RowSel
+        row = vsfGridTemplate.RowSel
         If row < 0 Then
             ' This second check always sets all three items, so the final toolbar state follows
-            ' vsfGrid.RowSel alone.
+            ' vsfGridTemplate.RowSel alone.
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailEditTemplate").Enabled = False
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailDeleteTemplate").Enabled = False
             g_frmMain.DotNetBarManager1.Bars("ToolBar_Email").Items.Item("mnuEmailSend").Enabled = False

@@ -137,9 +137,9 @@ Partial Class frmGenerateVersionHistory
                     drowBug = dtsInCountry.Tables("tblBug").Rows(lngBugIndex)
 
                     ' A bug is listed under a version only when its BugFixedVersion equals that
-                    ' version's Version value, so bugs with no matching version row never appear
-                    ' in the output.
-                    If drowBug.Item("BugFixedVersion") = drowVersion.Item("Version") Then
+                    ' version's Version value, so bugs with no matching version row, or with no
+                    ' fixed version (Null), never appear in the output.
+                    If drowBug.Item("BugFixedVersion").Equals(drowVersion.Item("Version")) Then
                         If isNeedBugList = False Then
                             strOutput = strOutput & vbCrLf & vbCrLf
                             strOutput = strOutput & "Fixed Bugs:"
@@ -183,10 +183,10 @@ Partial Class frmGenerateVersionHistory
         ' 开头部分
         strOutputGeneral = strOutputGeneral & "<html>" & vbCrLf
         strOutputGeneral = strOutputGeneral & "<head>" & vbCrLf
-        strOutputGeneral = strOutputGeneral & "<title>Version History of " & strSoftwareName & "</title>" & vbCrLf
+        strOutputGeneral = strOutputGeneral & "<title>Version History of " & Net.WebUtility.HtmlEncode(strSoftwareName) & "</title>" & vbCrLf
         strOutputGeneral = strOutputGeneral & "</head>" & vbCrLf
         strOutputGeneral = strOutputGeneral & "<body>" & vbCrLf
-        strOutputGeneral = strOutputGeneral & "<center><b>Version History of " & strSoftwareName & "</b></center>" & vbCrLf
+        strOutputGeneral = strOutputGeneral & "<center><b>Version History of " & Net.WebUtility.HtmlEncode(strSoftwareName) & "</b></center>" & vbCrLf
         strOutputGeneral = strOutputGeneral & "<hr>" & vbCrLf
 
         ' 生成 DatSet
@@ -207,9 +207,9 @@ Partial Class frmGenerateVersionHistory
 
             strOutputGeneral = strOutputGeneral & "<p>" & vbCrLf
 
-            strOutputGeneral = strOutputGeneral & "<b>Version:" & drowVersion.Item("Version") & "    Release Date:" & drowVersion.Item("VersionReleaseDate") & "</b><br><br>" & vbCrLf & vbCrLf
+            strOutputGeneral = strOutputGeneral & "<b>Version:" & Net.WebUtility.HtmlEncode(drowVersion.Item("Version").ToString()) & "    Release Date:" & drowVersion.Item("VersionReleaseDate") & "</b><br><br>" & vbCrLf & vbCrLf
             strOutputGeneral = strOutputGeneral & "Version Description:<br>" & vbCrLf
-            strOutputGeneral = strOutputGeneral & drowVersion.Item("VersionDescription") & "<br><br>" & vbCrLf
+            strOutputGeneral = strOutputGeneral & Net.WebUtility.HtmlEncode(drowVersion.Item("VersionDescription").ToString()) & "<br><br>" & vbCrLf
 
             If Me.chkFixedBug.Checked = True Then
                 isNeedBugList = False
@@ -218,7 +218,7 @@ Partial Class frmGenerateVersionHistory
 
                     ' Same matching rule as the text output, so both formats list the same bugs
                     ' under each version.
-                    If drowBug.Item("BugFixedVersion") = drowVersion.Item("Version") Then
+                    If drowBug.Item("BugFixedVersion").Equals(drowVersion.Item("Version")) Then
                         If isNeedBugList = False Then
                             strOutputGeneral = strOutputGeneral & vbCrLf
                             strOutputGeneral = strOutputGeneral & "Fixed Bugs:<br><br>" & vbCrLf
@@ -227,7 +227,7 @@ Partial Class frmGenerateVersionHistory
 
                         strOutputGeneral = strOutputGeneral & vbCrLf
                         strOutputGeneral = strOutputGeneral & "--- Bug ---<br>" & vbCrLf
-                        strOutputGeneral = strOutputGeneral & drowBug.Item("BugDescription") & "<br><br>" & vbCrLf
+                        strOutputGeneral = strOutputGeneral & Net.WebUtility.HtmlEncode(drowBug.Item("BugDescription").ToString()) & "<br><br>" & vbCrLf
                     End If
                 Next
             End If

@@ -223,7 +223,7 @@ Public Class frmMain
 
         lsTempDBPath = Application.StartupPath
 
-        If lsTempDBPath.Substring(lsTempDBPath.Length) = "\" Then
+        If lsTempDBPath.Substring(lsTempDBPath.Length - 1) = "\" Then
             lsDBPath = lsTempDBPath & "SOA.dbs"
             lsEncDBPath = Application.StartupPath & "SOAc.dbs"
 
@@ -327,7 +327,7 @@ Public Class frmMain
         lsTempLayoutPath = Application.StartupPath
 
         'Initialize the layout
-        If lsTempLayoutPath.Substring(lsTempLayoutPath.Length) = "\" Then
+        If lsTempLayoutPath.Substring(lsTempLayoutPath.Length - 1) = "\" Then
             lsLayoutPath = lsTempLayoutPath & "SOA.lyt"
         Else
             lsLayoutPath = lsTempLayoutPath & "\SOA.lyt"
@@ -357,7 +357,7 @@ Public Class frmMain
         lsTempLayoutPath = Application.StartupPath
 
         'Initialize the layout
-        If lsTempLayoutPath.Substring(lsTempLayoutPath.Length) = "\" Then
+        If lsTempLayoutPath.Substring(lsTempLayoutPath.Length - 1) = "\" Then
             lsLayoutPath = lsTempLayoutPath & "SOA.lyt"
         Else
             lsLayoutPath = lsTempLayoutPath & "\SOA.lyt"
@@ -479,18 +479,17 @@ Public Class frmMain
             ' OverwritePrompt has already asked the user.
             .Filter = "SOA Dadabase File(*.dbs)|*.dbs"
             .OverwritePrompt = True
-            .ShowDialog()
-            lsDestinationDBFile = .FileName
+            If .ShowDialog() = DialogResult.OK Then lsDestinationDBFile = .FileName
         End With
 
-        ' An empty file name is taken as a cancelled dialog.
+        ' A cancelled dialog leaves the file name empty.
         If lsDestinationDBFile = "" Then 'the file dialog was canceled
             Exit Sub
         End If
 
         lsTempDBPath = Application.StartupPath
 
-        If lsTempDBPath.Substring(lsTempDBPath.Length) = "\" Then
+        If lsTempDBPath.Substring(lsTempDBPath.Length - 1) = "\" Then
             lsDBPath = lsTempDBPath & "SOA.dbs"
         Else
             lsDBPath = lsTempDBPath & "\SOA.dbs"
@@ -532,8 +531,7 @@ Public Class frmMain
             .Title = "Open Database File"
             .CheckFileExists = True
             .Filter = "SOA Database File(*.dbs)|*.dbs"
-            .ShowDialog()
-            lsBackUpFile = .FileName
+            If .ShowDialog() = DialogResult.OK Then lsBackUpFile = .FileName
         End With
 
         If lsBackUpFile = "" Then 'the file dialog was canceled
@@ -569,7 +567,7 @@ Public Class frmMain
 
         lsStartupPath = Application.StartupPath
 
-        If lsStartupPath.Substring(lsStartupPath.Length) = "\" Then
+        If lsStartupPath.Substring(lsStartupPath.Length - 1) = "\" Then
             lsHelpPath = lsStartupPath & "SOA.chm"
         Else
             lsHelpPath = lsStartupPath & "\SOA.chm"

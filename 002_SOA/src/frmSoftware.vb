@@ -148,11 +148,10 @@ Partial Public Class frmSoftware
 		With OpenFileDialog1
 			.Title = "Open License Generator File"
 			.Filter = "Execute File(*.exe)|*.exe"
-			.ShowDialog()
-			nameFile = .FileName
+			If .ShowDialog() = DialogResult.OK Then nameFile = .FileName
 		End With
 
-		' An empty file name keeps the current path.
+		' A cancelled dialog leaves the name empty and keeps the current path.
 		If nameFile <> "" Then
 			txtLicenseGenerator.Text = nameFile
 		End If
@@ -264,14 +263,14 @@ Partial Public Class frmSoftware
 		row("SoftwareScreenshotURL") = Trim(txtSoftwareScreenshotURL.Text)
 		row("SoftwareSupportEmail") = Trim(txtSoftwareSupportEmail.Text)
 		row("SoftwareReleaseDate") = dtpReleaseDate.Value
-		' A blank size leaves the stored value as it was. Non-blank text goes through CDec, so
-		' anything that is not numeric throws here.
-		If Trim(txtDownloadSize.Text) <> "" Then
+		' A blank or non-numeric size (one not yet validated) leaves the stored value as it was.
+		If IsNumeric(txtDownloadSize.Text) Then
 			row("SoftwareDownloadSize") = CDec(txtDownloadSize.Text)
 		End If
 		row("SoftwareExpirationDate") = dtpExpirationDate.Value
-		' A blank price leaves the stored price unchanged, the same as the download size above.
-		If Trim(txtPrice.Text) <> "" Then
+		' A blank or non-numeric price leaves the stored price unchanged, the same as the download
+		' size above.
+		If IsNumeric(txtPrice.Text) Then
 			row("SoftwarePrice") = CDec(txtPrice.Text)
 		End If
 		row("SoftwareRegistrationDescription") = txtRegistrationDescription.Text

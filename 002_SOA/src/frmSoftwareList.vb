@@ -305,9 +305,11 @@ Public Class frmSoftwareList
             Exit Sub
         End If
 
-        ' Pending input for the product is checked before its rows are removed.
+        ' Pending input for the product is checked before its rows are removed; a refused entry
+        ' keeps the product. The first product left becomes current.
         If lngSoftwareID = g_lngCurrentSoftware Then
-            gb_CheckInputData()
+            If gb_CheckInputData() = False Then Exit Sub
+            g_lngCurrentSoftware = 0
         End If
 
         'Delete Customers
@@ -334,7 +336,6 @@ Public Class frmSoftwareList
         cmdDelete.ExecuteNonQuery()
         cmdDelete = Nothing
 
-        ' g_lngCurrentSoftware is not reset here and may still hold the deleted ID.
         Call DoRefreshSoftwareList()
     End Sub
 

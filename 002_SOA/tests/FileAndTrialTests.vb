@@ -53,7 +53,12 @@ Public Class FileAndTrialTests
                   ClickItem(g_frmMain, "mnuFileBackupDB")
                   Assert.Equal({"Order Desk"}, ProductsIn(backup))
 
+                  ' A cancelled backup writes nothing, not even over the last one.
                   Execute("INSERT INTO tblSoftware (SoftwareName) VALUES ('Help Desk')")
+                  ChooseFile(g_frmMain.SaveFileDialog1, Nothing)
+                  ClickItem(g_frmMain, "mnuFileBackupDB")
+                  Assert.Equal({"Order Desk"}, ProductsIn(backup))
+
                   goFrmExplorer.DoRefreshSoftwareList()
                   OpenFirstProduct()
                   Assert.NotNull(g_frmSoftware)
@@ -66,6 +71,13 @@ Public Class FileAndTrialTests
                   Assert.Null(g_frmSoftware)
                   Assert.Equal(mDbPath, cnSOA.DataSource)
                   Assert.Equal({"Help Desk", "Order Desk"}, TreeProducts())
+
+                  ' A cancelled choice opens nothing, not even the file chosen before.
+                  texts.Clear()
+                  ChooseFile(g_frmMain.OpenFileDialog1, Nothing)
+                  ClickItem(g_frmMain, "mnuFileOpenBackupDB")
+                  Assert.Equal({"All opened windows will be closed, continue?"}, texts)
+                  Assert.Equal(mDbPath, cnSOA.DataSource)
 
                   ' The backup opens and the tree shows its products.
                   ChooseFile(g_frmMain.OpenFileDialog1, backup)
@@ -103,10 +115,13 @@ Public Class FileAndTrialTests
         Assert.True(File.Exists(mSckPath))
 
         File.WriteAllText(mDbPath, New String("x"c, 4096))
+        mFiles.Add(mDbPath & ".bad")
         Dim started As StartResult = Start()
         Assert.Empty(started.Messages)
         Assert.Equal({"Order Desk"}, started.Products)
         Assert.Equal({"Order Desk"}, ProductsIn(mDbPath))
+        ' The database that failed to open is kept, whatever made it fail.
+        Assert.Equal(New String("x"c, 4096), File.ReadAllText(mDbPath & ".bad"))
     End Sub
 
     <Fact>
@@ -189,21 +204,6 @@ Public Class FileAndTrialTests
                "the start did not end in time")
         Return result
     End Function
-
-    ' Once the file dialog is shown, types the path into its file name box and presses Save/Open.
-    Private Sub ChooseFile(ByVal dialog As FileDialog, ByVal path As String)
-        ' Mono's file dialog keeps its file name box and its Save/Open button in these fields.
-        Dim box As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox)
-        Dim button As Button = CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Button)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   If box.FindForm() Is Nothing OrElse Not box.FindForm().Visible Then Exit Sub
-                                   timer.Stop()
-                                   box.Text = path
-                                   button.PerformClick()
-                               End Sub
-        timer.Start()
-    End Sub
 
     ' Selects the first product's "Software" node, which opens the product editor.
     Private Sub OpenFirstProduct()

@@ -16,12 +16,15 @@ Public Class ListFormsTests
                   OpenCustomers()
                   WhenShown(Function() g_frmCustomerDetails, Sub(d As frmCustomerDetails)
                                                                  d.txtCustomerName.Text = "Eve Stone"
+                                                                 d.txtLicenseQuantity.Text = ""
                                                                  d.btnOK.PerformClick()
                                                              End Sub)
                   g_frmCustomer.DoAddCustomer2()
 
                   Assert.Equal({"Eve Stone"}, Cells(g_frmCustomer.vsfGrid, "CustomerName"))
                   Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblCustomer WHERE CustomerName='Eve Stone' AND SoftwareID=1"))
+                  ' A blank quantity is saved as the column's default.
+                  Assert.Equal(0L, Scalar("SELECT CustomerLicenseQuantity FROM tblCustomer WHERE CustomerName='Eve Stone'"))
               End Sub)
     End Sub
 

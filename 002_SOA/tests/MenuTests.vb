@@ -26,7 +26,7 @@ Public Class MenuTests
             Dim targets As String() = File.ReadAllLines(log)
             Assert.Equal(4, targets.Length)
             Assert.Equal(Path.Combine(Application.StartupPath, "SOA.chm"), targets(0))
-            Assert.Matches("^mailto:support@[^?]+\?subject=Support for SOA version \d+\.\d+\.\d+$", targets(1))
+            Assert.Matches("^mailto:support@[^?]+\?subject=Support%20for%20SOA%20version%20\d+\.\d+\.\d+$", targets(1))
             Assert.StartsWith("http://", targets(2))
             Assert.Equal(targets(2) & "/purchase.htm", targets(3))
         Finally

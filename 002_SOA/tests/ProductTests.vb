@@ -29,9 +29,13 @@ Public Class ProductTests
         Dim rows As String = "SELECT (SELECT COUNT(*) FROM tblSoftware WHERE SoftwareID=@name) || (SELECT COUNT(*) FROM tblCustomer WHERE SoftwareID=@name) || " &
             "(SELECT COUNT(*) FROM tblBug WHERE SoftwareID=@name) || (SELECT COUNT(*) FROM tblVersion WHERE SoftwareID=@name)"
         RunUi(Sub()
+                  ' The deleted product is the current one; the one left becomes current.
+                  OpenProduct(2)
                   goFrmExplorer.trvSoftware.SelectedNode = goFrmExplorer.trvSoftware.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Bug Tracker")
                   Answer(DialogResult.Yes)
                   ClickItem(goFrmExplorer, "mnuDelete")
+                  Assert.Equal(1L, g_lngCurrentSoftware)
+                  Assert.Null(g_frmSoftware)
 
                   Assert.Equal("0000", Scalar(rows, 2))
                   Assert.Equal("1111", Scalar(rows, 1))
@@ -47,6 +51,13 @@ Public Class ProductTests
         RunUi(Sub()
                   Execute("UPDATE tblSoftware SET LicenseGenerator=@name", marker & ".sh")
                   OpenProduct(1)
+                  ' Choosing a generator, then typing another path and cancelling the next choice, keeps the typed path.
+                  ChooseFile(g_frmSoftware.OpenFileDialog1, "/bin/true")
+                  g_frmSoftware.btnGenerateLicense.PerformClick()
+                  Assert.Equal("/bin/true", g_frmSoftware.txtLicenseGenerator.Text)
+                  g_frmSoftware.txtLicenseGenerator.Text = marker & ".sh"
+                  ChooseFile(g_frmSoftware.OpenFileDialog1, Nothing)
+                  g_frmSoftware.btnGenerateLicense.PerformClick()
                   ClickItem(g_frmMain, "mnuGenerateLicense")
                   WaitFor(Function() File.Exists(marker))
                   Assert.True(File.Exists(marker))
@@ -60,6 +71,8 @@ Public Class ProductTests
         RunUi(Sub()
                   Dim messages As List(Of String) = Answer(DialogResult.OK)
                   OpenProduct(1)
+                  ' Typed while the focus is elsewhere, so never validated: saving keeps the stored size.
+                  g_frmSoftware.txtDownloadSize.Text = "big"
                   g_frmSoftware.txtPrice.Focus()
                   g_frmSoftware.txtPrice.Text = "abc"
 

@@ -114,6 +114,22 @@ Friend Module TestSupport
         Loop
     End Sub
 
+    ' Once the file dialog is shown, types the path into its file name box and presses Save/Open,
+    ' or, with no path, presses Cancel.
+    Friend Sub ChooseFile(ByVal dialog As FileDialog, ByVal path As String)
+        ' Mono's file dialog keeps its file name box and its buttons in these fields.
+        Dim box As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox)
+        Dim button As Button = CType(GetType(FileDialog).GetField(If(path Is Nothing, "cancelButton", "openSaveButton"), BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Button)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   If box.FindForm() Is Nothing OrElse Not box.FindForm().Visible Then Exit Sub
+                                   timer.Stop()
+                                   If path IsNot Nothing Then box.Text = path
+                                   button.PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
     ' Answers every message box (with once, only the next) with result; the returned list
     ' collects their texts.
     Friend Function Answer(ByVal result As DialogResult, Optional ByVal once As Boolean = False) As List(Of String)

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Version > Generate Version History over a database made from SOA.sql with one product, two
-''' versions and three bugs (one fixed in each version, one not fixed).
+''' versions and three bugs (one fixed in each version, one not fixed, with no fixed version).
 ''' </summary>
 <Collection("SOA program")>
 Public Class VersionHistoryTests
@@ -48,7 +48,7 @@ Public Class VersionHistoryTests
         Execute("INSERT INTO tblVersion (SoftwareID,Version,VersionReleaseDate,VersionDescription) VALUES " &
                 "(1,'1.0','2024-01-15 00:00:00','First release'),(1,'1.1','2024-03-20 00:00:00','Faster printing')")
         Execute("INSERT INTO tblBug (SoftwareID,BugExistVersion,BugPriority,BugImportance,BugFixedVersion,BugReporter,BugDescription) VALUES " &
-                "(1,'1.0',3,3,'1.1','Ann','Crash on save'),(1,'1.0',2,2,'1.0','Bob','Typo in menu'),(1,'1.1',1,1,'','Cy','Slow start')")
+                "(1,'1.0',3,3,'1.1','Ann','Crash on save'),(1,'1.0',2,2,'1.0','Bob','Typo in menu'),(1,'1.1',1,1,NULL,'Cy','Slow start')")
 
         RunProgram(Sub()
                        frmGenerateVersionHistory_Main = New frmGenerateVersionHistory

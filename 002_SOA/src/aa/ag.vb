@@ -85,7 +85,7 @@ Module ag
         exePath = System.Diagnostics.Process.GetCurrentProcess().ProcessName
         exePath = exePath & ".exe"
 
-        If (dbPath.Substring(dbPath.Length) = "\") Then
+        If (dbPath.Substring(dbPath.Length - 1) = "\") Then
             exePath = dbPath & exePath
             dbPath = dbPath + "SOA.dbs"
             backupPath = backupPath + "SOA.sck"
@@ -111,8 +111,10 @@ Module ag
             cnSOA.Open()
         Catch ex As Exception
             ' On a failed open, the backup file is copied over the database and the open is tried
-            ' once more.
+            ' once more. The database that failed (locked, say, not spoilt) is kept as SOA.dbs.bad,
+            ' so its newer data is not lost.
             If File.Exists(backupPath) = True Then
+                File.Copy(dbPath, dbPath & ".bad", True)
                 File.Copy(backupPath, dbPath, True)
                 cnSOA.Open()
             Else
@@ -186,11 +188,11 @@ Module ag
         ' The prefix check ignores case, so an address already starting with "MAILTO:" is not
         ' prefixed again.
         If LCase(Left(url, 7)) <> "mailto:" Then url = "mailto:" & url
-        If subject <> "" Then url = url & "?subject=" & subject
+        If subject <> "" Then url = url & "?subject=" & Uri.EscapeDataString(subject)
         If body <> "" Then
             ' The body takes "?" when there is no subject and "&" otherwise.
             url = url & IIf(subject = "", "?", "&")
-            url = url & "body=" & body
+            url = url & "body=" & Uri.EscapeDataString(body)
         End If
         Try
             OpenDocument(url)
@@ -1041,7 +1043,7 @@ Module ag
                         If osInfo.Version.Minor = 0 Then
                             osName = "Windows Vista"
                         Else
-                            osName = "Windows Vista"
+                            osName = "Unknown Windows Version "
                         End If
                 End Select
         End Select
