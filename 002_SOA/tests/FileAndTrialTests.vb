@@ -198,7 +198,7 @@ Public Class FileAndTrialTests
                                               End If
                                           End Sub
                    timer.Start()
-                   ag.Main()
+                   Common.Globals.Main()
                End Sub,
                Sub() If timer IsNot Nothing Then timer.Dispose(),
                "the start did not end in time")

@@ -21,7 +21,7 @@ Public Class StartupTests
                 Try
                     ' The connection class is the program's own System.Data.OleDb stand-in, whose full
                     ' name the framework's System.Data also has, so it is made from the field's type.
-                    cnSOA = Activator.CreateInstance(GetType(ag).GetField("cnSOA").FieldType)
+                    cnSOA = Activator.CreateInstance(GetType(Common.Globals).GetField("cnSOA").FieldType)
                     cnSOA.ConnectionString = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & dbPath
                     cnSOA.Open()
                     g_frmMain = New frmMain

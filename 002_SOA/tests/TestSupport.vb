@@ -39,7 +39,7 @@ Friend Module TestSupport
     ' Opens the program's connection on the database. Its class is the program's own OleDb
     ' stand-in, created by name.
     Friend Sub OpenConnection()
-        cnSOA = Activator.CreateInstance(GetType(ag).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & DbPath)
+        cnSOA = Activator.CreateInstance(GetType(Common.Globals).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider = Microsoft.Jet.OLEDB.4.0;Data Source = " & DbPath)
         cnSOA.Open()
     End Sub
 

@@ -6,8 +6,8 @@ Imports System.Data.OleDb
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-Namespace Global.aa
-Module ag
+Namespace Global.Common
+Module Globals
     Public cnSOA As OleDbConnection
     Public g_frmMain As frmMain
     Public g_frmSoftware As frmSoftware
