@@ -85,14 +85,14 @@ Public Class frmBUG
     Public Sub DoDeleteBug()
         Dim cmdDelete As OleDbCommand
         Dim row As Integer
-        Dim ctrl As Integer
+        Dim intYesNo As Integer
 
         row = vsfGrid.RowSel
         ' Row 0 is the header, so there is no selected bug.
         If row <= 0 Then Exit Sub
 
-        ctrl = MessageBox.Show("Are you sure to delete selected bug?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If ctrl = MsgBoxResult.No Then Exit Sub
+        intYesNo = MessageBox.Show("Are you sure to delete selected bug?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        If intYesNo = MsgBoxResult.No Then Exit Sub
 
         cmdDelete = New OleDbCommand("DELETE FROM tblBug WHERE BugID=?", cnSOA)
         cmdDelete.Parameters.Add("@BugID", OleDbType.Integer).Value = vsfGrid.Item(row, vsfGrid.Cols("BugID").Index)

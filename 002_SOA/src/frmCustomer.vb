@@ -87,7 +87,7 @@ Public Class frmCustomer
         DoSelectCustomer(lngCustomerID)
     End Sub
 
-    Public Sub DoAddCustomer2()
+    Public Sub DoNewCustomer()
         g_frmCustomerDetails = New frmCustomerDetails
         g_frmCustomerDetails.Text = "New Customer"
         ' The add-mode flag is set before ShowDialog, so the dialog loads in add mode.
@@ -109,14 +109,14 @@ Public Class frmCustomer
     Public Sub DoDeleteCustomer()
         Dim cmdDelete As OleDbCommand
         Dim row As Integer
-        Dim ctrl As Integer
+        Dim intYesNo As Integer
 
         row = vsfGrid.RowSel
         ' Row 0 is the header, so there is no selected customer.
         If row <= 0 Then Exit Sub
 
-        ctrl = MessageBox.Show("Are you sure to delete selected customer?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If ctrl = MsgBoxResult.No Then Exit Sub
+        intYesNo = MessageBox.Show("Are you sure to delete selected customer?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        If intYesNo = MsgBoxResult.No Then Exit Sub
 
         cmdDelete = New OleDbCommand("DELETE FROM tblCustomer WHERE CustomerID=?", cnSOA)
         cmdDelete.Parameters.Add("@CustomerID", OleDbType.Integer).Value = vsfGrid.Item(row, vsfGrid.Cols("CustomerID").Index)

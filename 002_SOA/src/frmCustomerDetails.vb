@@ -18,7 +18,7 @@ Public Class frmCustomerDetails
     Private Sub DoInsertCustomer()
         Dim cmdInsert As OleDb.OleDbDataAdapter
         Dim recInsert As New DataSet
-        Dim rowInsert As DataRow, dblSoftwareID As Long
+        Dim rowInsert As DataRow, lngSoftwareID As Long
 
         cmdInsert = New OleDb.OleDbDataAdapter("SELECT * FROM tblCustomer", _
             cnSOA)
@@ -94,8 +94,8 @@ Public Class frmCustomerDetails
 
         ' The ID comes from the hidden combo, which mirrors the visible software list by index.
         ' Its designer default text is "-1".
-        dblSoftwareID = CLng(cmbSoftwareID.Text)
-        rowInsert("SoftwareID") = dblSoftwareID
+        lngSoftwareID = CLng(cmbSoftwareID.Text)
+        rowInsert("SoftwareID") = lngSoftwareID
         rowInsert("CustomerSendNewsletter") = chkSendNewsletter.Checked
 
         rowInsert("CustomerAddress") = Trim(txtCustomerAddress.Text)
@@ -138,7 +138,7 @@ Public Class frmCustomerDetails
 
         ' The order list is only told about customers of the software it currently shows. Updates
         ' always notify it.
-        If dblSoftwareID = g_lngCurrentSoftware Then
+        If lngSoftwareID = g_lngCurrentSoftware Then
             g_frmCustomer.DoAddCustomer(mlngCustomerID)
         End If
 
@@ -149,7 +149,7 @@ Public Class frmCustomerDetails
     Private Sub DoUpdateCustomer()
         Dim cmdUpdate As OleDb.OleDbDataAdapter
         Dim recUpdate As New DataSet
-        Dim rowUpdate As Object, dblSoftwareID As Long
+        Dim rowUpdate As Object, lngSoftwareID As Long
 
         cmdUpdate = New OleDb.OleDbDataAdapter
         cmdUpdate.SelectCommand = New OleDb.OleDbCommand( _
@@ -223,8 +223,8 @@ Public Class frmCustomerDetails
         rowUpdate("CustomerSOAID") = Trim(txtCustomerSOAID.Text)
         rowUpdate("CustomerEmail") = Trim(txtCustomerEmail.Text)
 
-        dblSoftwareID = CLng(cmbSoftwareID.Text)
-        rowUpdate("SoftwareID") = dblSoftwareID
+        lngSoftwareID = CLng(cmbSoftwareID.Text)
+        rowUpdate("SoftwareID") = lngSoftwareID
         rowUpdate("CustomerSendNewsletter") = chkSendNewsletter.Checked
 
         rowUpdate("CustomerAddress") = Trim(txtCustomerAddress.Text)

@@ -170,17 +170,17 @@ Public Class frmEmail
         Dim Datda As New System.Data.OleDb.OleDbDataAdapter
         Dim myDataset As New DataSet
         Dim row As Integer
-        Dim ctrl As Integer
+        Dim intYesNo As Integer
         Dim lngTemplateID As Long
 
         With vsfGridTemplate
             row = .RowSel
             If row < 0 Then Exit Sub
 
-            ctrl = MessageBox.Show("Are you sure to delete selected Email template?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            intYesNo = MessageBox.Show("Are you sure to delete selected Email template?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             ' DialogResult.No and MsgBoxResult.No share the value 7, so this comparison matches
             ' the No button.
-            If ctrl = MsgBoxResult.No Then Exit Sub
+            If intYesNo = MsgBoxResult.No Then Exit Sub
 
             lngTemplateID = .Item(row, vsfGridTemplate.Cols("EmailTemplateID").Index)
             Datda.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM tblEmailTemplate WHERE EmailTemplateID=?")

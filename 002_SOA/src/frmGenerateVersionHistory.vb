@@ -95,7 +95,7 @@ Partial Class frmGenerateVersionHistory
 
         Dim datrVersion, datrBug As System.Data.OleDb.OleDbDataAdapter
         Dim drowVersion, drowBug As DataRow
-        Dim dtsInCountry As DataSet
+        Dim dtsVersionHistory As DataSet
 
         Dim intVersionCount As Long
         Dim intBugCount As Long
@@ -104,26 +104,26 @@ Partial Class frmGenerateVersionHistory
         Dim isNeedBugList As Boolean
 
         ' 生成 DatSet
-        dtsInCountry = New DataSet
-        dtsInCountry.Tables.Add("tblVersion")
+        dtsVersionHistory = New DataSet
+        dtsVersionHistory.Tables.Add("tblVersion")
         ' Versions are listed newest first, following the database's descending sort of the
         ' Version column.
         datrVersion = New OleDb.OleDbDataAdapter("SELECT * FROM tblVersion WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY Version DESC", cnSOA)
-        datrVersion.Fill(dtsInCountry, "tblVersion")
-        dtsInCountry.Tables.Add("tblBug")
+        datrVersion.Fill(dtsVersionHistory, "tblVersion")
+        dtsVersionHistory.Tables.Add("tblBug")
         ' The bug table is scanned in full for every version, so within one version the bugs
         ' appear in BugExistVersion order.
         datrBug = New OleDb.OleDbDataAdapter("SELECT * FROM tblBug WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY BugExistVersion", cnSOA)
-        datrBug.Fill(dtsInCountry, "tblBug")
+        datrBug.Fill(dtsVersionHistory, "tblBug")
 
-        intVersionCount = dtsInCountry.Tables("tblVersion").Rows.Count
-        intBugCount = dtsInCountry.Tables("tblBug").Rows.Count
+        intVersionCount = dtsVersionHistory.Tables("tblVersion").Rows.Count
+        intBugCount = dtsVersionHistory.Tables("tblBug").Rows.Count
 
         ' With no version rows the loop is skipped and the result is only the title followed by
         ' two line breaks.
         For lngVersionIndex = 0 To (intVersionCount - 1)
             strOutput = strOutput & vbCrLf & vbCrLf & vbCrLf & vbCrLf
-            drowVersion = dtsInCountry.Tables("tblVersion").Rows(lngVersionIndex)
+            drowVersion = dtsVersionHistory.Tables("tblVersion").Rows(lngVersionIndex)
 
             strOutput = strOutput & "Version:" & drowVersion.Item("Version") & "    Release Date:" & drowVersion.Item("VersionReleaseDate")
             strOutput = strOutput & vbCrLf & vbCrLf
@@ -134,7 +134,7 @@ Partial Class frmGenerateVersionHistory
                 ' and only if at least one bug matches.
                 isNeedBugList = False
                 For lngBugIndex = 0 To (intBugCount - 1)
-                    drowBug = dtsInCountry.Tables("tblBug").Rows(lngBugIndex)
+                    drowBug = dtsVersionHistory.Tables("tblBug").Rows(lngBugIndex)
 
                     ' A bug is listed under a version only when its BugFixedVersion equals that
                     ' version's Version value, so bugs with no matching version row, or with no
@@ -158,7 +158,7 @@ Partial Class frmGenerateVersionHistory
         '销毁 DataSet
         datrBug = Nothing
         datrVersion = Nothing
-        dtsInCountry = Nothing
+        dtsVersionHistory = Nothing
 
         Return strOutput
     End Function
@@ -169,7 +169,7 @@ Partial Class frmGenerateVersionHistory
 
         Dim datrVersion, datrBug As System.Data.OleDb.OleDbDataAdapter
         Dim drowVersion, drowBug As DataRow
-        Dim dtsInCountry As DataSet
+        Dim dtsVersionHistory As DataSet
 
         Dim intVersionCount As Long
         Dim intBugCount As Long
@@ -190,20 +190,20 @@ Partial Class frmGenerateVersionHistory
         strOutputGeneral = strOutputGeneral & "<hr>" & vbCrLf
 
         ' 生成 DatSet
-        dtsInCountry = New DataSet
-        dtsInCountry.Tables.Add("tblVersion")
+        dtsVersionHistory = New DataSet
+        dtsVersionHistory.Tables.Add("tblVersion")
         datrVersion = New OleDb.OleDbDataAdapter("SELECT * FROM tblVersion WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY Version DESC", cnSOA)
-        datrVersion.Fill(dtsInCountry, "tblVersion")
-        dtsInCountry.Tables.Add("tblBug")
+        datrVersion.Fill(dtsVersionHistory, "tblVersion")
+        dtsVersionHistory.Tables.Add("tblBug")
         datrBug = New OleDb.OleDbDataAdapter("SELECT * FROM tblBug WHERE SoftwareID=" & g_lngCurrentSoftware & " ORDER BY BugExistVersion", cnSOA)
-        datrBug.Fill(dtsInCountry, "tblBug")
+        datrBug.Fill(dtsVersionHistory, "tblBug")
 
-        intVersionCount = dtsInCountry.Tables("tblVersion").Rows.Count
-        intBugCount = dtsInCountry.Tables("tblBug").Rows.Count
+        intVersionCount = dtsVersionHistory.Tables("tblVersion").Rows.Count
+        intBugCount = dtsVersionHistory.Tables("tblBug").Rows.Count
 
         For lngVersionIndex = 0 To (intVersionCount - 1)
             strOutputGeneral = strOutputGeneral & vbCrLf
-            drowVersion = dtsInCountry.Tables("tblVersion").Rows(lngVersionIndex)
+            drowVersion = dtsVersionHistory.Tables("tblVersion").Rows(lngVersionIndex)
 
             strOutputGeneral = strOutputGeneral & "<p>" & vbCrLf
 
@@ -214,7 +214,7 @@ Partial Class frmGenerateVersionHistory
             If Me.chkFixedBug.Checked = True Then
                 isNeedBugList = False
                 For lngBugIndex = 0 To (intBugCount - 1)
-                    drowBug = dtsInCountry.Tables("tblBug").Rows(lngBugIndex)
+                    drowBug = dtsVersionHistory.Tables("tblBug").Rows(lngBugIndex)
 
                     ' Same matching rule as the text output, so both formats list the same bugs
                     ' under each version.
@@ -244,7 +244,7 @@ Partial Class frmGenerateVersionHistory
         '销毁 DataSet
         datrVersion = Nothing
         datrBug = Nothing
-        dtsInCountry = Nothing
+        dtsVersionHistory = Nothing
 
         Return strOutputGeneral
     End Function

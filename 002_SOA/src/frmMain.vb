@@ -56,7 +56,7 @@ Public Class frmMain
                 End Try
 
             Case "mnuUsersNew"
-                g_frmCustomer.DoAddCustomer2()
+                g_frmCustomer.DoNewCustomer()
 
             Case "mnuUsersDelete"
                 g_frmCustomer.DoDeleteCustomer()

@@ -180,11 +180,11 @@ Partial Public Class frmSoftware
 	Private Sub ShowData()
 		Application.DoEvents()
 		Dim dsTMP As DataSet = New DataSet
-		Dim dr As OleDbDataAdapter = New OleDbDataAdapter
+		Dim dadSoftware As OleDbDataAdapter = New OleDbDataAdapter
 		Dim row As Object
-		dr.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", cnSOA)
-		dr.SelectCommand.Parameters.AddWithValue("@SoftwareID", g_lngCurrentSoftware)
-		dr.Fill(dsTMP, "tblSoftware")
+		dadSoftware.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", cnSOA)
+		dadSoftware.SelectCommand.Parameters.AddWithValue("@SoftwareID", g_lngCurrentSoftware)
+		dadSoftware.Fill(dsTMP, "tblSoftware")
 		row = dsTMP.Tables("tblSoftware").Rows(0)
 
 		If Not IsDBNull(row("SoftwareName")) Then txtSoftwareName.Text = row("SoftwareName")
@@ -208,41 +208,41 @@ Partial Public Class frmSoftware
 		If Not IsDBNull(row("SoftwareRegistrationDescription")) Then txtRegistrationDescription.Text = row("SoftwareRegistrationDescription")
 
 		dsTMP = Nothing
-		dr = Nothing
+		dadSoftware = Nothing
 	End Sub
 
 	Private Sub UpdateData()
 		Dim dsTMP As DataSet = New DataSet
-		Dim dr As OleDbDataAdapter = New OleDbDataAdapter
+		Dim dadSoftware As OleDbDataAdapter = New OleDbDataAdapter
 		Dim row As Object
-		dr.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", cnSOA)
-		dr.SelectCommand.Parameters.AddWithValue("@SoftwareID", g_lngCurrentSoftware)
+		dadSoftware.SelectCommand = New OleDbCommand("SELECT * FROM tblSoftware WHERE SoftwareID=?", cnSOA)
+		dadSoftware.SelectCommand.Parameters.AddWithValue("@SoftwareID", g_lngCurrentSoftware)
 		' OleDb binds the question marks by position and ignores parameter names, so the
 		' Parameters.Add calls below must stay in the same order as the placeholders in this
 		' statement.
-		dr.UpdateCommand = New OleDbCommand("UPDATE tblSoftware SET SoftwareName=?,SoftwareVersion=?,SoftwareType=?,SoftwarePlatforms=?,LicenseGenerator=?,SoftwareHomepage=?,SoftwareDownloadLink=?,SoftwareDescription=?,SoftwareMemo=?,SoftwareEvaluationRestrictions=?,SoftwarePadURL=?,SoftwareScreenshotURL=?,SoftwareSupportEmail=?,SoftwareReleaseDate=?,SoftwareDownloadSize=?,SoftwareExpirationDate=?,SoftwarePrice=?,SoftwareRegistrationDescription=? WHERE SoftwareID=?", cnSOA)
-		dr.UpdateCommand.Parameters.Add("@SoftwareName", OleDbType.VarChar, 100, "SoftwareName")
-		dr.UpdateCommand.Parameters.Add("@SoftwareVersion", OleDbType.VarChar, 20, "SoftwareVersion")
-		dr.UpdateCommand.Parameters.Add("@SoftwareType", OleDbType.VarChar, 50, "SoftwareType")
-		dr.UpdateCommand.Parameters.Add("@SoftwarePlatforms", OleDbType.VarChar, 50, "SoftwarePlatforms")
-		dr.UpdateCommand.Parameters.Add("@LicenseGenerator", OleDbType.VarChar, 150, "LicenseGenerator")
-		dr.UpdateCommand.Parameters.Add("@SoftwareHomepage", OleDbType.VarChar, 100, "SoftwareHomepage")
-		dr.UpdateCommand.Parameters.Add("@SoftwareDownloadLink", OleDbType.VarChar, 250, "SoftwareDownloadLink")
-		dr.UpdateCommand.Parameters.Add("@SoftwareDescription", OleDbType.VarChar, 100, "SoftwareDescription")
-		dr.UpdateCommand.Parameters.Add("@SoftwareMemo", OleDbType.VarChar, 10000, "SoftwareMemo")
-		dr.UpdateCommand.Parameters.Add("@SoftwareEvaluationRestrictions", OleDbType.VarChar, 10000, "SoftwareEvaluationRestrictions")
-		dr.UpdateCommand.Parameters.Add("@SoftwarePadURL", OleDbType.VarChar, 200, "SoftwarePadURL")
-		dr.UpdateCommand.Parameters.Add("@SoftwareScreenshotURL", OleDbType.VarChar, 200, "SoftwareScreenshotURL")
-		dr.UpdateCommand.Parameters.Add("@SoftwareSupportEmail", OleDbType.VarChar, 100, "SoftwareSupportEmail")
-		dr.UpdateCommand.Parameters.Add("@SoftwareReleaseDate", OleDbType.DBDate, 8, "SoftwareReleaseDate")
-		dr.UpdateCommand.Parameters.Add("@SoftwareDownloadSize", OleDbType.Decimal, 4, "SoftwareDownloadSize")
-		dr.UpdateCommand.Parameters.Add("@SoftwareExpirationDate", OleDbType.DBDate, 8, "SoftwareExpirationDate")
-		dr.UpdateCommand.Parameters.Add("@SoftwarePrice", OleDbType.Currency, 4, "SoftwarePrice")
-		dr.UpdateCommand.Parameters.Add("@SoftwareRegistrationDescription", OleDbType.VarChar, 10000, "SoftwareRegistrationDescription")
+		dadSoftware.UpdateCommand = New OleDbCommand("UPDATE tblSoftware SET SoftwareName=?,SoftwareVersion=?,SoftwareType=?,SoftwarePlatforms=?,LicenseGenerator=?,SoftwareHomepage=?,SoftwareDownloadLink=?,SoftwareDescription=?,SoftwareMemo=?,SoftwareEvaluationRestrictions=?,SoftwarePadURL=?,SoftwareScreenshotURL=?,SoftwareSupportEmail=?,SoftwareReleaseDate=?,SoftwareDownloadSize=?,SoftwareExpirationDate=?,SoftwarePrice=?,SoftwareRegistrationDescription=? WHERE SoftwareID=?", cnSOA)
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareName", OleDbType.VarChar, 100, "SoftwareName")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareVersion", OleDbType.VarChar, 20, "SoftwareVersion")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareType", OleDbType.VarChar, 50, "SoftwareType")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwarePlatforms", OleDbType.VarChar, 50, "SoftwarePlatforms")
+		dadSoftware.UpdateCommand.Parameters.Add("@LicenseGenerator", OleDbType.VarChar, 150, "LicenseGenerator")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareHomepage", OleDbType.VarChar, 100, "SoftwareHomepage")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareDownloadLink", OleDbType.VarChar, 250, "SoftwareDownloadLink")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareDescription", OleDbType.VarChar, 100, "SoftwareDescription")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareMemo", OleDbType.VarChar, 10000, "SoftwareMemo")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareEvaluationRestrictions", OleDbType.VarChar, 10000, "SoftwareEvaluationRestrictions")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwarePadURL", OleDbType.VarChar, 200, "SoftwarePadURL")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareScreenshotURL", OleDbType.VarChar, 200, "SoftwareScreenshotURL")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareSupportEmail", OleDbType.VarChar, 100, "SoftwareSupportEmail")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareReleaseDate", OleDbType.DBDate, 8, "SoftwareReleaseDate")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareDownloadSize", OleDbType.Decimal, 4, "SoftwareDownloadSize")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareExpirationDate", OleDbType.DBDate, 8, "SoftwareExpirationDate")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwarePrice", OleDbType.Currency, 4, "SoftwarePrice")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareRegistrationDescription", OleDbType.VarChar, 10000, "SoftwareRegistrationDescription")
 		' SoftwareID is added last because it fills the placeholder in the WHERE clause, which
 		' comes after every SET placeholder.
-		dr.UpdateCommand.Parameters.Add("@SoftwareID", OleDbType.BigInt, 8, "SoftwareID")
-		dr.Fill(dsTMP, "tblSoftware")
+		dadSoftware.UpdateCommand.Parameters.Add("@SoftwareID", OleDbType.BigInt, 8, "SoftwareID")
+		dadSoftware.Fill(dsTMP, "tblSoftware")
 		' The form needs an existing row for g_lngCurrentSoftware. If the query returns nothing,
 		' Rows(0) throws.
 		row = dsTMP.Tables("tblSoftware").Rows(0)
@@ -277,11 +277,11 @@ Partial Public Class frmSoftware
 		' The row is written back only if Update finds it modified. SoftwareID is set to the same
 		' key that selected it, so the UPDATE still targets that row.
 		row("SoftwareID") = g_lngCurrentSoftware
-		dr.Update(dsTMP, "tblSoftware")
+		dadSoftware.Update(dsTMP, "tblSoftware")
 
 		row = Nothing
 		dsTMP = Nothing
-		dr = Nothing
+		dadSoftware = Nothing
 	End Sub
 
 	''' <summary>

@@ -26,17 +26,17 @@ Public Class frmSoftwareList
     End Sub
 
     Private Sub mnuNew_Click()
-        Dim cmdInsert As OleDbCommand
+        Dim cmdCount As OleDbCommand
         Dim dadTreeView As New OleDbDataAdapter("SELECT SoftwareID,SoftwareName FROM tblSoftware", cnSOA)
-        Dim rowByXML As DataRow
+        Dim rowSoftware As DataRow
         Dim dstSoftware As New DataSet
         Dim nodTemp As TreeNode
         Dim lngSoftwareCount As Integer
         Dim rdrSoftware As OleDbDataReader
 
         ' COUNT returns a single row. A DBNull value or no row at all counts as zero products.
-        cmdInsert = New OleDbCommand("SELECT COUNT(SoftwareID) AS SoftwareCount FROM tblSoftware", cnSOA)
-        rdrSoftware = cmdInsert.ExecuteReader()
+        cmdCount = New OleDbCommand("SELECT COUNT(SoftwareID) AS SoftwareCount FROM tblSoftware", cnSOA)
+        rdrSoftware = cmdCount.ExecuteReader()
         If rdrSoftware.Read() Then
             If IsDBNull(rdrSoftware("SoftwareCount")) Then
                 lngSoftwareCount = 0
@@ -48,7 +48,7 @@ Public Class frmSoftwareList
         End If
         rdrSoftware.Close()
         rdrSoftware = Nothing
-        cmdInsert = Nothing
+        cmdCount = Nothing
 
         ' With a limit of 0 any count meets it, so nothing can be added. The warning comes from
         ' Timer1_Tick about a second later, and nothing is inserted here.
@@ -77,18 +77,18 @@ Public Class frmSoftwareList
         dadTreeView.Fill(dstSoftware, "tblSoftware")
 
         'add software
-        rowByXML = dstSoftware.Tables("tblSoftware").NewRow
-        rowByXML("SoftwareName") = "New Software"
-        dstSoftware.Tables("tblSoftware").Rows.Add(rowByXML)
+        rowSoftware = dstSoftware.Tables("tblSoftware").NewRow
+        rowSoftware("SoftwareName") = "New Software"
+        dstSoftware.Tables("tblSoftware").Rows.Add(rowSoftware)
 
         dadTreeView.Update(dstSoftware, "tblSoftware")
         ' The table is dropped so the next Fill builds a fresh one holding only the NewID column.
         dstSoftware.Tables.Remove("tblSoftware")
         dadTreeView.SelectCommand.CommandText = "SELECT MAX(SoftwareID) AS NewID FROM tblSoftware"
         dadTreeView.Fill(dstSoftware, "tblSoftware")
-        rowByXML = dstSoftware.Tables("tblSoftware").Rows(0)
+        rowSoftware = dstSoftware.Tables("tblSoftware").Rows(0)
         ' The highest SoftwareID is taken as the new product's key.
-        g_lngCurrentSoftware = rowByXML("NewID")
+        g_lngCurrentSoftware = rowSoftware("NewID")
         'add treenode
         trvSoftware.CollapseAll()
         ' Child texts and order must match DoRefreshSoftwareList, because trvSoftware_AfterSelect

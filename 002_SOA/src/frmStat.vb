@@ -75,13 +75,13 @@ Public Class frmStat
 	End Sub
 	
 	Private Sub LoadStatYear()
-        Dim rdo As OleDbCommand
+        Dim cmdYear As OleDbCommand
 		Dim yearReader As OleDbDataReader
 		Dim yearHolder As Integer
 		Dim cmbItem As ComboBoxItem
 		
-        rdo = New OleDbCommand("SELECT CustomerPurchaseDate FROM tblCustomer WHERE CustomerPurchaseStatus='Registered' ORDER BY CustomerPurchaseDate", CNSOA)
-        yearReader = rdo.ExecuteReader
+        cmdYear = New OleDbCommand("SELECT CustomerPurchaseDate FROM tblCustomer WHERE CustomerPurchaseStatus='Registered' ORDER BY CustomerPurchaseDate", cnSOA)
+        yearReader = cmdYear.ExecuteReader
 		yearHolder = 0
 		
 		cmbItem = CType(g_frmMain.DotNetBarManager1.GetItem("cmbStatYear"), ComboBoxItem)
@@ -109,7 +109,7 @@ Public Class frmStat
 		
 		yearReader.Close()
 		yearReader = Nothing
-		rdo = Nothing
+		cmdYear = Nothing
 	End Sub
 	
 	Public Sub DoStatRefresh()

@@ -94,14 +94,14 @@ Public Class frmVersion
     Public Sub DoDeleteVersion()
         Dim cmdDelete As OleDbCommand
         Dim row As Integer
-        Dim ctrl As Integer
+        Dim intYesNo As Integer
 
         row = vsfGrid.RowSel
         ' Row 0 is the header, so there is no selected version.
         If row <= 0 Then Exit Sub
 
-        ctrl = MessageBox.Show("Are you sure to delete selected version?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If ctrl = MsgBoxResult.No Then Exit Sub
+        intYesNo = MessageBox.Show("Are you sure to delete selected version?", "Software and Order Administration", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        If intYesNo = MsgBoxResult.No Then Exit Sub
 
         cmdDelete = New OleDbCommand("DELETE FROM tblVersion WHERE VersionID=?", cnSOA)
         cmdDelete.Parameters.Add("@VersionID", OleDbType.Integer).Value = vsfGrid.Item(row, vsfGrid.Cols("VersionID").Index)

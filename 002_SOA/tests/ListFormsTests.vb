@@ -19,7 +19,7 @@ Public Class ListFormsTests
                                                                  d.txtLicenseQuantity.Text = ""
                                                                  d.btnOK.PerformClick()
                                                              End Sub)
-                  g_frmCustomer.DoAddCustomer2()
+                  g_frmCustomer.DoNewCustomer()
 
                   Assert.Equal({"Eve Stone"}, Cells(g_frmCustomer.vsfGrid, "CustomerName"))
                   Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM tblCustomer WHERE CustomerName='Eve Stone' AND SoftwareID=1"))
@@ -50,7 +50,7 @@ Public Class ListFormsTests
                                                                  d.txtCustomerEmail.Text = "dave@stone.com"
                                                                  d.btnOK.PerformClick()
                                                              End Sub)
-                  g_frmCustomer.DoAddCustomer2()
+                  g_frmCustomer.DoNewCustomer()
 
                   Assert.Single(messages)
                   Assert.Equal("dave@stone.com", Scalar("SELECT CustomerEmail FROM tblCustomer WHERE CustomerName='Dave Stone'"))
