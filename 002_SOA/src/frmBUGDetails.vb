@@ -1,4 +1,3 @@
-Imports ADODB
 Imports System.Data.OleDb
 Public Class frmBUGDetails
     Inherits System.Windows.Forms.Form

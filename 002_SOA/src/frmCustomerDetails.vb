@@ -511,14 +511,10 @@ Public Class frmCustomerDetails
         If strSOAID = "" Then
             strSOAID = Format(Today, "yyyyMMdd") & "0001"
         Else
-            Dim m, n As String
-
-            m = strSOAID
-            strSOAID = Mid(strSOAID, 1, 8)
             ' Characters 9 to 12 are the counter. Anything past the twelfth character is ignored.
-            n = Mid(m, 9, 4)
-            i = CInt(n)
+            i = CInt(Mid(strSOAID, 9, 4))
             i += 1
+            strSOAID = Mid(strSOAID, 1, 8)
 
             ' The "0000" format pads to at least four digits, so the string ordering above stays
             ' in step with the numeric order.

@@ -110,13 +110,11 @@ Public Class frmEmail
     End Function
     Private Sub DoStatus()
         Dim iRecordCount As Long
-        Dim str As String
 
         ' Rows.Fixed is 0, so the row count equals the number of templates.
         iRecordCount = vsfGridTemplate.Rows.Count
 
-        str = CStr(iRecordCount) & " Email templates"
-        g_frmMain.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = str
+        g_frmMain.DotNetBarManager1.Bars("barStatus").Items("lblInfo").Text = CStr(iRecordCount) & " Email templates"
     End Sub
 
 

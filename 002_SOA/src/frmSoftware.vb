@@ -16,10 +16,7 @@ Partial Public Class frmSoftware
 	End Sub
 
 	Private Sub frmSoftware_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		Dim panel As PureComponents.NicePanel.NicePanel
-		panel = NicePanel1
-		SetupNicePanel(panel)
-		NicePanel1 = panel
+		SetupNicePanel(NicePanel1)
 		' The data must be loaded before the menu state is set, because the menu depends on the
 		' stored licence path.
 		Call ShowData()

@@ -95,7 +95,7 @@ Public Class frmSoftwareList
         ' dispatches on node Text.
         nodTemp = trvSoftware.Nodes.Add("New Software")
         nodTemp.Tag = g_lngCurrentSoftware
-        nodTemp.ImageIndex = 0
+        nodTemp.ImageIndex = BC_SOFTWARE
         With nodTemp.Nodes.Add("Software")
             .ImageIndex = 3
         End With

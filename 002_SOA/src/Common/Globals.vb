@@ -81,16 +81,10 @@ Module Globals
         dbPath = Application.StartupPath
         backupPath = Application.StartupPath
 
-        Dim exePath As Object
-        exePath = System.Diagnostics.Process.GetCurrentProcess().ProcessName
-        exePath = exePath & ".exe"
-
         If (dbPath.Substring(dbPath.Length - 1) = "\") Then
-            exePath = dbPath & exePath
             dbPath = dbPath + "SOA.dbs"
             backupPath = backupPath + "SOA.sck"
         Else
-            exePath = dbPath + "\" & exePath
             dbPath = dbPath + "\SOA.dbs"
             backupPath = backupPath + "\SOA.sck"
         End If
@@ -271,10 +265,8 @@ Module Globals
         Dim cmd As OleDbCommand
         Dim dr As OleDbDataReader
 
-        Dim formName As String
-        formName = frm.Name
         cmd = New OleDbCommand("SELECT ColumnName,ColumnWidth FROM tblColumnWidth WHERE FormName=?", cnSOA)
-        cmd.Parameters.AddWithValue("@FormName", formName)
+        cmd.Parameters.AddWithValue("@FormName", frm.Name)
         dr = cmd.ExecuteReader
         While dr.Read
             grid.Cols.Item(dr.Item("ColumnName")).width = dr.Item("ColumnWidth")
@@ -981,9 +973,6 @@ Module Globals
 
     Public Sub SetGridLayout(ByRef grid As C1.Win.C1FlexGrid.C1FlexGrid, Optional ByVal formName As String = "")
         'set color scheme for c1flexgrid
-
-        Dim colCount As Integer
-        colCount = grid.Cols.Count
 
         grid.Styles.Fixed.BackColor = g_frmMain.DotNetBarManager1.Bars("MainMenu").ColorScheme.MenuBarBackground
         ' frmStat keeps its own normal cell background; only the fixed cells get the menu color.
