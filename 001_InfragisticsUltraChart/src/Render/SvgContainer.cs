@@ -5,7 +5,6 @@ using System.Text;
 using System.Drawing;
 using System.Drawing.Imaging;
 using System.Collections;
-using System.Windows.Forms;
 
 using Infragistics.UltraChart.Shared.Styles;
 using Infragistics.UltraChart.Core.Rendering;
@@ -150,7 +149,7 @@ namespace Infragistics.UltraChart.Render
 			svgTextWriter.WriteStartElement( "svg" );
 			svgTextWriter.WriteAttributeString( "xmlns", XMLNS_SVG );
 			svgTextWriter.WriteAttributeString( "xmlns:xlink", XMLNS_XLINK );
-			svgTextWriter.WriteAttributeString( "id", ((Control)chartControl).Name );
+			svgTextWriter.WriteAttributeString( "id", chartControl.Name );
 			svgTextWriter.WriteAttributeString( "width", "100%" );
 			svgTextWriter.WriteAttributeString( "height", "100%" );
 			svgTextWriter.WriteAttributeString( "viewBox", "0 0 " + width.ToString( ) + " " + height.ToString( ) );
@@ -185,11 +184,11 @@ namespace Infragistics.UltraChart.Render
 			string toolTip = "";
 			string tagWidth;
 			string tagHeight;
-			string tagName = ((Control)chartControl).Name;
+			string tagName = chartControl.Name;
 
 			if( chartControl.Width != System.Web.UI.WebControls.Unit.Empty )
 			{				
-				tagWidth = ((Control)chartControl).Width.ToString();
+				tagWidth = chartControl.Width.ToString();
 			}
 			else
 			{
@@ -197,7 +196,7 @@ namespace Infragistics.UltraChart.Render
 			}
 			if( chartControl.Height != System.Web.UI.WebControls.Unit.Empty )
 			{
-				tagHeight = ((Control)chartControl).Height.ToString();
+				tagHeight = chartControl.Height.ToString();
 			}
 			else
 			{

@@ -421,7 +421,7 @@ namespace Infragistics.UltraChart.Resources
 		/// <param name="index">The index of the item to retrieve.</param>
 		protected virtual Object GetItem(int index)
 		{
-			return (Object)this.List[index];
+			return this.List[index];
 		}
         #endregion //Item[int]
 

@@ -146,7 +146,7 @@ namespace Infragistics.UltraChart.Core.Layers
 			// always reads column 0 of the table data.
 			int innerPieSeriesIndex = da.ColumnIndex;
 			innerPieSeriesIndex = 0;
-			IList brokenPoints = da.GetOnlyExplicitlyBrokenSlices() as IList;
+			IList brokenPoints = da.GetOnlyExplicitlyBrokenSlices();
 			Infragistics.UltraChart.Data.Series.SeriesCollection seriesCollection = this.data as Infragistics.UltraChart.Data.Series.SeriesCollection;
 			Infragistics.UltraChart.Resources.Appearance.NumericSeries curSeries = null;
 
@@ -402,11 +402,11 @@ namespace Infragistics.UltraChart.Core.Layers
 			{
 				foreach (Label3DPosition labelPosition in pieChart3D.labelsTop)
 				{
-					Pie3DLayer.CreateLabelElements(labelPosition, da as Infragistics.UltraChart.Resources.Appearance.PieChartAppearance, scene, this.ChartCore, this.OuterBound);
+					Pie3DLayer.CreateLabelElements(labelPosition, da, scene, this.ChartCore, this.OuterBound);
 				}
 				foreach (Label3DPosition labelPosition in pieChart3D.labelsBottom)
 				{
-					Pie3DLayer.CreateLabelElements(labelPosition,  da as Infragistics.UltraChart.Resources.Appearance.PieChartAppearance, scene, this.ChartCore, this.OuterBound);
+					Pie3DLayer.CreateLabelElements(labelPosition, da, scene, this.ChartCore, this.OuterBound);
 				}
 			}
 		}

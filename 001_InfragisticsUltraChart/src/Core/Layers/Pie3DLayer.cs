@@ -466,19 +466,19 @@ namespace Infragistics.UltraChart.Core.Layers
 								LineCapStyle.NoAnchor,
 								borderDrawStyle));
 		
-			aBox.PE.StrokeOpacity = (Byte)borderColor.A;
+			aBox.PE.StrokeOpacity = borderColor.A;
 			aBox.PE.Stroke = borderColor;
 			aBox.PE.StrokeWidth = borderThickness;
 
 			if (fillColor == System.Drawing.Color.Empty)
 			{
 				aBox.PE.Fill = label.color;
-				aBox.PE.FillOpacity = (Byte)label.color.A;
+				aBox.PE.FillOpacity = label.color.A;
 			}
 			else
 			{
 				aBox.PE.Fill = fillColor;
-				aBox.PE.FillOpacity = (Byte)fillColor.A;
+				aBox.PE.FillOpacity = fillColor.A;
 			}
 
 			// A zero border takes the fill's color and opacity, so no visible outline remains.

@@ -87,7 +87,7 @@ namespace Infragistics.UltraChart.Core.Layers
             }
             set
             {
-				this.m_WindowInterval = (double)Double.Parse(value.ToString());
+				this.m_WindowInterval = Double.Parse(value.ToString());
                 // The interval is capped at the window width.
                 if (this.m_WindowInterval > (double)WindowRange) this.m_WindowInterval = (double)WindowRange;
             }
@@ -182,7 +182,7 @@ namespace Infragistics.UltraChart.Core.Layers
 
         private double linear(double d_i)
         {
-            return (MapMinimum + MapRange * ((double)(d_i - this.m_WindowMinimum) / (double)WindowRange));
+            return (MapMinimum + MapRange * ((d_i - this.m_WindowMinimum) / (double)WindowRange));
         }
 
         private double logmap(double d_i) 
@@ -207,7 +207,7 @@ namespace Infragistics.UltraChart.Core.Layers
 
         private double linearInverse(double m_i)
         {
-            return (this.m_WindowMinimum + ((double)(m_i - MapMinimum) * (double)WindowRange / MapRange));
+            return (this.m_WindowMinimum + ((m_i - MapMinimum) * (double)WindowRange / MapRange));
 		}
 
         private double logmapInverse(double d_i) 

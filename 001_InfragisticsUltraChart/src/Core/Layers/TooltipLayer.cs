@@ -198,11 +198,11 @@ namespace Infragistics.UltraChart.Core.Layers
 			{
 				Layer layer = null;
 
-				// In a composite chart the layer comes from the primitive; otherwise, or if that
-				// is not a Layer, the main chart layer is used.
+				// In a composite chart the layer comes from the primitive; otherwise, or if it
+				// has none, the main chart layer is used.
 				if ( this.ChartCore.ChartType == ChartType.Composite )
 				{
-					layer = primitiveUnderObservation.Layer as Layer;
+					layer = primitiveUnderObservation.Layer;
 				}
 
 				if ( layer == null )
@@ -306,7 +306,7 @@ namespace Infragistics.UltraChart.Core.Layers
 						// appearance is taken from the primitive's own layer.
 						if (a == null && prim != null)
 						{
-							Layer layer = prim.Layer as Layer;
+							Layer layer = prim.Layer;
 
 							if (layer != null)
 							{

@@ -223,7 +223,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			{
 				// The check is done in double. For example, 0.3f widens to about 0.30000001, which
 				// is still inside 0 to 0.5.
-				ValidatePropertyDouble("SplineTension", (double)value, 0.0, 0.5);	//tension can't be greater than 0.5
+				ValidatePropertyDouble("SplineTension", value, 0.0, 0.5);	//tension can't be greater than 0.5
 				splineTension = value;
 				UpdateAll(false, true);
 			}

@@ -144,7 +144,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			{
 				// The float is widened to double for the 0 to 0.5 check, and the check runs before
 				// the field changes.
-				ValidatePropertyDouble("SplineTension", (double)value, 0.0, 0.5);	//tension can't be greater than 0.5
+				ValidatePropertyDouble("SplineTension", value, 0.0, 0.5);	//tension can't be greater than 0.5
 				splineTension = value;
 				UpdateAll(true, true);
 				UpdateParentProperty();

@@ -43,7 +43,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 			{
 				// The tension must lie between 0 and 0.5, and the check runs before the field is
 				// written.
-				ValidatePropertyDouble("SplineTension", (double)value, 0.0, 0.5); //tension can't be greater than 0.5
+				ValidatePropertyDouble("SplineTension", value, 0.0, 0.5); //tension can't be greater than 0.5
 				splineTension = value;
 				UpdateAll(false, true);
 			}

@@ -44,7 +44,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
 			set
 			{
-				ValidatePropertyDouble("SplineTension", (double)value, 0.0, 0.5);	//tension can't be greater than 0.5
+				ValidatePropertyDouble("SplineTension", value, 0.0, 0.5);	//tension can't be greater than 0.5
 				splineTension = value;				
 				UpdateAll(false, true);
 			}
