@@ -509,14 +509,12 @@ namespace Infragistics.UltraChart.Core.Layers
         internal static Text CreatePieLabel(Label3DPosition label, 
 				string formatString, ChartCore core, System.Drawing.Font font, Color fontColor)
         {
-            string tmpl = formatString;
-
             // These keywords are set on the shared core environment; they stay there after the
             // call and are overwritten for each label.
             core.Environment["DATA_VALUE"] = label.Value;
             core.Environment["ITEM_LABEL"] = label.Label;
             core.Environment["PERCENT_VALUE"] = label.PercentValue;
-            string labelStr = LabelFormatter.replaceKeywords(core.Environment, tmpl);
+            string labelStr = LabelFormatter.replaceKeywords(core.Environment, formatString);
 
             LabelStyle ls = new LabelStyle();
             ls.Font		= font;
@@ -537,11 +535,9 @@ namespace Infragistics.UltraChart.Core.Layers
 				ls.HorizontalAlign = StringAlignment.Near;
 			}
 
-            Text text = new Text(new Point((int)label.AxisPosition.X + offset,
+            return new Text(new Point((int)label.AxisPosition.X + offset,
 										   (int)(label.AxisPosition.Y)),
 								 labelStr, ls);
-
-			return text;
 		}
 
 

@@ -500,9 +500,7 @@ namespace Infragistics.UltraChart.Core.Layers
 			StringBuilder sb = new StringBuilder();
 			foreach (double value in valuesInOthers)
 			{
-				double d = ( double ) value;
-				
-				core.Environment[ "DATA_VALUE" ] = d;
+				core.Environment[ "DATA_VALUE" ] = value;
 				sb.Append( LabelFormatter.replaceKeywords( core.Environment, token ) );
 				sb.Append(", ");
 			}

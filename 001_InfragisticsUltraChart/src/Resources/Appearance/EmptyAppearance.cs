@@ -35,8 +35,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		{
 			// A new PaintElement is built on every call, so each caller gets its own default that
 			// it can compare against or assign.
-			PaintElement pe = new PaintElement( parent, "PE" );
-			return pe;
+			return new PaintElement( parent, "PE" );
 		}
 
 		/// <summary>
@@ -46,8 +45,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 		/// <returns>The Ppint paint element used to provide the empty measurements.</returns>
 		public static PaintElement GetDefaultPointPE( EmptyAppearance parent )
 		{
-			PaintElement pe = new PaintElement( parent, "PointPE" );
-			return pe;
+			return new PaintElement( parent, "PointPE" );
 		}
 
 		/// <summary>
