@@ -14,17 +14,16 @@ namespace Infragistics.UltraChart.Resources.Appearance
         #region Fields and Properties
 
         /// <summary>
-        /// The literal must stay identical to the field initializer below, because DefaultValue,
-        /// ShouldSerializeFormatString and ResetFormatString all compare against this constant. If
-        /// the two drift apart, a freshly built instance would be serialized as changed.
+        /// The field initializer below, DefaultValue, ShouldSerializeFormatString and
+        /// ResetFormatString all use this constant.
         /// </summary>
         private const string FORMATSTRING_DEFAULT = "<ITEM_LABEL>: <PERCENT_VALUE:#>%";
 
         /// <summary>
-        /// Initialized with the same text as FORMATSTRING_DEFAULT, so a new instance reports
-        /// nothing to serialize for this property.
+        /// Initialized with FORMATSTRING_DEFAULT, so a new instance reports nothing to serialize
+        /// for this property.
         /// </summary>
-        private string _FormatString = "<ITEM_LABEL>: <PERCENT_VALUE:#>%";
+        private string _FormatString = FORMATSTRING_DEFAULT;
         /// <summary>
         /// Formatting string which specifies what to display in the overlay area of a PyramidChart3D or FunnelChart3D. The properties that can be displayed in the label overlay area of <b>PyramidChart3D</b> and <b>FunnelChart3D</b> are as follows:
         /// <para>(1) &lt;ITEM_LABEL&gt; - The data item label which corresponds to a given segment of the Conical Chart.</para>

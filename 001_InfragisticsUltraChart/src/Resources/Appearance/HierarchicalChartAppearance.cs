@@ -199,7 +199,7 @@ namespace Infragistics.UltraChart.Resources.Appearance
 
         private const string OTHERSCATEGORYTEXT_DEFAULT = "Others";
 
-        private string _OthersCategoryText = "Others";
+        private string _OthersCategoryText = OTHERSCATEGORYTEXT_DEFAULT;
         /// <summary>
         /// The label which appears in the <b>PyramidChart3D</b> and <b>FunnelChart3D</b> overlay area to identify the percentage of the chart contributed by all the data items whose percent value fell below the threshold specified by the <b>OthersCategoryPercent</b> property.
         /// </summary>
