@@ -263,7 +263,7 @@ namespace Infragistics.UltraChart.Core.Layers
 				double othersCriteria = sumForRow * da.OthersCategoryPercent / 100;
 				double othersCumulativeValue = 0;
 				this.othersArrayList = new ArrayList();
-				int controlIndex = 0;
+				int lastIndexOfOthers = 0;
 			
 				for (int rowIndex = 0; rowIndex < numberOfRows; rowIndex++)
 				{
@@ -289,23 +289,23 @@ namespace Infragistics.UltraChart.Core.Layers
 						this.othersArrayList.Add(val);
 						// The last row that went into Others provides the row of the Others
 						// slice.
-						controlIndex = rowIndex;
+						lastIndexOfOthers = rowIndex;
 					}
 				}
 
 				bool shouldExplode = false;
 
-				int controlIndex1 = 0;
+				int sliceIndex = 0;
 
 				for (int rowIndex = 0; rowIndex < numberOfRows; rowIndex++)
 				{
 					shouldExplode = false;
-					// controlIndex1 counts only the slices already drawn, so an explicitly broken
+					// sliceIndex counts only the slices already drawn, so an explicitly broken
 					// index refers to the nth visible slice, not to a row. Alternating breaks, by
 					// contrast, use the row index.
 					if ( da.BreakAllSlices || 
 						 ( da.BreakAlternatingSlices && rowIndex % 2 == 0 ) || 
-						( brokenPoints != null && brokenPoints.Count > 0 && brokenPoints.Contains( controlIndex1 ) ) )
+						( brokenPoints != null && brokenPoints.Count > 0 && brokenPoints.Contains( sliceIndex ) ) )
 					{
 						shouldExplode = true;
 					}
@@ -323,7 +323,7 @@ namespace Infragistics.UltraChart.Core.Layers
 					//
 					if (val !=0 && val > othersCriteria)
 					{
-						controlIndex1++; 
+						sliceIndex++; 
 
 						Color beginColor;
 						Color endColor;
@@ -349,7 +349,7 @@ namespace Infragistics.UltraChart.Core.Layers
 				// the ring.
 				if (othersCumulativeValue > 0)
 				{	
-					if ( null != curSeries && curSeries.Points.Count > controlIndex )
+					if ( null != curSeries && curSeries.Points.Count > lastIndexOfOthers )
 					{
 						Color beginColor;
 						Color endColor;
@@ -360,7 +360,7 @@ namespace Infragistics.UltraChart.Core.Layers
 							curSeries.Points.Count, innerPieSeriesIndex, val,
 							colorAppearance, null, data, true, true );
 
-						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, controlIndex, innerPieSeriesIndex, data.GetRowLabel(controlIndex) as string, curSeries.Points[ controlIndex ], curSeries, true, da.OthersCategoryText, this.othersArrayList );
+						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, lastIndexOfOthers, innerPieSeriesIndex, data.GetRowLabel(lastIndexOfOthers) as string, curSeries.Points[ lastIndexOfOthers ], curSeries, true, da.OthersCategoryText, this.othersArrayList );
 					}
 					else
 					{
@@ -379,7 +379,7 @@ namespace Infragistics.UltraChart.Core.Layers
 							dataPointCount, innerPieSeriesIndex, val,
 							colorAppearance, null, data, true, true );
 						
-						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, controlIndex, innerPieSeriesIndex, data.GetRowLabel(controlIndex) as string,null,null,true,da.OthersCategoryText,this.othersArrayList);
+						pieChart3D.AddSlice( othersCumulativeValue, beginColor, endColor, da.BreakOthersSlice, innerPieSeriesIndex, lastIndexOfOthers, innerPieSeriesIndex, data.GetRowLabel(lastIndexOfOthers) as string,null,null,true,da.OthersCategoryText,this.othersArrayList);
 					}
 				}
 

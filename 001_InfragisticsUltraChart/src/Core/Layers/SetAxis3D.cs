@@ -17,9 +17,9 @@ namespace Infragistics.UltraChart.Core.Layers
 
         internal SetLabelAxisType axisType;
 
-	public SetAxis3D( Infragistics.UltraChart.Resources.IChartComponent component, ChartCore core, AxisNumber axisNumber, SetLabelAxisType AxisTypePara  ) : base(component,core,axisNumber)
+	public SetAxis3D( Infragistics.UltraChart.Resources.IChartComponent component, ChartCore core, AxisNumber axisNumber, SetLabelAxisType axisType  ) : base(component,core,axisNumber)
         {
-            this.axisType = AxisTypePara;
+            this.axisType = axisType;
         }
 
         public override object Minimum

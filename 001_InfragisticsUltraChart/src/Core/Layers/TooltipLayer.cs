@@ -330,7 +330,7 @@ namespace Infragistics.UltraChart.Core.Layers
 					}
 					break;
 				case ChartType.HeatMapChart:
-					object[] obj = (object[])prim.Value;
+					object[] cornerValues = (object[])prim.Value;
 					int beginIndex = 0;
 					int endIndex = 0;
 					string token = "";
@@ -339,7 +339,7 @@ namespace Infragistics.UltraChart.Core.Layers
 					// as nothing rather than a stale Environment entry.
 					for (int i = 0; i < 4; i++)
 					{
-						if (obj[i] == null)
+						if (cornerValues[i] == null)
 						{
 							beginIndex = toolTipFormatString.IndexOf("<" + valueArry[i]);
 							if (beginIndex > -1)
@@ -353,11 +353,11 @@ namespace Infragistics.UltraChart.Core.Layers
 						}
 						else
 						{
-							core.Environment[ valueArry[i] ] = obj[i];
+							core.Environment[ valueArry[i] ] = cornerValues[i];
 						}
 					}
 					// DATA_VALUE takes the top-left corner, or null if that corner is missing.
-					core.Environment[ "DATA_VALUE" ] = obj[ 0 ];
+					core.Environment[ "DATA_VALUE" ] = cornerValues[ 0 ];
 					break;
 
 				case ChartType.ScatterChart:

@@ -29,10 +29,10 @@ namespace Infragistics.Win.UltraWinChart {
 		// internal test function to determine appropriate highlight hull
 
 
-		private ReverseHitTest HitTest(int row1, int column1, Infragistics.UltraChart.Core.Primitives.Primitive prim, object val) {
+		private ReverseHitTest HitTest(int row, int column, Infragistics.UltraChart.Core.Primitives.Primitive prim, object val) {
 			// Delegates to the overload with the base Primitive type, so primitives of any type
 			// can match.
-			return this.HitTest(row1, column1, prim, val, typeof(Infragistics.UltraChart.Core.Primitives.Primitive));
+			return this.HitTest(row, column, prim, val, typeof(Infragistics.UltraChart.Core.Primitives.Primitive));
 		}
 
 		private void ResolveExclusivePoint(ReverseHitTest hit) {
