@@ -1157,7 +1157,7 @@ using Infragistics.UltraChart.Core;
 	#region Enums
 
 	/// <summary>
-	/// The enum name is used as it stands.
+	/// Kinds of chart events: the mouse over or leaving an item, an item selected, a scroll.
 	/// </summary>
 	public enum EventType1	{ MouseHover, MouseOut, ItemSelected, Scroll }
 
