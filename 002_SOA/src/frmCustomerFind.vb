@@ -76,7 +76,7 @@ Public Class frmCustomerFind
     '--------------------------------------------------------------------------------------------------
     Private Sub frmCustomerFind_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         'Code needed for proper initialization for MDI Forms
-        rForm = Nothing
+        g_frmCustomerFind = Nothing
     End Sub
 
     Private Sub btnFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindNext.Click

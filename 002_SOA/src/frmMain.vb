@@ -69,10 +69,10 @@ Public Class frmMain
 
             Case "mnuUsersSearch"
                 'Find
-                If rForm Is Nothing Then
-                    rForm = New frmCustomerFind
-                    rForm.Owner = g_frmCustomer
-                    rForm.Show()
+                If g_frmCustomerFind Is Nothing Then
+                    g_frmCustomerFind = New frmCustomerFind
+                    g_frmCustomerFind.Owner = g_frmCustomer
+                    g_frmCustomerFind.Show()
                 End If
 
                 g_frmCustomer.Activate()

@@ -81,15 +81,15 @@ Public Class ListFormsTests
                   AddCustomer("Carl Holm")
                   AddCustomer("Daniel Lee")
                   OpenCustomers()
-                  rForm = New frmCustomerFind
-                  rForm.Show()
-                  rForm.txtName.Text = "an"
+                  g_frmCustomerFind = New frmCustomerFind
+                  g_frmCustomerFind.Show()
+                  g_frmCustomerFind.txtName.Text = "an"
 
-                  rForm.btnFindNext.PerformClick()
+                  g_frmCustomerFind.btnFindNext.PerformClick()
                   Assert.Equal("Anna Berg", g_frmCustomer.vsfGrid(g_frmCustomer.vsfGrid.RowSel, g_frmCustomer.vsfGrid.Cols("CustomerName").Index))
-                  rForm.btnFindNext.PerformClick()
+                  g_frmCustomerFind.btnFindNext.PerformClick()
                   Assert.Equal("Daniel Lee", g_frmCustomer.vsfGrid(g_frmCustomer.vsfGrid.RowSel, g_frmCustomer.vsfGrid.Cols("CustomerName").Index))
-                  rForm.Close()
+                  g_frmCustomerFind.Close()
               End Sub)
     End Sub
 

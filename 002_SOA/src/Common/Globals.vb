@@ -27,7 +27,7 @@ Module Globals
     Public g_frmSendMail As frmSendMail
     Public g_frmStat As frmStat
     Public g_frmSplash As frmSplash
-    Public rForm As frmCustomerFind
+    Public g_frmCustomerFind As frmCustomerFind
     Public g_frmRegistration As frmRegistration
     Public g_lngCurrentSoftware As Long
     Public g_blnAddMode As Boolean
